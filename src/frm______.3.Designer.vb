@@ -1,0 +1,354 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frm対象者リスト
+    Inherits frm受付系画面ベース
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.job_msg = New System.Windows.Forms.Label
+        Me.job_bar = New System.Windows.Forms.ProgressBar
+        Me.cmdPreview = New System.Windows.Forms.Button
+        Me.cmdPrint = New System.Windows.Forms.Button
+        Me.cmd戻る = New System.Windows.Forms.Button
+        Me.chk2_2 = New System.Windows.Forms.CheckBox
+        Me.chk2_1 = New System.Windows.Forms.CheckBox
+        Me.chk1_2 = New System.Windows.Forms.CheckBox
+        Me.chk1_1 = New System.Windows.Forms.CheckBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.txt日付開始 = New System.Windows.Forms.TextBox
+        Me.txt日付終了 = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.cmdカレンダー開始 = New System.Windows.Forms.Button
+        Me.cmdカレンダー終了 = New System.Windows.Forms.Button
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.SuspendLayout()
+        '
+        'job_msg
+        '
+        Me.job_msg.BackColor = System.Drawing.Color.Transparent
+        Me.job_msg.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.job_msg.Cursor = System.Windows.Forms.Cursors.Default
+        Me.job_msg.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.job_msg.ForeColor = System.Drawing.Color.Black
+        Me.job_msg.Location = New System.Drawing.Point(12, 279)
+        Me.job_msg.Name = "job_msg"
+        Me.job_msg.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.job_msg.Size = New System.Drawing.Size(520, 23)
+        Me.job_msg.TabIndex = 250
+        '
+        'job_bar
+        '
+        Me.job_bar.ForeColor = System.Drawing.Color.FromArgb(CType(CType(151, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(248, Byte), Integer))
+        Me.job_bar.Location = New System.Drawing.Point(12, 303)
+        Me.job_bar.Name = "job_bar"
+        Me.job_bar.Size = New System.Drawing.Size(520, 16)
+        Me.job_bar.TabIndex = 249
+        '
+        'cmdPreview
+        '
+        Me.cmdPreview.BackColor = System.Drawing.Color.White
+        Me.cmdPreview.BackgroundImage = My.Resources.Resources.臨時画面戻るボタン背景
+        Me.cmdPreview.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmdPreview.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.cmdPreview.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdPreview.Image = My.Resources.Resources.プレビュー
+        Me.cmdPreview.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdPreview.Location = New System.Drawing.Point(70, 327)
+        Me.cmdPreview.Name = "cmdPreview"
+        Me.cmdPreview.Size = New System.Drawing.Size(130, 45)
+        Me.cmdPreview.TabIndex = 241
+        Me.cmdPreview.Text = "　　ﾌﾟﾚﾋﾞｭｰ"
+        Me.cmdPreview.UseVisualStyleBackColor = False
+        '
+        'cmdPrint
+        '
+        Me.cmdPrint.BackColor = System.Drawing.Color.White
+        Me.cmdPrint.BackgroundImage = My.Resources.Resources.臨時画面戻るボタン背景
+        Me.cmdPrint.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmdPrint.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.cmdPrint.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdPrint.Image = My.Resources.Resources.プリンタ
+        Me.cmdPrint.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdPrint.Location = New System.Drawing.Point(220, 327)
+        Me.cmdPrint.Name = "cmdPrint"
+        Me.cmdPrint.Size = New System.Drawing.Size(130, 45)
+        Me.cmdPrint.TabIndex = 240
+        Me.cmdPrint.Text = "    印刷"
+        Me.cmdPrint.UseVisualStyleBackColor = False
+        '
+        'cmd戻る
+        '
+        Me.cmd戻る.BackColor = System.Drawing.Color.White
+        Me.cmd戻る.BackgroundImage = My.Resources.Resources.臨時画面戻るボタン背景
+        Me.cmd戻る.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmd戻る.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cmd戻る.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.cmd戻る.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmd戻る.Image = My.Resources.Resources.戻る小
+        Me.cmd戻る.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmd戻る.Location = New System.Drawing.Point(410, 327)
+        Me.cmd戻る.Name = "cmd戻る"
+        Me.cmd戻る.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmd戻る.Size = New System.Drawing.Size(111, 44)
+        Me.cmd戻る.TabIndex = 239
+        Me.cmd戻る.Text = "  戻る"
+        Me.cmd戻る.UseVisualStyleBackColor = False
+        '
+        'chk2_2
+        '
+        Me.chk2_2.AutoSize = True
+        Me.chk2_2.BackColor = System.Drawing.Color.Transparent
+        Me.chk2_2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.chk2_2.Location = New System.Drawing.Point(170, 237)
+        Me.chk2_2.Name = "chk2_2"
+        Me.chk2_2.Size = New System.Drawing.Size(266, 20)
+        Me.chk2_2.TabIndex = 232
+        Me.chk2_2.Text = "臨時福祉給付金（外国人登録者）"
+        Me.chk2_2.UseVisualStyleBackColor = False
+        '
+        'chk2_1
+        '
+        Me.chk2_1.AutoSize = True
+        Me.chk2_1.BackColor = System.Drawing.Color.Transparent
+        Me.chk2_1.Checked = True
+        Me.chk2_1.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chk2_1.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.chk2_1.Location = New System.Drawing.Point(170, 211)
+        Me.chk2_1.Name = "chk2_1"
+        Me.chk2_1.Size = New System.Drawing.Size(198, 20)
+        Me.chk2_1.TabIndex = 231
+        Me.chk2_1.Text = "臨時福祉給付金（世帯）"
+        Me.chk2_1.UseVisualStyleBackColor = False
+        '
+        'chk1_2
+        '
+        Me.chk1_2.AutoSize = True
+        Me.chk1_2.BackColor = System.Drawing.Color.Transparent
+        Me.chk1_2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.chk1_2.Location = New System.Drawing.Point(170, 178)
+        Me.chk1_2.Name = "chk1_2"
+        Me.chk1_2.Size = New System.Drawing.Size(120, 20)
+        Me.chk1_2.TabIndex = 228
+        Me.chk1_2.Text = "辞退分を除く"
+        Me.chk1_2.UseVisualStyleBackColor = False
+        '
+        'chk1_1
+        '
+        Me.chk1_1.AutoSize = True
+        Me.chk1_1.BackColor = System.Drawing.Color.Transparent
+        Me.chk1_1.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.chk1_1.Location = New System.Drawing.Point(170, 152)
+        Me.chk1_1.Name = "chk1_1"
+        Me.chk1_1.Size = New System.Drawing.Size(240, 20)
+        Me.chk1_1.TabIndex = 227
+        Me.chk1_1.Text = "変更分を除く(現対象者のみ) "
+        Me.chk1_1.UseVisualStyleBackColor = False
+        '
+        'Label6
+        '
+        Me.Label6.BackColor = System.Drawing.Color.FromArgb(CType(CType(36, Byte), Integer), CType(CType(85, Byte), Integer), CType(CType(157, Byte), Integer))
+        Me.Label6.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.White
+        Me.Label6.Location = New System.Drawing.Point(10, 207)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(137, 29)
+        Me.Label6.TabIndex = 226
+        Me.Label6.Text = "支給内容"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label5
+        '
+        Me.Label5.BackColor = System.Drawing.Color.FromArgb(CType(CType(36, Byte), Integer), CType(CType(85, Byte), Integer), CType(CType(157, Byte), Integer))
+        Me.Label5.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label5.ForeColor = System.Drawing.Color.White
+        Me.Label5.Location = New System.Drawing.Point(10, 145)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(137, 29)
+        Me.Label5.TabIndex = 225
+        Me.Label5.Text = "抽出条件"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.FromArgb(CType(CType(36, Byte), Integer), CType(CType(85, Byte), Integer), CType(CType(157, Byte), Integer))
+        Me.Label1.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.White
+        Me.Label1.Location = New System.Drawing.Point(10, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(137, 29)
+        Me.Label1.TabIndex = 223
+        Me.Label1.Text = "対象者印刷"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label4
+        '
+        Me.Label4.BackColor = System.Drawing.Color.FromArgb(CType(CType(36, Byte), Integer), CType(CType(85, Byte), Integer), CType(CType(157, Byte), Integer))
+        Me.Label4.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.White
+        Me.Label4.Location = New System.Drawing.Point(10, 58)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(137, 29)
+        Me.Label4.TabIndex = 224
+        Me.Label4.Text = "生年月日"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'txt日付開始
+        '
+        Me.txt日付開始.BackColor = System.Drawing.Color.White
+        Me.txt日付開始.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!)
+        Me.txt日付開始.ForeColor = System.Drawing.Color.FromArgb(CType(CType(11, Byte), Integer), CType(CType(35, Byte), Integer), CType(CType(69, Byte), Integer))
+        Me.txt日付開始.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.txt日付開始.Location = New System.Drawing.Point(262, 61)
+        Me.txt日付開始.MaxLength = 15
+        Me.txt日付開始.Name = "txt日付開始"
+        Me.txt日付開始.Size = New System.Drawing.Size(138, 23)
+        Me.txt日付開始.TabIndex = 234
+        Me.txt日付開始.Text = "平成19年12月13日"
+        Me.txt日付開始.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txt日付開始.WordWrap = False
+        '
+        'txt日付終了
+        '
+        Me.txt日付終了.BackColor = System.Drawing.Color.White
+        Me.txt日付終了.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!)
+        Me.txt日付終了.ForeColor = System.Drawing.Color.FromArgb(CType(CType(11, Byte), Integer), CType(CType(35, Byte), Integer), CType(CType(69, Byte), Integer))
+        Me.txt日付終了.ImeMode = System.Windows.Forms.ImeMode.Disable
+        Me.txt日付終了.Location = New System.Drawing.Point(261, 107)
+        Me.txt日付終了.MaxLength = 15
+        Me.txt日付終了.Name = "txt日付終了"
+        Me.txt日付終了.Size = New System.Drawing.Size(138, 23)
+        Me.txt日付終了.TabIndex = 236
+        Me.txt日付終了.Text = "平成19年12月13日"
+        Me.txt日付終了.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txt日付終了.WordWrap = False
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label7.Location = New System.Drawing.Point(406, 65)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(37, 16)
+        Me.Label7.TabIndex = 237
+        Me.Label7.Text = "から"
+        '
+        'cmdカレンダー開始
+        '
+        Me.cmdカレンダー開始.BackColor = System.Drawing.Color.White
+        Me.cmdカレンダー開始.BackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
+        Me.cmdカレンダー開始.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmdカレンダー開始.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cmdカレンダー開始.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.cmdカレンダー開始.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdカレンダー開始.Image = My.Resources.Resources.カレンダー
+        Me.cmdカレンダー開始.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdカレンダー開始.Location = New System.Drawing.Point(159, 55)
+        Me.cmdカレンダー開始.Name = "cmdカレンダー開始"
+        Me.cmdカレンダー開始.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdカレンダー開始.Size = New System.Drawing.Size(97, 37)
+        Me.cmdカレンダー開始.TabIndex = 233
+        Me.cmdカレンダー開始.Text = "ｶﾚﾝﾀﾞｰ"
+        Me.cmdカレンダー開始.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdカレンダー開始.UseVisualStyleBackColor = False
+        '
+        'cmdカレンダー終了
+        '
+        Me.cmdカレンダー終了.BackColor = System.Drawing.Color.White
+        Me.cmdカレンダー終了.BackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
+        Me.cmdカレンダー終了.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.cmdカレンダー終了.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cmdカレンダー終了.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.cmdカレンダー終了.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cmdカレンダー終了.Image = My.Resources.Resources.カレンダー
+        Me.cmdカレンダー終了.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdカレンダー終了.Location = New System.Drawing.Point(159, 100)
+        Me.cmdカレンダー終了.Name = "cmdカレンダー終了"
+        Me.cmdカレンダー終了.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdカレンダー終了.Size = New System.Drawing.Size(96, 37)
+        Me.cmdカレンダー終了.TabIndex = 235
+        Me.cmdカレンダー終了.Text = "ｶﾚﾝﾀﾞｰ"
+        Me.cmdカレンダー終了.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdカレンダー終了.UseVisualStyleBackColor = False
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label2.Location = New System.Drawing.Point(406, 110)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(36, 16)
+        Me.Label2.TabIndex = 238
+        Me.Label2.Text = "まで"
+        '
+        'frm対象者リスト
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(544, 389)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.job_msg)
+        Me.Controls.Add(Me.job_bar)
+        Me.Controls.Add(Me.cmdPreview)
+        Me.Controls.Add(Me.cmdPrint)
+        Me.Controls.Add(Me.cmd戻る)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.cmdカレンダー終了)
+        Me.Controls.Add(Me.cmdカレンダー開始)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.txt日付終了)
+        Me.Controls.Add(Me.txt日付開始)
+        Me.Controls.Add(Me.chk2_2)
+        Me.Controls.Add(Me.chk2_1)
+        Me.Controls.Add(Me.chk1_2)
+        Me.Controls.Add(Me.chk1_1)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.Label1)
+        Me.Name = "frm対象者リスト"
+        Me.Text = "対象者リスト印刷"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents job_msg As System.Windows.Forms.Label
+    Friend WithEvents job_bar As System.Windows.Forms.ProgressBar
+    Friend WithEvents cmdPreview As System.Windows.Forms.Button
+    Friend WithEvents cmdPrint As System.Windows.Forms.Button
+    Public WithEvents cmd戻る As System.Windows.Forms.Button
+    Friend WithEvents chk2_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk2_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk1_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk1_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txt日付開始 As System.Windows.Forms.TextBox
+    Friend WithEvents txt日付終了 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents cmdカレンダー開始 As System.Windows.Forms.Button
+    Public WithEvents cmdカレンダー終了 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+End Class
