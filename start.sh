@@ -1,0 +1,10 @@
+#!/usr/bin/env bash
+# Builds the program and starts it under Mono (under Xvfb where there is no display).
+# Arguments are handed to the program (user ID, password, place code, mode[, person number]).
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build src/EturanKanri.vbproj -nologo -v q -clp:ErrorsOnly
+if [ -x db/setup.sh ]; then db/setup.sh; fi
+export MONO_IOMAP=all
+cd src/bin/Debug/net48
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a mono EturanKanri.exe "$@"; else exec mono EturanKanri.exe "$@"; fi

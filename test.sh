@@ -1,0 +1,17 @@
+#!/usr/bin/env bash
+# Builds the program, every stand-in under stubs/ and the tests, then runs the tests under Mono.
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build tests/EturanKanri.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+if [ -x db/setup.sh ]; then db/setup.sh; fi
+runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+out=tests/bin/Debug/net48
+run() { MONO_IOMAP=all mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
+set +e
+if [ -z "${DISPLAY:-}" ] && command -v xvfb-run >/dev/null; then xvfb-run -a bash -c "$(declare -f run); runner='$runner' out='$out' run"; else run; fi
+rc=$?
+set -e
+total=$(grep -o 'total="[0-9]*"' "$out/results.xml" | head -1 | grep -o '[0-9]*')
+failed=$(grep -o 'failed="[0-9]*"' "$out/results.xml" | head -1 | grep -o '[0-9]*')
+echo "$((total - failed)) passed, $failed failed"
+exit $rc
