@@ -328,7 +328,7 @@ Public Class C受付履歴管理
         For i As Integer = 0 To loops
             sqlList = getSqlHistoryBatchInsert(mBatchTargetSave.Skip(i * sep).Take(sep), modifyKey)
 
-            For Each sql In sqlList
+            For Each sql As String In sqlList
                 If objInsertAsyncState IsNot Nothing Then
                     success = objInsert.EndInvoke(objInsertAsyncState)
                     objInsertAsyncState = Nothing
