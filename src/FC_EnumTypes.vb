@@ -80,6 +80,24 @@ Public Enum ProgressCode
     ''' </summary>
     ResultRescission = 2147483646
 
+    ''' <summary>
+    ''' Other names screens give the same codes. 審査済P, 審査中P and 完了 are the inspection step
+    ''' (the 審査中 result is a 審査P state with 審査結果 審査中). 審査001..振込001 is the span where
+    ''' the accept button works, from 未発送P up to データ作成P, and acceptance can be taken back
+    ''' below 発送001 (before the transfer data is made). 拡張..住行確P are the refund steps, which
+    ''' count as accepted, all of them above 不支給 (辞退P).
+    ''' </summary>
+    審査済P = 審査P
+    審査中P = 審査P
+    完了 = 審査P
+    審査001 = 未発送P
+    振込001 = データ作成P
+    発送001 = データ作成P
+    拡張 = 返金対象P
+    住行確P = 返金済P
+    不支給 = 辞退P
+
+
 
 End Enum
 

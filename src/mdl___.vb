@@ -52,6 +52,32 @@ Module mdlメイン
 		個人番号
 	End Enum
 
+	''' <summary>
+	''' Database prefixes ("<name>.dbo.") for screens that name the tables of another database.
+	''' </summary>
+	Friend ReadOnly Property 受付ＤＢ物理名() As String
+		Get
+			Return gobjIni情報.DB_DatabaseU & ".dbo."
+		End Get
+	End Property
+	Friend ReadOnly Property 受給者ＤＢ物理名() As String
+		Get
+			Return gobjIni情報.DB_DatabaseJ & ".dbo."
+		End Get
+	End Property
+	Friend ReadOnly Property RQ物理名() As String
+		Get
+			Return gobjIni情報.DB_DatabaseRQ & ".dbo."
+		End Get
+	End Property
+
+	''' <summary>
+	''' Sets gDATE_DATUM, the date at which ages are counted, from the 基準日 item of the database.
+	''' </summary>
+	Public Sub SetgDateDatum()
+		gDATE_DATUM = gobjDBRelate.GetDateDatum()
+	End Sub
+
 	Public Structure s給付金区分
 		Public 区分ID As Integer
 		Public 区分名称 As String
