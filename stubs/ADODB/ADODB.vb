@@ -3,6 +3,10 @@
 ' a "Provider=SQLOLEDB" connection runs on PostgreSQL through Npgsql, a
 ' "Provider=Microsoft.Jet.OLEDB.4.0" connection (the print databases *.mdb) runs on SQLite through
 ' Mono.Data.Sqlite. Only the members the program calls are here.
+Imports System.Data.Common
+Imports Mono.Data.Sqlite
+Imports Npgsql
+
 Namespace ADODB
 
     Public Enum CursorTypeEnum
@@ -30,95 +34,282 @@ Namespace ADODB
     End Enum
 
     Public Class Connection
+        ' The one PostgreSQL database; PGDATABASE names another (a test database).
+        Private Shared ReadOnly PostgresDatabase As String = If(Environment.GetEnvironmentVariable("PGDATABASE"), "eturankanri")
+
+        Private mConnection As DbConnection
+        Private mTransaction As DbTransaction
+        Private mIsPostgres As Boolean
+
         Public Property ConnectionString As String = ""
         Public Property CommandTimeout As Integer = 30
 
         Public Sub Open(Optional ByVal ConnectionString As String = "", Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = -1)
-            Throw New NotImplementedException()
+            If ConnectionString <> "" Then Me.ConnectionString = ConnectionString
+            If mConnection IsNot Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is open.")
+            Dim parts As New DbConnectionStringBuilder()
+            parts.ConnectionString = Me.ConnectionString
+            Dim provider As String = Part(parts, "Provider")
+
+            If provider.StartsWith("SQLOLEDB", StringComparison.OrdinalIgnoreCase) Then
+                ' Server is "host" or "host,port"; the Database is a schema of the one PostgreSQL database.
+                Dim server() As String = Part(parts, "Server").Split(","c)
+                Dim target As New NpgsqlConnectionStringBuilder()
+                target.Host = server(0).Trim()
+                If server.Length > 1 Then target.Port = CInt(server(1).Trim())
+                target.Database = PostgresDatabase
+                target.Username = If(UserID <> "", UserID, Part(parts, "User ID"))
+                target.Password = If(Password <> "", Password, Part(parts, "Password"))
+                target.IncludeErrorDetail = True
+                Dim schema As String = Part(parts, "Database")
+                If schema <> "" Then target.SearchPath = schema.ToLowerInvariant() & ", public"
+                mConnection = New NpgsqlConnection(target.ConnectionString)
+                mIsPostgres = True
+
+            ElseIf provider.StartsWith("Microsoft.Jet.OLEDB", StringComparison.OrdinalIgnoreCase) Then
+                ' The .mdb file is an SQLite file; Jet opens only a file that is there.
+                Dim file As String = Part(parts, "Data Source")
+                If IO.Path.DirectorySeparatorChar <> "\"c Then file = file.Replace("\"c, IO.Path.DirectorySeparatorChar)
+                If Not IO.File.Exists(file) Then Throw New IO.FileNotFoundException("Could not find file '" & file & "'.", file)
+                Dim target As New SqliteConnectionStringBuilder()
+                target.DataSource = file
+                target.FailIfMissing = True
+                mConnection = New SqliteConnection(target.ConnectionString)
+                mIsPostgres = False
+
+            Else
+                Throw New ArgumentException("Provider cannot be found. It may not be properly installed. (" & provider & ")")
+            End If
+
+            Try
+                mConnection.Open()
+            Catch
+                mConnection.Dispose()
+                mConnection = Nothing
+                Throw
+            End Try
         End Sub
+
+        Private Shared Function Part(ByVal parts As DbConnectionStringBuilder, ByVal key As String) As String
+            Dim value As Object = Nothing
+            If parts.TryGetValue(key, value) Then Return CStr(value)
+            Return ""
+        End Function
 
         Public Sub Close()
+            Dim connection As DbConnection = OpenConnection()
+            If mTransaction IsNot Nothing Then
+                mTransaction.Dispose()
+                mTransaction = Nothing
+            End If
+            connection.Dispose()
+            mConnection = Nothing
         End Sub
 
+        Private Function OpenConnection() As DbConnection
+            If mConnection Is Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
+            Return mConnection
+        End Function
+
         Public Function Execute(ByVal CommandText As String, Optional ByRef RecordsAffected As Object = Nothing, Optional ByVal Options As Integer = -1) As Recordset
-            Throw New NotImplementedException()
+            If Options <> -1 AndAlso (Options And ExecuteOptionEnum.adExecuteNoRecords) <> 0 Then
+                RecordsAffected = Run(CommandText, Function(command) command.ExecuteNonQuery())
+                Return Nothing
+            End If
+            Dim records As New Recordset
+            RecordsAffected = Run(CommandText, Function(command) records.Load(command))
+            Return records
+        End Function
+
+        ' Runs one command text. Inside a transaction a failed statement is undone alone and the
+        ' transaction goes on, as in SQL Server.
+        Friend Function Run(ByVal CommandText As String, ByVal action As Func(Of DbCommand, Integer)) As Integer
+            Dim connection As DbConnection = OpenConnection()
+            Using command As DbCommand = connection.CreateCommand()
+                command.CommandText = If(mIsPostgres, TSql.Rewrite(CommandText), CommandText)
+                command.CommandTimeout = CommandTimeout
+                command.Transaction = mTransaction
+                Dim savepoint As NpgsqlTransaction = If(mIsPostgres, TryCast(mTransaction, NpgsqlTransaction), Nothing)
+                If savepoint Is Nothing Then Return action(command)
+                savepoint.Save("adodb_statement")
+                Dim affected As Integer
+                Try
+                    affected = action(command)
+                Catch
+                    savepoint.Rollback("adodb_statement")
+                    Throw
+                End Try
+                savepoint.Release("adodb_statement")
+                Return affected
+            End Using
         End Function
 
         Public Function BeginTrans() As Integer
-            Throw New NotImplementedException()
+            Dim connection As DbConnection = OpenConnection()
+            If mTransaction IsNot Nothing Then Throw New InvalidOperationException("Only one transaction can be active on this session.")
+            mTransaction = connection.BeginTransaction()
+            Return 1
         End Function
 
         Public Sub CommitTrans()
-            Throw New NotImplementedException()
+            ActiveTransaction().Commit()
+            mTransaction.Dispose()
+            mTransaction = Nothing
         End Sub
 
         Public Sub RollbackTrans()
-            Throw New NotImplementedException()
+            ActiveTransaction().Rollback()
+            mTransaction.Dispose()
+            mTransaction = Nothing
         End Sub
+
+        Private Function ActiveTransaction() As DbTransaction
+            OpenConnection()
+            If mTransaction Is Nothing Then Throw New InvalidOperationException("No transaction is active.")
+            Return mTransaction
+        End Function
     End Class
 
+    ''' <summary>
+    ''' Holds every row of the first result that has columns; the rows are read when it opens.
+    ''' </summary>
     Public Class Recordset
+        Private mFields As Fields
+        Private mRows As List(Of Object())
+        Private mPosition As Integer
+
         Public Sub Open(Optional ByVal Source As Object = Nothing, Optional ByVal ActiveConnection As Object = Nothing, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenUnspecified, Optional ByVal LockType As LockTypeEnum = LockTypeEnum.adLockUnspecified, Optional ByVal Options As Integer = -1)
-            Throw New NotImplementedException()
+            If mRows IsNot Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is open.")
+            Dim connection As Connection = TryCast(ActiveConnection, Connection)
+            If connection Is Nothing Then Throw New ArgumentException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
+            ' A command that returns no rows leaves the recordset closed, as in ADO.
+            connection.Run(CStr(Source), Function(command) Load(command))
         End Sub
+
+        Friend Function Load(ByVal command As DbCommand) As Integer
+            Using reader As DbDataReader = command.ExecuteReader()
+                Do While reader.FieldCount = 0
+                    If Not reader.NextResult() Then Return reader.RecordsAffected
+                Loop
+                Dim names(reader.FieldCount - 1) As String
+                For i As Integer = 0 To names.Length - 1
+                    names(i) = reader.GetName(i)
+                Next
+                Dim rows As New List(Of Object())
+                While reader.Read()
+                    Dim values(names.Length - 1) As Object
+                    reader.GetValues(values)
+                    rows.Add(values)
+                End While
+                ' The later results are run too, so that their errors are seen.
+                While reader.NextResult()
+                End While
+                mFields = New Fields(Me, names)
+                mRows = rows
+                mPosition = 0
+                Return reader.RecordsAffected
+            End Using
+        End Function
+
+        Private Function Rows() As List(Of Object())
+            If mRows Is Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
+            Return mRows
+        End Function
 
         Public ReadOnly Property EOF As Boolean
             Get
-                Throw New NotImplementedException()
+                Return mPosition >= Rows().Count
             End Get
         End Property
 
         Public ReadOnly Property BOF As Boolean
             Get
-                Throw New NotImplementedException()
+                Return Rows().Count = 0
             End Get
         End Property
 
         Public Sub MoveNext()
+            If EOF Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
+            mPosition += 1
         End Sub
 
         Public Sub MoveFirst()
+            Rows()
+            mPosition = 0
         End Sub
 
         Public Sub Close()
+            Rows()
+            mRows = Nothing
+            mFields = Nothing
         End Sub
 
         Public ReadOnly Property Fields As Fields
             Get
-                Throw New NotImplementedException()
+                Rows()
+                Return mFields
             End Get
         End Property
+
+        Friend Function CurrentValue(ByVal index As Integer) As Object
+            If EOF Then Throw New InvalidOperationException("Either BOF or EOF is True, or the current record has been deleted. Requested operation requires a current record.")
+            Return mRows(mPosition)(index)
+        End Function
     End Class
 
     Public Class Fields
+        Private ReadOnly mFields() As Field
 
+        Friend Sub New(ByVal records As Recordset, ByVal names() As String)
+            ReDim mFields(names.Length - 1)
+            For i As Integer = 0 To names.Length - 1
+                mFields(i) = New Field(records, i, names(i))
+            Next
+        End Sub
+
+        ''' <summary>By position (a number) or by name, in any case.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Field
             Get
-                Throw New NotImplementedException()
+                If TypeOf Index Is String Then
+                    For Each candidate As Field In mFields
+                        If String.Equals(candidate.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return candidate
+                    Next
+                ElseIf Index IsNot Nothing AndAlso IsNumeric(Index) AndAlso CInt(Index) >= 0 AndAlso CInt(Index) < mFields.Length Then
+                    Return mFields(CInt(Index))
+                End If
+                Throw New IndexOutOfRangeException("Item cannot be found in the collection corresponding to the requested name or ordinal. (" & CStr(Index) & ")")
             End Get
         End Property
 
         Public ReadOnly Property Count As Integer
             Get
-                Throw New NotImplementedException()
+                Return mFields.Length
             End Get
         End Property
     End Class
 
     Public Class Field
+        Private ReadOnly mRecords As Recordset
+        Private ReadOnly mIndex As Integer
+        Private ReadOnly mName As String
+
+        Friend Sub New(ByVal records As Recordset, ByVal index As Integer, ByVal name As String)
+            mRecords = records
+            mIndex = index
+            mName = name
+        End Sub
+
         Public ReadOnly Property Name As String
             Get
-                Throw New NotImplementedException()
+                Return mName
             End Get
         End Property
 
-        Public Property Value As Object
+        ''' <summary>The value in the current row; NULL is DBNull.Value.</summary>
+        Public ReadOnly Property Value As Object
             Get
-                Throw New NotImplementedException()
+                Return mRecords.CurrentValue(mIndex)
             End Get
-            Set(value As Object)
-                Throw New NotImplementedException()
-            End Set
         End Property
     End Class
 
