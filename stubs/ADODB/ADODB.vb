@@ -267,12 +267,13 @@ Namespace ADODB
             Next
         End Sub
 
-        ''' <summary>By position (a number) or by name, in any case.</summary>
+        ''' <summary>By position (a number) or by name, in any case and width (the database's names are NFKC).</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Field
             Get
                 If TypeOf Index Is String Then
+                    Dim name As String = CStr(Index).Normalize(Text.NormalizationForm.FormKC)
                     For Each candidate As Field In mFields
-                        If String.Equals(candidate.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) Then Return candidate
+                        If String.Equals(candidate.Name, name, StringComparison.OrdinalIgnoreCase) Then Return candidate
                     Next
                 ElseIf Index IsNot Nothing AndAlso IsNumeric(Index) AndAlso CInt(Index) >= 0 AndAlso CInt(Index) < mFields.Length Then
                     Return mFields(CInt(Index))

@@ -1,7 +1,8 @@
 ' Part of the stand-in for ADO (see ADODB.vb): rewrites the Transact-SQL that the program sends to
 ' SQL Server into what PostgreSQL reads the same way. Only names and syntax are rewritten, and never
-' inside string literals: [name] brackets, db.dbo.table, TOP n, N'...', and the type names of
-' CAST/CONVERT. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text,
+' inside string literals: names are brought to their NFKC form (SQL Server's Japanese collation
+' does not tell full-width from half-width letters), [name] brackets, db.dbo.table, TOP n, N'...',
+' and the type names of CAST/CONVERT. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text,
 ' tsql_convert, ...) are defined by the database script, not here.
 Imports System.Text
 
@@ -75,7 +76,7 @@ Namespace ADODB
                     While j < n AndAlso Char.IsWhiteSpace(sql(j))
                         j += 1
                     End While
-                    tokens.Add(New Token(TokenKind.Space, sql.Substring(i, j - i)))
+                    tokens.Add(New Token(TokenKind.Space, sql.Substring(i, j - i).Normalize(NormalizationForm.FormKC)))
                 ElseIf c = "-"c AndAlso j < n AndAlso sql(j) = "-"c Then
                     While j < n AndAlso sql(j) <> vbLf
                         j += 1
@@ -101,22 +102,23 @@ Namespace ADODB
                     End While
                     Dim text As String = sql.Substring(i, j - i)
                     If c = "'"c Then
+                        ' A literal is the one text that stays as it is.
                         tokens.Add(New Token(TokenKind.Literal, text))
                     Else
-                        Dim inner As String = text.Substring(1, Math.Max(0, text.Length - 2)).Replace(close & close, close)
+                        Dim inner As String = text.Substring(1, Math.Max(0, text.Length - 2)).Replace(close & close, close).Normalize(NormalizationForm.FormKC)
                         tokens.Add(New Token(TokenKind.Name, QuoteName(inner), inner, True))
                     End If
                 ElseIf IsWordChar(c) Then
                     While j < n AndAlso IsWordChar(sql(j))
                         j += 1
                     End While
-                    Dim word As String = sql.Substring(i, j - i)
+                    Dim word As String = sql.Substring(i, j - i).Normalize(NormalizationForm.FormKC)
                     ' N'...' is a Unicode literal in T-SQL; every literal is Unicode in PostgreSQL.
                     If Not (word.Equals("N", StringComparison.OrdinalIgnoreCase) AndAlso j < n AndAlso sql(j) = "'"c) Then
                         tokens.Add(New Token(TokenKind.Name, word, word))
                     End If
                 Else
-                    tokens.Add(New Token(TokenKind.Other, c.ToString()))
+                    tokens.Add(New Token(TokenKind.Other, c.ToString().Normalize(NormalizationForm.FormKC)))
                 End If
                 i = j
             End While
