@@ -2,7 +2,7 @@
 ' SQL Server into what PostgreSQL reads the same way. Only names and syntax are rewritten, and never
 ' inside string literals: names are brought to their NFKC form (SQL Server's Japanese collation
 ' does not tell full-width from half-width letters), [name] brackets, db.dbo.table, TOP n, N'...',
-' and the type names of CAST/CONVERT. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text,
+' the type names of CAST/CONVERT, and UPDATE alias ... FROM table alias INNER JOIN. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text,
 ' tsql_convert, ...) are defined by the database script, not here.
 Imports System.Text
 
@@ -36,6 +36,7 @@ Namespace ADODB
             JoinQualifiedNames(tokens)
             RewriteTop(tokens)
             RewriteTypes(tokens)
+            RewriteUpdateFrom(tokens)
             Dim result As New StringBuilder
             For Each t As Token In tokens
                 result.Append(t.Text)
@@ -272,6 +273,73 @@ Namespace ADODB
                 i += 1
             End While
         End Sub
+
+        ' UPDATE a SET ... FROM t [AS] a INNER JOIN s ON c [WHERE w] names its target by the alias
+        ' of the FROM; PostgreSQL reads UPDATE t AS a SET ... FROM s WHERE (c) [AND (w)].
+        Private Sub RewriteUpdateFrom(ByVal tokens As List(Of Token))
+            For i As Integer = 0 To tokens.Count - 1
+                Dim aliasIndex As Integer = NextSolid(tokens, i)
+                Dim setIndex As Integer = NextSolid(tokens, aliasIndex)
+                If Not IsWord(tokens, i, "UPDATE") OrElse Not IsName(tokens, aliasIndex) OrElse Not IsWord(tokens, setIndex, "SET") Then Continue For
+
+                Dim fromIndex As Integer = -1
+                Dim joinIndex As Integer = -1
+                Dim onIndex As Integer = -1
+                Dim whereIndex As Integer = -1
+                Dim endIndex As Integer = tokens.Count
+                Dim joins As Integer = 0
+                Dim depth As Integer = 0
+                For k As Integer = setIndex + 1 To tokens.Count - 1
+                    If IsMark(tokens, k, "(") Then
+                        depth += 1
+                    ElseIf IsMark(tokens, k, ")") Then
+                        depth -= 1
+                    ElseIf depth = 0 AndAlso IsMark(tokens, k, ";") Then
+                        endIndex = k
+                        Exit For
+                    ElseIf depth = 0 AndAlso fromIndex < 0 AndAlso IsWord(tokens, k, "FROM") Then
+                        fromIndex = k
+                    ElseIf depth = 0 AndAlso fromIndex >= 0 AndAlso IsWord(tokens, k, "JOIN") Then
+                        joinIndex = k
+                        joins += 1
+                    ElseIf depth = 0 AndAlso joinIndex >= 0 AndAlso onIndex < 0 AndAlso IsWord(tokens, k, "ON") Then
+                        onIndex = k
+                    ElseIf depth = 0 AndAlso onIndex >= 0 AndAlso IsWord(tokens, k, "WHERE") Then
+                        whereIndex = k
+                    End If
+                Next
+                If joins <> 1 OrElse onIndex < 0 Then Continue For
+
+                Dim joinStart As Integer = PreviousSolid(tokens, joinIndex)
+                If Not IsWord(tokens, joinStart, "INNER") Then Continue For
+                Dim fromAlias As Integer = PreviousSolid(tokens, joinStart)
+                If Not IsName(tokens, fromAlias) OrElse Not tokens(fromAlias).Word.Equals(tokens(aliasIndex).Word, StringComparison.OrdinalIgnoreCase) Then Continue For
+                Dim tableEnd As Integer = PreviousSolid(tokens, fromAlias)
+                If IsWord(tokens, tableEnd, "AS") Then tableEnd = PreviousSolid(tokens, tableEnd)
+                If tableEnd <= fromIndex Then Continue For
+
+                Dim update As New StringBuilder("UPDATE ")
+                update.Append(Join(tokens, NextSolid(tokens, fromIndex), tableEnd)).Append(" AS ").Append(tokens(aliasIndex).Text).Append(" ")
+                update.Append(Join(tokens, setIndex, fromIndex - 1)).Append("FROM ")
+                update.Append(Join(tokens, joinIndex + 1, onIndex - 1)).Append("WHERE (")
+                If whereIndex < 0 Then
+                    update.Append(Join(tokens, onIndex + 1, endIndex - 1)).Append(")")
+                Else
+                    update.Append(Join(tokens, onIndex + 1, whereIndex - 1)).Append(") AND (")
+                    update.Append(Join(tokens, whereIndex + 1, endIndex - 1)).Append(")")
+                End If
+                tokens.RemoveRange(i, endIndex - i)
+                tokens.Insert(i, New Token(TokenKind.Other, update.ToString()))
+            Next
+        End Sub
+
+        Private Function Join(ByVal tokens As List(Of Token), ByVal first As Integer, ByVal last As Integer) As String
+            Dim text As New StringBuilder
+            For k As Integer = first To last
+                text.Append(tokens(k).Text)
+            Next
+            Return text.ToString()
+        End Function
 
         Private Sub ReplaceType(ByVal tokens As List(Of Token), ByVal typeStart As Integer, ByVal typeEnd As Integer, ByVal prefix As String)
             If Not IsName(tokens, typeStart) OrElse typeEnd < typeStart OrElse typeEnd >= tokens.Count Then Return
