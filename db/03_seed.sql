@@ -1,0 +1,246 @@
+-- EturanKanri database, part 3 of 3: the seed. Code rows that the screens read when they load,
+-- one user of each kind, and a few households so that the screens have data to show.
+-- Rows are only added when absent (ON CONFLICT DO NOTHING / NOT EXISTS).
+--
+-- Users (v項目名_ユーザー: キー1 = user ID, 翻訳1 = password, 属性1 = ユーザー区分, see Cユーザー管理):
+--   admin / admin   1 管理者
+--   shokuin / shokuin   2 職員
+--   kanri / kanri   3 従事者管理
+--   staff / staff   4 従事者スタッフ
+--   madoguchi / madoguchi   5 窓口 (read-only: Is情報参照制限あり)
+-- 受付場所 (v項目名_受付場所): 1 本庁舎, 2 出張所.
+
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3) VALUES
+  -- 00 項目種別名: the categories; キー2 '1' lists them in 項目名登録.
+  ('00', '01', '1', '性別', NULL, NULL, NULL, NULL),
+  ('00', '02', '1', '続柄', NULL, NULL, NULL, NULL),
+  ('00', '11', '1', '住定事由', NULL, NULL, NULL, NULL),
+  ('00', '12', '1', '消除事由', NULL, NULL, NULL, NULL),
+  ('00', '22', '1', '町丁目', NULL, NULL, NULL, NULL),
+  ('00', '33', '1', '返戻理由', NULL, NULL, NULL, NULL),
+  ('00', '35', '1', '不備理由', NULL, NULL, NULL, NULL),
+  ('00', '39', '1', '定額給付額区分', NULL, NULL, NULL, NULL),
+  ('00', '41', '0', '詳細設定', NULL, NULL, NULL, NULL),
+  ('00', '42', '1', 'ユーザー', NULL, NULL, NULL, NULL),
+  ('00', '43', '1', '自治体', NULL, NULL, NULL, NULL),
+  ('00', '44', '1', '受付場所', NULL, NULL, NULL, NULL),
+  ('00', '46', '1', '子育て給付金区分', NULL, NULL, NULL, NULL),
+  ('00', '47', '1', '基準日', NULL, NULL, NULL, NULL),
+  ('00', '50', '1', '振込み障害理由', NULL, NULL, NULL, NULL),
+  ('00', '51', '1', '組戻し理由', NULL, NULL, NULL, NULL),
+  ('00', '52', '1', '返金理由', NULL, NULL, NULL, NULL),
+  -- 01 性別
+  ('01', '1', '0', '男', '男', NULL, NULL, NULL),
+  ('01', '2', '0', '女', '女', NULL, NULL, NULL),
+  -- 02 続柄 (属性2 '1' marks the head of household, C給付情報管理.世帯主続柄コード検索)
+  ('02', '1', '0', '世帯主', NULL, NULL, '1', NULL),
+  ('02', '2', '0', '妻', NULL, NULL, '0', NULL),
+  ('02', '3', '0', '夫', NULL, NULL, '0', NULL),
+  ('02', '4', '0', '子', NULL, NULL, '0', NULL),
+  ('02', '5', '0', '父', NULL, NULL, '0', NULL),
+  ('02', '6', '0', '母', NULL, NULL, '0', NULL),
+  ('02', '9', '0', '同居人', NULL, NULL, '0', NULL),
+  -- 10 異動事由, 11 住定事由, 12 消除事由
+  ('10', 'A1', '0', '転入', NULL, NULL, NULL, NULL),
+  ('10', 'A2', '0', '出生', NULL, NULL, NULL, NULL),
+  ('10', 'B1', '0', '転出', NULL, NULL, NULL, NULL),
+  ('10', 'B2', '0', '死亡', NULL, NULL, NULL, NULL),
+  ('10', 'B3', '0', '職権消除', NULL, NULL, NULL, NULL),
+  ('11', 'A1', '0', '転入', NULL, NULL, NULL, NULL),
+  ('11', 'A2', '0', '出生', NULL, NULL, NULL, NULL),
+  ('12', 'B1', '0', '転出', NULL, NULL, NULL, NULL),
+  ('12', 'B2', '0', '死亡', NULL, NULL, NULL, NULL),
+  ('12', 'B3', '0', '職権消除', NULL, NULL, NULL, NULL),
+  -- 22 町丁目
+  ('22', '001', '0', '本町一丁目', NULL, NULL, NULL, NULL),
+  ('22', '002', '0', '本町二丁目', NULL, NULL, NULL, NULL),
+  ('22', '003', '0', '緑町', NULL, NULL, NULL, NULL),
+  -- 31 在留資格
+  ('31', '01', '0', '永住者', NULL, NULL, NULL, NULL),
+  ('31', '02', '0', '定住者', NULL, NULL, NULL, NULL),
+  -- 32 給付状態 (the 状態フラグ values, ProgressCode)
+  ('32', '0', '0', '未発送', NULL, NULL, NULL, NULL),
+  ('32', '1', '0', '発送', NULL, NULL, NULL, NULL),
+  ('32', '2', '0', '返戻', NULL, NULL, NULL, NULL),
+  ('32', '3', '0', '再発送', NULL, NULL, NULL, NULL),
+  ('32', '4', '0', '受付', NULL, NULL, NULL, NULL),
+  ('32', '5', '0', '審査', NULL, NULL, NULL, NULL),
+  ('32', '6', '0', '口座登録', NULL, NULL, NULL, NULL),
+  ('32', '7', '0', 'データ作成', NULL, NULL, NULL, NULL),
+  ('32', '8', '0', '振込', NULL, NULL, NULL, NULL),
+  ('32', '9', '0', '辞退', NULL, NULL, NULL, NULL),
+  -- 33 返戻理由
+  ('33', '1', '0', '宛所不明', NULL, NULL, NULL, NULL),
+  ('33', '2', '0', '転居先不明', NULL, NULL, NULL, NULL),
+  ('33', '3', '0', '受取拒否', NULL, NULL, NULL, NULL),
+  -- 34 処理結果 (InspectResultCode)
+  ('34', '0', '0', '審査OK', NULL, NULL, NULL, NULL),
+  ('34', '1', '0', '審査NG', NULL, NULL, NULL, NULL),
+  ('34', '2', '0', '審査中', NULL, NULL, NULL, NULL),
+  ('34', '3', '0', '保留', NULL, NULL, NULL, NULL),
+  ('34', '4', '0', '不支給', NULL, NULL, NULL, NULL),
+  -- 35 不備理由
+  ('35', '1', '0', '口座情報の不備', NULL, NULL, NULL, NULL),
+  ('35', '2', '0', '本人確認書類なし', NULL, NULL, NULL, NULL),
+  ('35', '3', '0', '署名・押印なし', NULL, NULL, NULL, NULL),
+  -- 36 支給方法, 37 金融機関区分, 38 口座種類 (38/4 貯蓄 is added by MaintenanceDatabase)
+  ('36', '1', '0', '口座振込', NULL, NULL, NULL, NULL),
+  ('36', '2', '0', '現金', NULL, NULL, NULL, NULL),
+  ('37', '1', '0', '銀行', NULL, NULL, NULL, NULL),
+  ('37', '2', '0', 'ゆうちょ銀行', NULL, NULL, NULL, NULL),
+  ('38', '1', '0', '普通', '1', NULL, NULL, NULL),
+  ('38', '2', '0', '当座', '2', NULL, NULL, NULL),
+  -- 39 定額給付額区分: 翻訳2 is the amount (a numeric literal, Cデータベース関連定義.SetSqlPay)
+  ('39', '0', '0', '対象外', '0', NULL, '0', NULL),
+  ('39', '1', '0', '給付対象', '15000', NULL, '1', NULL),
+  ('39', '2', '0', '給付対象（加算）', '30000', NULL, '1', NULL),
+  ('39', '3', '0', '対象外（課税）', '0', NULL, '0', NULL),
+  -- 41 詳細設定 (C詳細設定管理, frm詳細設定; 属性1 holds the value)
+  ('41', '042', '0', '帳票ファイル出力先', NULL, '', NULL, NULL),
+  ('41', '091', '0', '機能使用_受付', NULL, '0', NULL, NULL),
+  ('41', '092', '0', '機能使用_審査OK', NULL, '0', NULL, NULL),
+  ('41', '093', '0', '機能使用_審査NG', NULL, '0', NULL, NULL),
+  ('41', '101', '0', '支給区分選択', NULL, '0', NULL, NULL),
+  ('41', '102', '0', '機能使用_検索表示履歴', NULL, '1', NULL, NULL),
+  -- 42 ユーザー: キー1 user ID, 翻訳1 password, 属性1 ユーザー区分 (1 管理者 .. 5 窓口)
+  ('42', 'admin', '0', 'admin', '管理者', '1', NULL, NULL),
+  ('42', 'shokuin', '0', 'shokuin', '職員', '2', NULL, NULL),
+  ('42', 'kanri', '0', 'kanri', '従事者管理', '3', NULL, NULL),
+  ('42', 'staff', '0', 'staff', '従事者スタッフ', '4', NULL, NULL),
+  ('42', 'madoguchi', '0', 'madoguchi', '窓口', '5', NULL, NULL),
+  -- 43 自治体: 1 name, 2 mayor, 3 title, 4 application deadline, 5 contact, 6 phone,
+  -- 84 municipality code
+  ('43', '1', '0', '見本市', NULL, NULL, NULL, NULL),
+  ('43', '2', '0', '見本　一郎', NULL, NULL, NULL, NULL),
+  ('43', '3', '0', '見本市長', NULL, NULL, NULL, NULL),
+  ('43', '4', '0', '2027/03/31', NULL, NULL, NULL, NULL),
+  ('43', '5', '0', '見本市役所　福祉課　給付金担当', NULL, NULL, NULL, NULL),
+  ('43', '6', '0', '000-000-0000', NULL, NULL, NULL, NULL),
+  ('43', '84', '0', '999999', NULL, NULL, NULL, NULL),
+  -- 44 受付場所
+  ('44', '1', '0', '本庁舎', NULL, NULL, NULL, NULL),
+  ('44', '2', '0', '出張所', NULL, NULL, NULL, NULL),
+  -- 45 定額給付リスト区分
+  ('45', '1', '0', '対象者', NULL, NULL, NULL, NULL),
+  ('45', '2', '0', '非対象者', NULL, NULL, NULL, NULL),
+  -- 46 子育て給付金区分: 翻訳2 is the amount
+  ('46', '0', '0', '対象外', '0', NULL, '0', NULL),
+  ('46', '1', '0', '対象児童', '10000', NULL, '1', NULL),
+  ('46', '2', '0', '対象児童（加算）', '10000', NULL, '1', NULL),
+  -- 47 基準日 (翻訳1, yyyyMMdd)
+  ('47', '1', '0', '20260101', NULL, NULL, NULL, NULL),
+  -- 48 加算対象項目 (one per 加算項目01..13)
+  ('48', '1', '0', '老齢基礎年金', NULL, NULL, '0', NULL),
+  ('48', '2', '0', '障害基礎年金', NULL, NULL, '0', NULL),
+  ('48', '3', '0', '遺族基礎年金', NULL, NULL, '0', NULL),
+  ('48', '4', '0', '児童扶養手当', NULL, NULL, '0', NULL),
+  ('48', '5', '0', '特別障害者手当', NULL, NULL, '0', NULL),
+  -- 50 振込み障害理由, 51 組戻し理由, 52 返金理由
+  ('50', '1', '0', '口座なし', NULL, NULL, NULL, NULL),
+  ('50', '2', '0', '名義相違', NULL, NULL, NULL, NULL),
+  ('51', '1', '0', '口座解約', NULL, NULL, NULL, NULL),
+  ('51', '2', '0', '名義相違', NULL, NULL, NULL, NULL),
+  ('52', '1', '0', '二重受給', NULL, NULL, NULL, NULL),
+  ('52', '2', '0', '対象外と判明', NULL, NULL, NULL, NULL),
+  -- 04 給付情報作成の作成単位 (翻訳2: 1 扶養世帯)
+  ('04', '01', '0', '作成単位', '1', NULL, NULL, NULL),
+  -- 61 label printer (翻訳2 printer name, 属性1 1 = print labels), 62 font (翻訳2),
+  -- 63 barcode area of a scanned application (翻訳2 "x,y", 属性1 "width,height"),
+  -- 64 server folder of accepted images (翻訳1), 65 print layout (翻訳2 persons per page,
+  -- 属性1 representatives, 属性2 1 = several reports, 属性3 1 = western birth dates),
+  -- 66 notice count and periods (翻訳2, 属性1, 属性2), 67 previous-year accounts not used
+  ('61', '1', '0', 'ラベルプリンタ', '', '0', NULL, NULL),
+  ('62', '1', '0', 'フォント', 'ＭＳ 明朝', NULL, NULL, NULL),
+  ('63', '1', '0', 'バーコード位置', '0,0', '400,120', NULL, NULL),
+  ('63', '2', '0', 'バーコード位置', '0,0', '400,120', NULL, NULL),
+  ('64', '1', '0', 'images', NULL, NULL, NULL, NULL),
+  ('64', '2', '0', 'images', NULL, NULL, NULL, NULL),
+  ('65', '1', '0', '申請書', '15', '1', '0', '0'),
+  ('65', '2', '0', '申請書', '15', '1', '0', '0'),
+  ('66', '1', '0', '回数', '1', '', '', NULL),
+  ('66', '2', '0', '回数', '1', '', '', NULL),
+  ('67', '1', '0', '前年度口座不使用', NULL, '0', '0', '0'),
+  -- Z4 日付形式, Z9 和暦元号
+  ('Z4', '1', '0', 'gy年M月d日', NULL, NULL, NULL, NULL),
+  ('Z9', '1', '0', '明治', 'M', '1868/01/25', NULL, NULL),
+  ('Z9', '2', '0', '大正', 'T', '1912/07/30', NULL, NULL),
+  ('Z9', '3', '0', '昭和', 'S', '1926/12/25', NULL, NULL),
+  ('Z9', '4', '0', '平成', 'H', '1989/01/08', NULL, NULL),
+  ('Z9', '5', '0', '令和', 'R', '2019/05/01', NULL, NULL)
+ON CONFLICT DO NOTHING;
+
+-- The recipient databases carry a copy of 項目名 (their v項目名_* views read it).
+INSERT INTO kyuufu_j.項目名 SELECT * FROM kyuufu_u.項目名 ON CONFLICT DO NOTHING;
+INSERT INTO kyuufu_jk.項目名 SELECT * FROM kyuufu_u.項目名 ON CONFLICT DO NOTHING;
+
+-- 銀行マスタ: a few banks and branches.
+INSERT INTO kyuufu_u.銀行マスタ (銀行コード, 支店コード, 銀行名カナ, 支店名カナ, 銀行名, 支店名)
+SELECT * FROM (VALUES
+  ('0001', '001', 'ミホンギンコウ', 'ホンテン', '見本銀行', '本店'),
+  ('0001', '002', 'ミホンギンコウ', 'エキマエ', '見本銀行', '駅前支店'),
+  ('0002', '100', 'サンプルシンキン', 'ホンテン', 'サンプル信用金庫', '本店'),
+  ('9900', '018', 'ユウチヨギンコウ', 'ゼロイチハチ', 'ゆうちょ銀行', '〇一八店')) AS v
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.銀行マスタ);
+
+-- People (個人情報, in both recipient databases) and their households (定額給付情報, mode 0
+-- 臨時福祉給付金; one household also in mode 1 子育て). Barcodes are 12 digits.
+DO $$
+DECLARE
+  s text;
+BEGIN
+  FOREACH s IN ARRAY ARRAY['kyuufu_j', 'kyuufu_jk'] LOOP
+    EXECUTE format($q$
+INSERT INTO %I.個人情報 (個人番号, 国籍区分, 世帯コード, 本世帯コード, バーコード, 子育てバーコード,
+    漢字氏名, カナ氏名, 清音カナ氏名, 性別, 生年月日, 続柄コード, 続柄名, 住民区分,
+    現住所自治体コード, 現住所住所コード, 現住所郵便番号, 現住所1, 現住所2,
+    基準日郵便番号, 基準日住所1, 基準日住所2, 電話番号,
+    定額給付額区分, 臨時給付判定履歴, 子育て給付金フラグ, 子育て給付判定履歴,
+    定額給付辞退フラグ, 子育て給付辞退フラグ, dvフラグ, 扶養主フラグ, 被扶養者フラグ, 受給者フラグ,
+    税区分, 臨給表示順, 子育表示順)
+VALUES
+  (100001, 0, 1001, 1001, '000000100101', '000000100111', '給付　太郎', 'キュウフ　タロウ', 'キユウフ　タロウ',
+   '1', '1950-04-01', '1', '世帯主', '0', '999999', '001', '1000001', '見本市本町一丁目1番1号', NULL,
+   '1000001', '見本市本町一丁目1番1号', NULL, '000-000-0001',
+   '1', '1', '0', '0', '0', '0', '0', '1', '0', '1', '0', '01', '01'),
+  (100002, 0, 1001, 1001, '000000100101', '000000100111', '給付　花子', 'キュウフ　ハナコ', 'キユウフ　ハナコ',
+   '2', '1953-08-15', '2', '妻', '0', '999999', '001', '1000001', '見本市本町一丁目1番1号', NULL,
+   '1000001', '見本市本町一丁目1番1号', NULL, '000-000-0001',
+   '2', '2', '0', '0', '0', '0', '0', '0', '1', '1', '0', '02', '02'),
+  (100003, 0, 1002, 1002, '000000100201', NULL, '見本　次郎', 'ミホン　ジロウ', 'ミホン　ジロウ',
+   '1', '1948-11-03', '1', '世帯主', '0', '999999', '002', '1000002', '見本市本町二丁目2番2号', '見本荘101',
+   '1000002', '見本市本町二丁目2番2号', '見本荘101', '000-000-0002',
+   '1', '1', '0', '0', '0', '0', '0', '1', '0', '1', '0', '01', '01'),
+  (100004, 0, 1003, 1003, '000000100301', '000000100311', '例示　三郎', 'レイジ　サブロウ', 'レイシ　サフロウ',
+   '1', '1975-02-10', '1', '世帯主', '0', '999999', '003', '1000003', '見本市緑町3番3号', NULL,
+   '1000003', '見本市緑町3番3号', NULL, '000-000-0003',
+   '1', '1', '1', '1', '0', '0', '0', '1', '0', '1', '0', '01', '01'),
+  (100005, 0, 1003, 1003, '000000100301', '000000100311', '例示　四郎', 'レイジ　シロウ', 'レイシ　シロウ',
+   '1', '2015-06-20', '4', '子', '0', '999999', '003', '1000003', '見本市緑町3番3号', NULL,
+   '1000003', '見本市緑町3番3号', NULL, '000-000-0003',
+   '0', '0', '2', '2', '0', '0', '0', '0', '1', '0', '0', '02', '02')
+ON CONFLICT DO NOTHING$q$, s);
+  END LOOP;
+END $$;
+
+INSERT INTO kyuufu_u.定額給付情報 (種別コード, 国籍区分, 世帯コード, 支給番号, 世帯人数, 代表者番号,
+    バーコード, 申請者番号, 状態フラグ, 発送日, 受付日, 受付場所コード, 受付端末, 審査日, 審査日時,
+    審査結果, 口座情報登録日, 給付方法, 給付額計, 申請勧奨不達)
+VALUES
+  (0, 0, 1001, 1001, 2, 100001, '000000100101', 100001, 1, '2026-01-15', NULL, NULL, NULL, NULL, NULL,
+   NULL, NULL, NULL, 45000, '0'),
+  (0, 0, 1002, 1002, 1, 100003, '000000100201', 100003, 4, '2026-01-15', '2026-02-02', '1', 'PC01', NULL, NULL,
+   NULL, NULL, NULL, 15000, '0'),
+  (0, 0, 1003, 1003, 2, 100004, '000000100301', 100004, 6, '2026-01-15', '2026-02-03', '1', 'PC01', '2026-02-04',
+   '2026-02-04 10:00:00', 0, '2026-02-04', '1', 15000, '0'),
+  (1, 0, 1003, 1003, 2, 100004, '000000100311', 100004, 1, '2026-01-15', NULL, NULL, NULL, NULL, NULL,
+   NULL, NULL, NULL, 20000, '0')
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.振込情報 (種別コード, 国籍区分, 世帯コード, 支給方法区分, 金融機関区分, 金融機関コード,
+    支店コード, 口座種類コード, 口座番号, 口座名義人カナ, 削除フラグ, 口座情報登録日)
+SELECT 0, 0, 1003, '1', '1', 1, 2, '1', 1234567, 'レイジ　サブロウ', '0', '2026-02-04'
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.振込情報 WHERE 種別コード = 0 AND 世帯コード = 1003);
+
+INSERT INTO kyuufu_m.メモ情報 (種別コード, 国籍区分, 世帯コード, メモ)
+SELECT 0, 0, 1002, '電話で問い合わせあり。'
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_m.メモ情報 WHERE 種別コード = 0 AND 世帯コード = 1002);
