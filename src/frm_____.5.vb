@@ -619,4 +619,258 @@ Partial Public Class frm申請書印刷
 
     End Function
 
+    ''=================================================================================
+    ''プロシージャ：MakePrintData2()
+    ''機能：GetPrintData2 の抽出結果を支給番号ごとの印刷データ(dPrintData)にまとめる.
+    ''=================================================================================
+    ''' <summary>
+    ''' One PRINT_DATA per 支給番号 from the rows GetPrintData2 left in mobjRecordSet. The member
+    ''' whose 個人番号 is the 代表者番号 takes slot 0 and gives the address, the addressee and
+    ''' 代表者番号 (a household whose representative is not among the rows keeps 代表者番号 Nothing,
+    ''' and SetPrintData skips it); the others take slots 1, 2, ... in query order. Amounts come from
+    ''' 給付金区分Info by each member's 区分 (基準額 is 区分 1's amount per member), ages are counted at
+    ''' gDATE_DATUM, and ソート orders the households by postal code.
+    ''' </summary>
+    Private Sub MakePrintData2()
+        Dim i As Integer = -1
+        Dim slot As Integer
+        Dim next人 As Integer
+        Dim old支給番号 As Long = Long.MinValue
+        Dim total As Long
+        Dim base As Long
+        Dim count As Integer
+        Dim 区分 As Integer
+        Dim 市区町村名 As String = If(dJititaiData.市区町村名, "")
+        ' 加算項目０１ to １３ give the addition numbers: ０１ to ０３ are all number 1, and １０ is 8
+        ' for the value "1" and 9 for any other.
+        Dim 加算番号() As String = {"1", "1", "1", "2", "3", "4", "5", "6", "7", "8", "10", "11", "12"}
+
+        ReDim dPrintData(-1)
+        With mobjRecordSet
+            .MoveFirst()
+            Do Until .EOF
+                Dim 支給番号 As Long = gobjDBRelate.GetDBLong(.Fields("支給番号").Value, 0)
+                If 支給番号 <> old支給番号 Then
+                    old支給番号 = 支給番号
+                    i += 1
+                    ReDim Preserve dPrintData(i)
+                    人数分確保(dPrintData(i), Math.Max(15, PMaxCnt + DaihyoCnt) - 1)
+                    With dPrintData(i)
+                        .バーコード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("バーコード").Value)
+                        .照会番号 = .バーコード
+                        .世帯コード = gobjDBRelate.GetDBLong(mobjRecordSet.Fields("世帯コード").Value, 0)
+                        .国籍区分 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("国籍区分").Value, 0)
+                        .送付番号 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("送付番号").Value, 0)
+                        .再送付番号 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("再送付番号").Value, 0)
+                        .審査日時 = gobjDBRelate.GetDBDate(mobjRecordSet.Fields("審査日時").Value)
+                        .住民区分 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("住民区分").Value, 0)
+                        .発送日 = C日付.和暦変換(d発送日, "gy年M月d日")
+                        .不備理由内容 = 不備理由内容取得(gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("状態フラグ").Value, 0),
+                                                gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("出力不備理由").Value, 0),
+                                                gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("組戻し理由").Value, 0))
+                        .銀行名 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("銀行名").Value)
+                        .支店名 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("支店名").Value)
+                        .金融機関区分 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("金融機関区分").Value)
+                        .金融機関コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("金融機関コード").Value)
+                        .支店コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("支店コード").Value)
+                        .口座種別コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("口座種類コード").Value)
+                        .口座種目 = If(.口座種別コード = "0", "普通", If(.口座種別コード = "1", "当座", ""))
+                        .口座番号 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("口座番号").Value)
+                        .口座名義人 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("口座名義人カナ").Value)
+                        .基準日郵便番号 = ""
+                        .基準日住所１ = ""
+                        .基準日住所２ = ""
+                        .基準住所１ = ""
+                        .基準住所２ = ""
+                        .本世帯コード = ""
+                        .口座情報有無 = ""
+                        .前年度管理番号 = ""
+                        .外国人含む = ""
+                        .未申告含む = ""
+                        .重複対象 = ""
+                        ' Columns that GetPrintData2 selects for these cities only.
+                        Select Case 市区町村名
+                            Case "佐倉市"
+                                .本世帯コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("本世帯コード").Value)
+                                .口座情報有無 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("口座情報有無").Value)
+                                .前年度管理番号 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("前年度バーコード").Value)
+                            Case "船橋市"
+                                .本世帯コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("本世帯コード").Value)
+                        End Select
+                    End With
+                    next人 = 1
+                    total = 0
+                    base = 0
+                    count = 0
+                End If
+
+                Dim 個人番号 As Long = gobjDBRelate.GetDBLong(.Fields("個人番号").Value, 0)
+                Dim 代表者番号 As Long = gobjDBRelate.GetDBLong(.Fields("代表者番号").Value, 0)
+                If 個人番号 = 代表者番号 Then
+                    slot = 0
+                Else
+                    slot = next人
+                    next人 += 1
+                End If
+                人数分確保(dPrintData(i), slot)
+
+                With dPrintData(i)
+                    If slot = 0 Then
+                        .代表者番号 = 代表者番号.ToString()
+                        .送付先住所使用 = (gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("送付先住所使用").Value, 0) = 1)
+                        ' GetPrintData2 chose the address: 送付先 or 異動先 lie outside the city, 現住所 inside.
+                        .市内外 = If(.送付先住所使用 OrElse gobjDBRelate.GetDBString(mobjRecordSet.Fields("異動先住所１").Value).Trim() <> "", 1, 0)
+                        Dim 郵便番号 As String = Format(Val(gobjDBRelate.GetDBString(mobjRecordSet.Fields("郵便番号").Value)), "0000000")
+                        Dim 住所１ As String = gobjDBRelate.GetDBString(mobjRecordSet.Fields("住所１").Value)
+                        Dim 住所２ As String = gobjDBRelate.GetDBString(mobjRecordSet.Fields("住所２").Value)
+                        ' With 市名付加 an address in the city gets the city's name in front, unless it
+                        ' starts with it already or names a prefecture.
+                        If bln住所市名付加 AndAlso .市内外 = 0 AndAlso Not 住所１.StartsWith(市区町村名) AndAlso Not 住所１.Contains("県") Then
+                            住所１ = 市区町村名 & 住所１
+                        End If
+                        .郵便番号 = 郵便番号.Substring(0, 3) & "-" & 郵便番号.Substring(3, 4)
+                        .カスタマーバーコード = CBar処理(郵便番号, 住所１, "　" & 住所２)
+                        .住所コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("住所コード").Value)
+                        .cb住所1 = 住所１
+                        .cb住所2 = 住所２
+                        .CSV住所１ = 住所１
+                        .CSV住所２ = 住所２
+                        ' Each address line fills two rows of 20 characters.
+                        .住所1 = Strings.Left(住所１, 20)
+                        .住所2 = Mid(住所１, 21)
+                        .住所3 = Strings.Left(住所２, 20)
+                        .住所4 = Mid(住所２, 21)
+                        .文字数超過 = If(Len(住所１) > 40 OrElse Len(住所２) > 40, 1, 0)
+                        .現住所郵便番号 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("現住所郵便番号").Value)
+                        .現住所１ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("現住所１").Value)
+                        .現住所２ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("現住所２").Value)
+                        ' The addressee is 送付先宛名 when there is one, else the representative: 20, 20
+                        ' and the rest.
+                        Dim 送付氏名 As String = gobjDBRelate.GetDBString(mobjRecordSet.Fields("送付先宛名").Value).Trim()
+                        If 送付氏名 = "" Then 送付氏名 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("氏名").Value)
+                        .CSV送付氏名 = 送付氏名
+                        .送付氏名1 = Strings.Left(送付氏名, 20)
+                        .送付氏名2 = Mid(送付氏名, 21, 20)
+                        .送付氏名3 = Mid(送付氏名, 41)
+                        Select Case 市区町村名
+                            Case "佐倉市", "富士宮市", "船橋市", "久喜市"
+                                .基準日郵便番号 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日郵便番号").Value)
+                                .基準日住所コード = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日住所コード").Value)
+                                .基準日住所１ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日住所１").Value)
+                                .基準日住所２ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日住所２").Value)
+                            Case "市川市", "新座市", "蕨市", "上尾市"
+                                .基準日住所１ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日住所１").Value)
+                                .基準日住所２ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準日住所２").Value)
+                        End Select
+                        Select Case 市区町村名
+                            Case "富士宮市", "新座市", "蕨市", "上尾市"
+                                .基準住所１ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準住所１").Value)
+                                .基準住所２ = gobjDBRelate.GetDBString(mobjRecordSet.Fields("基準住所２").Value)
+                        End Select
+                    End If
+
+                    .氏名(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("氏名").Value)
+                    .カナ氏名(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("カナ氏名").Value)
+                    .続柄(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("続柄名").Value)
+                    .個人番号(slot) = 個人番号.ToString()
+                    .個人国籍区分(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("個人国籍区分").Value)
+                    .個人住民区分(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("個人住民区分").Value)
+                    .性別(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("性別").Value)
+                    ' 外生年月日西暦: a foreign resident's birth date in the western calendar.
+                    If d外生年月日西暦 AndAlso .個人国籍区分(slot) = "1" Then
+                        .生年月日(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("生年月日西暦").Value)
+                    Else
+                        .生年月日(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("生年月日").Value)
+                    End If
+                    Dim 生年月日 As Date = gobjDBRelate.GetDBDate(mobjRecordSet.Fields("生年月日値").Value)
+                    If 生年月日 <> Date.MinValue Then
+                        .生年月日値(slot) = 生年月日.ToString("yyyy/MM/dd")
+                        .年齢(slot) = 年齢計算(Format(gDATE_DATUM, "yyyy/MM/dd"), .生年月日値(slot)).ToString()
+                    End If
+                    If .個人国籍区分(slot) = "1" Then .外国人含む = "1"
+
+                    区分 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields(If(gSystemMode = 0, "定額給付額区分", "子育て給付金フラグ")).Value, 0)
+                    For Each info As mdlメイン.s給付金区分 In 給付金区分Info
+                        If info.区分ID = 区分 Then
+                            .給付額(slot) = info.区分名称
+                            .給付額値(slot) = info.区分金額.ToString()
+                            .給付対象(slot) = "1"
+                            total += info.区分金額
+                        End If
+                        If info.区分ID = 1 Then base += info.区分金額
+                    Next
+
+                    If gSystemMode = 0 Then
+                        For n As Integer = 0 To 12
+                            Dim 値 As String = gobjDBRelate.GetDBString(mobjRecordSet.Fields("加算項目" & StrConv((n + 1).ToString("00"), VbStrConv.Wide)).Value)
+                            If Val(値) > 0 Then
+                                .加算対象番号(slot) &= " " & If(n = 9 And 値 <> "1", "9", 加算番号(n))
+                            End If
+                        Next
+                    End If
+                    .加算フラグ(slot) = If(.加算対象番号(slot) <> "", "1", "0")
+
+                    Select Case 市区町村名
+                        Case "佐倉市"
+                            .扶養主フラグ(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("扶養主フラグ").Value)
+                            .被扶養者フラグ(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("被扶養者フラグ").Value)
+                        Case "市川市"
+                            .課税状況(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("課税状況").Value)
+                            .個人在留資格(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("在留資格").Value)
+                            .H27支給状況(slot) = gobjDBRelate.GetDBString(mobjRecordSet.Fields("平成27年度支給状況").Value)
+                        Case "船橋市"
+                            .対象者(slot).未申告 = (gobjDBRelate.GetDBString(mobjRecordSet.Fields("未申告").Value) = "1")
+                            If .対象者(slot).未申告 Then .未申告含む = "1"
+                    End Select
+
+                    ' The totals are rewritten on every row, so the household's last row leaves them.
+                    count += 1
+                    .給付対象数 = count.ToString()
+                    .加算対象数 = .加算対象番号.Count(Function(x) x <> "").ToString()
+                    .給付額計 = Format(total, "#,###,##0") & "円"
+                    .基準額計 = Format(base, "#,###,##0") & "円"
+                    .加算額計 = Format(total - base, "#,###,##0") & "円"
+                    .ソート = .郵便番号 & 支給番号.ToString("000000000000")
+                End With
+
+                job_msg.Text = "出力データ格納中(" & (i + 1) & "件)..."
+                Application.DoEvents()
+                .MoveNext()
+            Loop
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Makes every per-member array of p reach index last; new slots are empty.
+    ''' </summary>
+    Private Sub 人数分確保(ByRef p As PRINT_DATA, ByVal last As Integer)
+        Dim first As Integer = If(p.氏名 Is Nothing, 0, p.氏名.Length)
+        If last < first Then Return
+        ReDim Preserve p.対象者(last), p.氏名(last), p.カナ氏名(last), p.続柄(last), p.生年月日(last), p.生年月日値(last),
+            p.性別(last), p.給付額(last), p.給付額値(last), p.年齢(last), p.給付対象(last), p.個人国籍区分(last), p.加算フラグ(last),
+            p.加算対象番号(last), p.個人番号(last), p.扶養主フラグ(last), p.被扶養者フラグ(last), p.課税状況(last),
+            p.個人在留資格(last), p.個人住民区分(last), p.H27支給状況(last), p.高齢者向け給付金受給(last), p.遺族障害年金受給(last)
+        For k As Integer = first To last
+            p.氏名(k) = "" : p.カナ氏名(k) = "" : p.続柄(k) = "" : p.生年月日(k) = "" : p.生年月日値(k) = ""
+            p.性別(k) = "" : p.給付額(k) = "" : p.給付額値(k) = "" : p.年齢(k) = "" : p.給付対象(k) = ""
+            p.個人国籍区分(k) = "" : p.加算フラグ(k) = "" : p.加算対象番号(k) = "" : p.個人番号(k) = ""
+            p.扶養主フラグ(k) = "" : p.被扶養者フラグ(k) = "" : p.課税状況(k) = "" : p.個人在留資格(k) = ""
+            p.個人住民区分(k) = "" : p.H27支給状況(k) = ""
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The reason text from dFubiData (GetPrintData2 loads it): a 組戻し reason (loaded with no state),
+    ''' or the 不備 reason of state 5 (state 3 rows carry one too) or the 振込み障害 reason of state 8.
+    ''' "" when none matches.
+    ''' </summary>
+    Private Function 不備理由内容取得(ByVal 状態 As Integer, ByVal 不備理由 As Integer, ByVal 組戻し理由 As Integer) As String
+        If dFubiData Is Nothing Then Return ""
+        For Each f As FUBI_DATA In dFubiData
+            If f.状態フラグ = 0 AndAlso f.不備理由 = 組戻し理由 Then Return f.不備理由内容
+            If f.状態フラグ <> 0 AndAlso f.状態フラグ = If(状態 = 8, 8, 5) AndAlso f.不備理由 = 不備理由 Then Return f.不備理由内容
+        Next
+        Return ""
+    End Function
+
 End Class
