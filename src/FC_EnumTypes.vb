@@ -80,6 +80,15 @@ Public Enum ProgressCode
     ''' </summary>
     ResultRescission = 2147483646
 
+    ''' <summary>
+    ''' Bounds used by frm個別受付 (DoSearch_SetControl): 受付 may be set from 審査001 to 振込001
+    ''' (発送P to 口座登録P) and undone below 発送001 (受付P), as its derived screens check.
+    ''' </summary>
+    審査001 = 発送P
+
+    振込001 = 口座登録P
+
+    発送001 = 受付P
 
 End Enum
 

@@ -9,6 +9,9 @@ Partial Public Class frm個別受付
     ''' Edited and Setting all count as having a record loaded, so a new member must go in the right
     ''' place or those checks change meaning.
     ''' </summary>
+#If False Then
+    ' This FormState repeats the one in frm____.15.vb, which is the copy built; its members
+    ' [Readonly] and Editing are joined there.
     Private Enum FormState
         UnInitialized
         Shown
@@ -17,13 +20,14 @@ Partial Public Class frm個別受付
         Edited
         Setting
     End Enum
+#End If
 #End Region
 
 #Region "定数宣言"
-    Private COLOR_PROGRESS As Windows.Forms.DataGridViewCellStyle = Nothing
-    Private FONT_PROGRESS As Font = Nothing
-    Private COLOR_CLASSIFICATION As Color = Nothing
-    Private FONT_CLASSIFICATION As Font = Nothing
+    Private COLOR_PROGRESS() As Color = Nothing
+    Private FONT_PROGRESS() As Font = Nothing
+    Private COLOR_CLASSIFICATION() As Color = Nothing
+    Private FONT_CLASSIFICATION() As Font = Nothing
 
 #End Region
 
@@ -35,35 +39,35 @@ Partial Public Class frm個別受付
     Private mSearchHistory As ArrayList = Nothing
     Private m詳細設定 As New C詳細設定管理
     Private dialogSearchLog As frm検索履歴表示 = Nothing
-    Private mSupplyWayNecessary As Boolean = False      '申請書印刷可能判定用
-    Private mSupplyWaySaved As Boolean = False          '交付決定書印刷可能判定用
-    Private mLastSupplyWay As System.Nullable(Of Char) = Nothing
+    Protected mSupplyWayNecessary As Boolean = False      '申請書印刷可能判定用
+    Protected mSupplyWaySaved As Boolean = False          '交付決定書印刷可能判定用
+    Private mLastSupplyWay As RadioButton = Nothing
     Private mUseableMemo As Boolean = False
     Private mIsBankInfoControlReadOnly As Boolean = False
 
     '進捗状況上段項目（日付）
-    Private lblAcceptDate As New ReadonlyText
+    Protected lblAcceptDate As New ReadonlyText
     '進捗状況下段項目（日付）
-    Private lblDecline As New LabelNoClear
-    Private lblRescission As New LabelNoClear
-    Private lblRepayment As New LabelNoClear
-    Private lblNotReach As New LabelNoClear
-    Private lblBankItem0 As New LabelNoClear
-    Private lblBankItem1 As New LabelNoClear
-    Private lblBankItem4 As New LabelNoClear
+    Protected lblDecline As New LabelNoClear
+    Protected lblRescission As New LabelNoClear
+    Protected lblRepayment As New LabelNoClear
+    Protected lblNotReach As New LabelNoClear
+    Protected lblBankItem0 As New LabelNoClear
+    Protected lblBankItem1 As New LabelNoClear
+    Protected lblBankItem4 As New LabelNoClear
     '進捗状況下段項目文字列展開時幅保存用ラベル
-    Private lblBankNameNo As New ReadonlyText
-    Private lblBranchNameNo As New ReadonlyText
-    Private lblAccountNo As New ReadonlyText
-    Private lblAccountName As New ReadonlyText
-    Private lblBookNo0 As New ReadonlyText
-    Private lblBookNo1 As New ReadonlyText
-    Private lblBookAccountName As New ReadonlyText
+    Protected lblBankNameNo As New ReadonlyText
+    Protected lblBranchNameNo As New ReadonlyText
+    Protected lblAccountNo As New ReadonlyText
+    Protected lblAccountName As New ReadonlyText
+    Protected lblBookNo0 As New ReadonlyText
+    Protected lblBookNo1 As New ReadonlyText
+    Protected lblBookAccountName As New ReadonlyText
     Private mHasBankInfoData As Boolean = False
-    Private mMasterAddItem As Collection = Nothing
+    Private mMasterAddItem As ArrayList = Nothing
 
     Private mUseSearchLog As Boolean = False
-    Private mContextMenu As ContextMenu = Nothing
+    Private mContextMenu As ContextMenuStrip = Nothing
     Private mStripItemCopy As ToolStripMenuItem = Nothing
 
     REM 個人データ用吹き出し

@@ -98,38 +98,38 @@ Partial Public Class frm個別受付
             ' 上書きの場合
             Select Case m進捗状況I
                 Case ProgressCode.返戻P
-                    ' Rows are indexed by the ProgressCode value, so dgvProgressDate needs one row
-                    ' per code in enum order. clearProgressDate blanks only the values and keeps
-                    ' these header texts.
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.返戻P).HeaderCell.Value, "の上書きが行われます。")
+                    ' Rows are indexed by ProgressDateRow, the order InitializeProgressDateGrid
+                    ' gives them. clearProgressDate blanks only the values and keeps these header
+                    ' texts.
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.返戻日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.受付P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.受付P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.受付日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.審査P
                     ' An overwrite prompt appears only when the inspection result is unchanged. A
                     ' changed result on the same status proceeds without asking.
                     If m審査結果I = datData.審査結果I Then
                         Select Case datData.審査結果I
                             Case InspectResultCode.審査OK, InspectResultCode.審査NG, InspectResultCode.保留, InspectResultCode.不支給
-                                strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.審査P).HeaderCell.Value, "の上書きが行われます。")
+                                strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.審査日).HeaderCell.Value, "の上書きが行われます。")
                             Case InspectResultCode.審査中
-                                ' An in-progress result names the 審査中P row, not the 審査P row.
-                                strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.審査中P).HeaderCell.Value, "の上書きが行われます。")
+                                ' An in-progress result names the 審査中設定日 row, not the 審査日 row.
+                                strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.審査中設定日).HeaderCell.Value, "の上書きが行われます。")
                         End Select
                     End If
                 Case ProgressCode.口座登録P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.口座登録P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.口座情報登録日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.振込P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.振込P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.振込み日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.辞退P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.辞退P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.辞退日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.返金対象P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.返金対象P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.返金対象登録日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.返金口座登録P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.返金口座登録P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.返金口座登録日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.返金データ作成P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.返金データ作成P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.返金データ作成日).HeaderCell.Value, "の上書きが行われます。")
                 Case ProgressCode.返金済P
-                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressCode.返金済P).HeaderCell.Value, "の上書きが行われます。")
+                    strMessage = String.Concat(dgvProgressDate.Rows(ProgressDateRow.返金日).HeaderCell.Value, "の上書きが行われます。")
             End Select
             If Not strMessage Is Nothing Then
                 strMessage = "この申請は既に" & buttonA & "を設定済みとなっています。" & ControlChars.CrLf & strMessage

@@ -1,5 +1,5 @@
 Public Class frm審査NG
-    Inherits 個別受付.frm個別受付
+    Inherits frm個別受付
 
     ''' <summary>
     ''' These are the same date and progress checks as account entry, plus a required reason. The

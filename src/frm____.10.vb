@@ -83,7 +83,7 @@ Partial Public Class frm個別受付
             ' IsBankInfoFormat returns False in this class. The account-deletion question
             ' therefore appears whenever 支給方法区分C is nonzero; declining it keeps the account data.
             Dim IsKillBankInfo As Boolean = Me.IsBankInfoFormat
-            If Not IsKillBankInfo AndAlso m支給方法区分C <> 0 Then
+            If Not IsKillBankInfo AndAlso m支給方法区分C <> Nothing Then
                 msg = "この申し込みに設定されている口座情報も削除しますか？"
                 IsKillBankInfo = (MessageBox.Show(msg, "口座情報削除", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes)
             End If

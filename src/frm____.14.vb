@@ -13,7 +13,7 @@ Partial Public Class frm個別受付
     ''' </summary>
     Protected Sub UpdateDB(ByRef intProgress As ProgressCode, ByRef datData As UpdateAcceptData)
         Dim i As Integer
-        If mdlメイン.gSystemMode = SystemModes.FixedAmountProvision Then
+        If mdlメイン.gSystemMode = SystemMode.臨時給付 Then
             Dim DeputyApplyNum As Integer = 0
             For i = 0 To m世帯人数I - 1
                 If mE代理人申請臨給B(i) Then DeputyApplyNum += 1
@@ -22,7 +22,7 @@ Partial Public Class frm個別受付
                 ShowErrorMessageInput(chkDeputyApply.Text + "は1人にのみ設定できます。")
                 Exit Sub
             End If
-        ElseIf mdlメイン.gSystemMode = SystemModes.ChildRearingSupport Then
+        ElseIf mdlメイン.gSystemMode = SystemMode.子育て給付 Then
             Dim DeputyApplyNum As Integer = 0
             For i = 0 To m世帯人数I - 1
                 If mE代理人申請子育B(i) Then DeputyApplyNum += 1
@@ -217,7 +217,7 @@ Partial Public Class frm個別受付
                     ' Clearing both writes 0 with an empty date string.
                     If m給付辞退B(i) <> mE給付辞退B(i) OrElse m個人不支給B(i) <> mE個人不支給B(i) Then
                         Select Case mdlメイン.gSystemMode
-                            Case SystemModes.FixedAmountProvision
+                            Case SystemMode.臨時給付
                                 If mE給付辞退B(i) Then
                                     strSQL += "[定額給付辞退フラグ]='" + (1).ToString + "',[定額給付辞退日]=" + stServerNowSQL
                                 ElseIf mE個人不支給B(i) Then
@@ -225,7 +225,7 @@ Partial Public Class frm個別受付
                                 Else
                                     strSQL += "[定額給付辞退フラグ]='" + (0).ToString + "',[定額給付辞退日]=''"
                                 End If
-                            Case SystemModes.ChildRearingSupport
+                            Case SystemMode.子育て給付
                                 If mE給付辞退B(i) Then
                                     strSQL += "[子育て給付辞退フラグ]='" + (1).ToString + "',[子育て給付辞退日]=" + stServerNowSQL
                                 ElseIf mE個人不支給B(i) Then
@@ -239,13 +239,13 @@ Partial Public Class frm個別受付
                         ' The comma is added only when an opt-out fragment was already written.
                         If Not String.IsNullOrEmpty(strSQL) Then strSQL += ","
                         Select Case mdlメイン.gSystemMode
-                            Case SystemModes.FixedAmountProvision
+                            Case SystemMode.臨時給付
                                 If mE返金対象B(i) Then
                                     strSQL += "[臨時給付返金フラグ]='" + "1" + "',[臨時給付返金日]=" + stServerNowSQL
                                 Else
                                     strSQL += "[臨時給付返金フラグ]='" + "0" + "',[臨時給付返金日]=''"
                                 End If
-                            Case SystemModes.ChildRearingSupport
+                            Case SystemMode.子育て給付
                                 If mE返金対象B(i) Then
                                     strSQL += "[子育て給付返金フラグ]='" + "1" + "',[子育て給付返金日]=" + stServerNowSQL
                                 Else

@@ -80,9 +80,12 @@ Partial Public Class frm個別受付
     Public Enum FormState
         UnInitialized
         SearchWait
+        [Readonly]
+        Editing
         Setting
         Shown
         Edited
+        DetailPreviewMode = Shown
     End Enum
 
 #End Region

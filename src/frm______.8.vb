@@ -1,5 +1,5 @@
 Public Class frm口座情報入力
-    Inherits 個別受付.frm個別受付
+    Inherits frm個別受付
 
     ''' <summary>
     ''' Validation runs in order: date, progress, bank info. Each failure exits before anything is
