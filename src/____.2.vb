@@ -4,14 +4,14 @@ Partial Public Class frm個別受付
     Inherits frm受付系画面ベース
 
 #Region "列挙型"
+#If False Then
+    ' This FormState repeats the one in frm____.15.vb, which is the copy built; its members
+    ' [Readonly] and Editing are joined there.
     ''' <summary>
     ''' The declaration order matters because the code compares states with &gt;= and &lt;. Editing,
     ''' Edited and Setting all count as having a record loaded, so a new member must go in the right
     ''' place or those checks change meaning.
     ''' </summary>
-#If False Then
-    ' This FormState repeats the one in frm____.15.vb, which is the copy built; its members
-    ' [Readonly] and Editing are joined there.
     Private Enum FormState
         UnInitialized
         Shown

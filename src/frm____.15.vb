@@ -77,6 +77,11 @@ Partial Public Class frm個別受付
         加算対象C
     End Enum
 
+    ''' <summary>
+    ''' States are compared with &gt;= and &lt;, so the order matters: Editing and every later state
+    ''' mean a record is loaded, Shown and Edited mean it is on screen, and the search history
+    ''' records from DetailPreviewMode (= Shown) on.
+    ''' </summary>
     Public Enum FormState
         UnInitialized
         SearchWait
