@@ -1,0 +1,137 @@
+Imports System.Windows.Forms
+
+' 受付 of one household through frm個別受付 (src/____*.vb, frm____.8-15.vb,
+' frmKobetsuUketsuke.Members.vb) against the PostgreSQL database that kyuufu.ini names.
+' The test adds its own household (世帯コード 999000001) and removes it afterwards.
+Public Class 個別受付Tests
+    Implements IDisposable
+
+    Private Const FAMILY As Long = 999000001
+    Private Const BARCODE As String = "9990000001"
+
+    ' Reaches the Protected members the screen's own buttons use.
+    Private Class Screen
+        Inherits frm個別受付
+
+        Public Sub New()
+            MyBase.New(Long.MinValue)
+        End Sub
+
+        Public Sub SearchBarcode(ByVal strBarcode As String)
+            mバーコードS = strBarcode
+            btnF05.PerformClick()
+        End Sub
+
+        Public Sub Accept()
+            ActionAccept(btnAccept, EventArgs.Empty)
+        End Sub
+
+        Public ReadOnly Property Progress As ProgressCode
+            Get
+                Return m進捗状況I
+            End Get
+        End Property
+    End Class
+
+    ' Every message box is closed as it opens; its caption is kept.
+    Private ReadOnly mCaptions As New List(Of String)
+    Private WithEvents mCloser As New Timer() With {.Interval = 100}
+
+    Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal AndAlso Not TypeOf f Is frm個別受付 Then
+                mCaptions.Add(f.Text)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub New()
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        gobjDB = New CDB()
+        gobjDB.ConServer = gobjIni情報.DB_Server
+        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
+        gobjDB.ConUserID = gobjIni情報.DB_User
+        gobjDB.ConPassword = gobjIni情報.DB_Password
+        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
+        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "1"}
+        gSystemMode = 0
+        g受付場所コード = "01"
+        g受付場所名 = "本庁"
+
+        removeHousehold()
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") &
+                "([種別コード],[国籍区分],[世帯コード],[バーコード],[支給番号],[代表者番号],[状態フラグ],[世帯人数],[給付額計])" &
+                "VALUES(0,0," & FAMILY & ",'" & BARCODE & "',1," & FAMILY & ",'1',1,0);")
+        execute("INSERT INTO " & gobjDBRelate.TableRecipient("個人情報") &
+                "([国籍区分],[世帯コード],[個人番号],[バーコード],[漢字氏名],[カナ氏名],[生年月日],[性別],[続柄コード],[住民区分],[定額給付額区分])" &
+                "VALUES(0," & FAMILY & "," & FAMILY & ",'" & BARCODE & "','受付　太郎','ｳｹﾂｹ ﾀﾛｳ','19800101','1','02','0','1');")
+        mCloser.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mCloser.Stop()
+        removeHousehold()
+        gobjDB.CloseDataBase()
+    End Sub
+
+    Private Sub execute(ByVal strSQL As String)
+        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
+    End Sub
+
+    Private Sub removeHousehold()
+        execute("DELETE FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
+        execute("DELETE FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
+        execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")
+    End Sub
+
+    Private Function readValue(ByVal strSQL As String) As Object
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect(strSQL, rs), gobjDB.エラー内容)
+        Try
+            Return If(rs.EOF, Nothing, rs.Fields(0).Value)
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
+    Private Function searchHousehold() As Screen
+        Dim form As New Screen()
+        form.Show()
+        Application.DoEvents()
+        form.SearchBarcode(BARCODE)
+        Assert.Equal(ProgressCode.発送P, form.Progress)
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub Accept_with_a_date_saves_the_application_and_its_history()
+        Using form As Screen = searchHousehold()
+            form.txtAcceptDate.Text = "2024/04/01"
+            form.Accept()
+            Assert.Equal(ProgressCode.受付P, form.Progress)
+        End Using
+        Assert.Equal("4", CStr(readValue("SELECT [状態フラグ] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
+        Assert.Equal(New Date(2024, 4, 1), CDate(readValue("SELECT [受付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")))
+        Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub Accept_without_a_date_is_refused_and_saves_nothing()
+        Using form As Screen = searchHousehold()
+            form.txtAcceptDate.Text = String.Empty
+            form.Accept()
+            Assert.Equal(ProgressCode.発送P, form.Progress)
+        End Using
+        Assert.Contains("入力確認", mCaptions)
+        Assert.Equal("1", CStr(readValue("SELECT [状態フラグ] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
+        Assert.Null(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & " HAVING COUNT(*)>0;"))
+    End Sub
+
+End Class
