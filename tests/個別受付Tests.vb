@@ -86,7 +86,9 @@ Public Class 個別受付Tests
     End Sub
 
     Private Sub removeHousehold()
-        execute("DELETE FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
+        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "振込情報", "検索表示履歴_個別受付"}
+            execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード]=" & FAMILY & ";")
+        Next
         execute("DELETE FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")
     End Sub
