@@ -536,8 +536,8 @@ Partial Public Class frm個別受付
             result(0) = "1"
             result(1) = "1"
             result(2) = "0"
-            If Not getBankInfoNumber(txtBankNameNo, lblH_BankName, bolNeedBankInfo, result(3)) Then Return Nothing
-            If Not getBankInfoNumber(txtBranchNameNo, lblH_BranchName, bolNeedBankInfo, result(4)) Then Return Nothing
+            If Not getBankInfoValue(txtBankNameNo, lblH_BankName, bolNeedBankInfo, True, result(3)) Then Return Nothing
+            If Not getBankInfoValue(txtBranchNameNo, lblH_BranchName, bolNeedBankInfo, True, result(4)) Then Return Nothing
             If rdoBankItem1.Checked Then
                 result(5) = "1"
             ElseIf rdoBankItem4.Checked Then
@@ -545,8 +545,8 @@ Partial Public Class frm個別受付
             Else
                 result(5) = "0"
             End If
-            If Not getBankInfoNumber(txtAccountNo, lblH_AccountNo, bolNeedBankInfo, result(6)) Then Return Nothing
-            If Not getBankInfoText(txtAccountName, lblH_AccountName, bolNeedBankInfo, result(7)) Then Return Nothing
+            If Not getBankInfoValue(txtAccountNo, lblH_AccountNo, bolNeedBankInfo, True, result(6)) Then Return Nothing
+            If Not getBankInfoValue(txtAccountName, lblH_AccountName, bolNeedBankInfo, False, result(7)) Then Return Nothing
             If result(3) IsNot Nothing AndAlso result(4) IsNot Nothing AndAlso bolNeedBankInfo Then
                 If Not setBankName(result(3), result(4)) Then
                     txtBranchNameNo.Select()
@@ -558,9 +558,9 @@ Partial Public Class frm個別受付
             result(1) = "2"
             result(2) = "1"
             result(3) = "9900"
-            If Not getBankInfoNumber(txtBookNo0, lblH_BookNo0, bolNeedBankInfo, result(4)) Then Return Nothing
-            If Not getBankInfoNumber(txtBookNo1, lblH_BookNo1, bolNeedBankInfo, result(6)) Then Return Nothing
-            If Not getBankInfoText(txtBookAccountName, lblH_BookAccountName, bolNeedBankInfo, result(7)) Then Return Nothing
+            If Not getBankInfoValue(txtBookNo0, lblH_BookNo0, bolNeedBankInfo, True, result(4)) Then Return Nothing
+            If Not getBankInfoValue(txtBookNo1, lblH_BookNo1, bolNeedBankInfo, True, result(6)) Then Return Nothing
+            If Not getBankInfoValue(txtBookAccountName, lblH_BookAccountName, bolNeedBankInfo, False, result(7)) Then Return Nothing
         ElseIf rdoSupplyWayCash.Checked Then
             result(0) = "3"
             result(1) = "3"
@@ -573,39 +573,28 @@ Partial Public Class frm個別受付
         Return result
     End Function
 
-    Private Function getBankInfoNumber(ByVal txtTarget As TextBox, ByVal lblHeader As Label, ByVal bolNeed As Boolean, ByRef strValue As String) As Boolean
+    ''' <summary>
+    ''' 入力欄の値（空欄は Nothing）。bolNeed なら空欄を、bolNumber なら数値でない値をメッセージで断る。
+    ''' </summary>
+    Private Function getBankInfoValue(ByVal txtTarget As TextBox, ByVal lblHeader As Label, ByVal bolNeed As Boolean, ByVal bolNumber As Boolean, ByRef strValue As String) As Boolean
         Dim strText As String = txtTarget.Text.Trim()
         strValue = Nothing
-        If strText.Length = 0 Then
-            If bolNeed Then
-                ShowErrorMessageInput(lblHeader.Text & "を入力してください。")
-                txtTarget.Select()
-                Return False
-            End If
-            Return True
-        End If
+        Dim strError As String = Nothing
         Dim intValue As Integer
-        If Not Integer.TryParse(strText, intValue) OrElse intValue < 0 Then
-            ShowErrorMessageInput(lblHeader.Text & "に数値として使用できない値が入力されています。")
+        If strText.Length = 0 Then
+            If bolNeed Then strError = lblHeader.Text & "を入力してください。"
+        ElseIf Not bolNumber Then
+            strValue = strText
+        ElseIf Integer.TryParse(strText, intValue) AndAlso intValue >= 0 Then
+            strValue = intValue.ToString()
+        Else
+            strError = lblHeader.Text & "に数値として使用できない値が入力されています。"
+        End If
+        If strError IsNot Nothing Then
+            ShowErrorMessageInput(strError)
             txtTarget.Select()
             Return False
         End If
-        strValue = intValue.ToString()
-        Return True
-    End Function
-
-    Private Function getBankInfoText(ByVal txtTarget As TextBox, ByVal lblHeader As Label, ByVal bolNeed As Boolean, ByRef strValue As String) As Boolean
-        Dim strText As String = txtTarget.Text.Trim()
-        strValue = Nothing
-        If strText.Length = 0 Then
-            If bolNeed Then
-                ShowErrorMessageInput(lblHeader.Text & "を入力してください。")
-                txtTarget.Select()
-                Return False
-            End If
-            Return True
-        End If
-        strValue = strText
         Return True
     End Function
 
