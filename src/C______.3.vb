@@ -73,7 +73,7 @@ Public Class C給付情報管理
             ' The first item whose 属性２ is "1" wins. If none matches, str世帯主続柄コード is left unchanged
             ' and the function still returns True.
             For intLoop As Integer = 0 To .項目名件数 - 1
-                With .Item(intLoop)
+                With .項目名(intLoop)
                     If .属性２ = "1" Then
                         str世帯主続柄コード = .キー１
                         Exit For

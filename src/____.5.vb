@@ -614,9 +614,9 @@ Partial Public Class frm名簿データ個別更新
         End If
 
         Select Case mFormState
-            ' Cases are tested from the top, so the higher threshold must come first. FormState
-            ' must keep SearchWait_Modify above SearchWait_Reset.
-            Case Is >= FormState.SearchWait_Modify
+            ' Cases are tested from the top: a shown record (above SearchWait_Modify) allows only
+            ' a new search from scratch, the waiting states (from SearchWait_Reset) allow a search.
+            Case Is > FormState.SearchWait_Modify
 
                 btnSearch.Enabled = False
                 btnSearchAgain.Enabled = True

@@ -232,14 +232,14 @@ Partial Public Class frm給付情報個別修正
 
                         Dim strValue As String
                         strValue = GetDBString(hash("施設入所フラグ"))
-                        ' An empty flag maps to Empty. A value that is neither numeric nor a
+                        ' An empty flag maps to None. A value that is neither numeric nor a
                         ' member name makes Enum.Parse throw, and the Catch below then fails the
                         ' whole load.
-                        m施設入所(i) = If(String.IsNullOrEmpty(strValue), HomeFlag.Empty, CType([Enum].Parse(GetType(HomeFlag), strValue), HomeFlag))
+                        m施設入所(i) = If(String.IsNullOrEmpty(strValue), HomeFlag.None, CType([Enum].Parse(GetType(HomeFlag), strValue), HomeFlag))
 
                         Dim strDVValue As String
                         strDVValue = GetDBString(hash("ＤＶフラグ"))
-                        mDV(i) = If(String.IsNullOrEmpty(strDVValue), DVFlag.Empty, CType([Enum].Parse(GetType(DVFlag), strDVValue), DVFlag))
+                        mDV(i) = If(String.IsNullOrEmpty(strDVValue), DVFlag.None, CType([Enum].Parse(GetType(DVFlag), strDVValue), DVFlag))
 
                         '加算対象項目の設定
                         m加算対象項目(i) = New ArrayList

@@ -425,8 +425,8 @@ Partial Public Class frm名簿データ個別更新
 
         ' Only one of the two provision panels is visible, chosen by gSystemMode, and both are
         ' placed at the same location.
-        Me.pnlProvisionFixed.Visible = gSystemMode = cモード.固定
-        Me.pnlProvisionChild.Visible = gSystemMode = cモード.保育
+        Me.pnlProvisionFixed.Visible = gSystemMode = cモード.c定額
+        Me.pnlProvisionChild.Visible = gSystemMode = cモード.c子育て
 
         '同じ領域に配置されているので
         Me.pnlProvisionChild.Location = Me.pnlProvisionFixed.Location

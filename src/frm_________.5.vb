@@ -153,11 +153,16 @@ Partial Public Class frm名簿データ個別更新
     Private Enum FormState
         UnInitialized                   '初期化前
         Setting                          '設定中
+        IsInitialized                   '初期化済の境界
 
+        Shown_Reset                     '参照のみ表示の境界
+        SearchWait_Reset                '検索待ちの境界
         SearchWait_ShowOnly             '検索待ち(参照のみ)
         SearchWait_Modify               '検索待ち(修正含む)
+        OnlyClear_Modify                'クリアのみで済む状態の境界
 
         Shown_ShowOnly                  '表示中(参照のみ)
+        Shown_BreakOff                  '修正日を設定する表示の境界
         Shown_Modify                    '表示中(修正含む)
     End Enum
 

@@ -51,7 +51,6 @@ Partial Public Class frm名簿データ個別更新
     ''' Not a Const despite its capitalised name. It is Nothing until it is assigned at run time.
     ''' </summary>
     Private FORM_TITLE_BASE As String = Nothing
-    Private COLOR_SHOWONLY As System.Drawing.Color
     Private COLOR_MODIFY As System.Drawing.Color
     Private COLOR_ADDNEW As System.Drawing.Color
 
