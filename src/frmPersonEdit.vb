@@ -328,16 +328,15 @@ Partial Public Class frm名簿データ個別更新
                     Case 6
                         strCond = "p.[性別]='" & pKeys(i).Replace("'", "''") & "'"
                     Case 7
-                        ' Each underscore in LIKE matches exactly one character. A 4-character key
-                        ' matches values of 8 characters that start with it, a 7-character key
-                        ' matches values of 9 characters, and a 10-character key must match
-                        ' exactly. Any other length adds no condition.
+                        ' Each underscore in LIKE matches exactly one character. The key is
+                        ' yyyy, yyyyMM or yyyyMMdd (btnSearch_Click), matched against the stored
+                        ' 8-character yyyyMMdd. Any other length adds no condition.
                         Select Case pKeys(i).Length
                             Case 4
                                 strCond = "p.[生年月日] LIKE '" & pKeys(i).Replace("'", "''") & "____'"
-                            Case 7
+                            Case 6
                                 strCond = "p.[生年月日] LIKE '" & pKeys(i).Replace("'", "''") & "__'"
-                            Case 10
+                            Case 8
                                 strCond = "p.[生年月日]='" & pKeys(i).Replace("'", "''") & "'"
                         End Select
                     Case 8
