@@ -1,0 +1,189 @@
+' 名簿データ個別更新 (one person of the register saved, with its history row, or refused) and
+' 給付情報作成 (the payment rows made from the register), run through their screens against the
+' database that kyuufu.ini names, with every message box answered by its first button.
+Imports System.Windows.Forms
+
+Public Class MeiboKyuufuTests
+
+    ' The program's globals as Sub Main and the login leave them, for a fixed-benefit staff user.
+    Private Shared Sub Ready()
+        gSystemMode = cモード.c定額
+        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "2"}
+        If gobjDB IsNot Nothing Then Return
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        Dim db As New CDB()
+        db.ConServer = gobjIni情報.DB_Server
+        db.ConDatabase = gobjIni情報.DB_DatabaseU
+        db.ConUserID = gobjIni情報.DB_User
+        db.ConPassword = gobjIni情報.DB_Password
+        Assert.True(db.OpenDataBase, db.エラー内容)
+        gobjDB = db
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
+    End Sub
+
+    ' A household code no earlier run used; its members are code + 1, code + 2, ...
+    Private Shared Function NewHousehold() As Long
+        Return 900000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L
+    End Function
+
+    ' One person of the fixed benefit (kind 1), put in the register by the import's own code.
+    Private Shared Sub AddPerson(ByVal no As Long, ByVal household As Long, ByVal kana As String)
+        Dim p As New C選挙人台帳管理.st選挙人台帳
+        p.個人番号 = no.ToString
+        p.国籍区分 = "0"
+        p.世帯コード = household.ToString
+        p.バーコード = no.ToString
+        p.漢字氏名 = "試験　" & kana
+        p.カナ氏名 = kana
+        p.性別 = "1"
+        p.生年月日 = "19800501"
+        p.続柄コード = "02"
+        p.定額給付額区分 = "1"
+        Dim ledger As New C選挙人台帳管理
+        Assert.True(ledger.選挙人台帳補正登録(p, gobjDBRelate.GetGovernmentName()), ledger.エラー内容)
+    End Sub
+
+    ' Every row of a table, read through the program's connection; callers pick rows in VB.
+    Private Shared Function Rows(ByVal table As String, ByVal columns As String) As List(Of Dictionary(Of String, Object))
+        Dim list As New List(Of Dictionary(Of String, Object))
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT " & columns & " FROM " & table & ";", rs), gobjDB.エラー内容)
+        Do While Not rs.EOF
+            Dim row As New Dictionary(Of String, Object)
+            For i As Integer = 0 To rs.Fields.Count - 1
+                row(rs.Fields(i).Name) = rs.Fields(i).Value
+            Next
+            list.Add(row)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return list
+    End Function
+
+    Private Shared Function Of個人(ByVal list As List(Of Dictionary(Of String, Object)), ByVal no As Long) As List(Of Dictionary(Of String, Object))
+        Return list.Where(Function(r) CLng(r("個人番号")) = no).ToList()
+    End Function
+
+    ' Runs action while a timer clicks the first button (OK, Yes) of each box the screen opens;
+    ' gives back the captions of those boxes.
+    Private Shared Function Answering(ByVal screen As Form, ByVal action As Action) As List(Of String)
+        Dim captions As New List(Of String)
+        Dim timer As New Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If box IsNot screen AndAlso box.Modal Then
+                                           captions.Add(box.Text)
+                                           box.Controls.OfType(Of Button)().First().PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return captions
+    End Function
+
+    ' Shows the screen and lets Load and Shown run.
+    Private Shared Sub Open(ByVal screen As Form)
+        screen.Show()
+        For i As Integer = 1 To 50
+            Application.DoEvents()
+        Next
+        Assert.True(screen.Enabled, "the screen did not finish Form_Shown")
+    End Sub
+
+    Private Shared Function OpenPerson(ByVal no As Long) As frm名簿データ個別更新
+        Dim screen As New frm名簿データ個別更新()
+        Open(screen)
+        screen.rdoNationality0.Checked = True
+        screen.txtPersonNo.Text = no.ToString
+        Dim captions = Answering(screen, Sub() screen.btnSearch.PerformClick())
+        Assert.Empty(captions)
+        Assert.True(screen.btnActionUpdate.Visible AndAlso screen.btnActionUpdate.Enabled, "person not shown for update")
+        Return screen
+    End Function
+
+    <Fact>
+    Public Sub 名簿データ個別更新_saves_a_changed_field_with_its_history_row()
+        Ready()
+        Dim no As Long = NewHousehold() + 1
+        AddPerson(no, no - 1, "ｼｹﾝ ｲﾁﾛｳ")
+        Dim screen = OpenPerson(no)
+        Try
+            screen.txtNowTelNumber.Text = "03-1234-5678"
+            Dim captions = Answering(screen, Sub() screen.btnActionUpdate.PerformClick())
+            Assert.DoesNotContain("入力確認", captions)
+
+            Dim person = Of個人(Rows(gobjDBRelate.TableRecipient("個人情報"), "[個人番号],[電話番号]"), no).Single()
+            Assert.Equal("03-1234-5678", CStr(person("電話番号")))
+            Dim history = Of個人(Rows(gobjDBRelate.TableAccept("受付処理履歴_個人情報"), "[個人番号]"), no)
+            Assert.NotEmpty(history)
+            ' Saved and searched again: shown for update, nothing counts as edited.
+            Assert.Equal("03-1234-5678", screen.txtNowTelNumber.Text)
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 名簿データ個別更新_refuses_a_person_without_kana_and_saves_nothing()
+        Ready()
+        Dim no As Long = NewHousehold() + 2
+        AddPerson(no, no - 2, "ｼｹﾝ ｼﾞﾛｳ")
+        Dim screen = OpenPerson(no)
+        Try
+            screen.txtPersonNameKana.Text = ""
+            screen.txtNowTelNumber.Text = "03-9999-0000"
+            Dim captions = Answering(screen, Sub() screen.btnActionUpdate.PerformClick())
+            Assert.Equal({"入力確認"}, captions)
+
+            Dim person = Of個人(Rows(gobjDBRelate.TableRecipient("個人情報"), "[個人番号],[カナ氏名],[電話番号]"), no).Single()
+            Assert.Equal("ｼｹﾝ ｼﾞﾛｳ", CStr(person("カナ氏名")))
+            Assert.True(IsDBNull(person("電話番号")) OrElse CStr(person("電話番号")) = "")
+            Assert.Empty(Of個人(Rows(gobjDBRelate.TableAccept("受付処理履歴_個人情報"), "[個人番号]"), no))
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報作成_makes_one_payment_row_for_a_household_of_two()
+        Ready()
+        Dim household As Long = NewHousehold() + 5
+        AddPerson(household + 1, household, "ｼｹﾝ ﾊﾅｺ")
+        AddPerson(household + 2, household, "ｼｹﾝ ﾀﾛｳ")
+
+        Dim screen As New frm給付情報作成()
+        Try
+            Open(screen)
+            Assert.True(screen.cmd給付情報作成.Enabled, "no head-of-household relation code in the code rows")
+            Dim captions = Answering(screen, Sub() screen.cmd給付情報作成.PerformClick())
+            ' The confirmation, then the information box of a run that made new rows.
+            Assert.Equal(2, captions.Count)
+            Assert.NotEqual("0", screen.lbl新規登録世帯数.Text)
+
+            Dim made = Rows(gobjDBRelate.TableAccept("定額給付情報"), "[種別コード],[世帯コード],[世帯人数],[代表者番号],[状態フラグ]").
+                Where(Function(r) CLng(r("世帯コード")) = household).ToList()
+            Dim row = made.Single()
+            Assert.Equal(0, CInt(row("種別コード")))
+            Assert.Equal(2, CInt(row("世帯人数")))
+            Assert.Equal(household + 1, CLng(row("代表者番号")))
+            Assert.Equal(1, CInt(row("状態フラグ")))
+            Dim history = Rows(gobjDBRelate.TableAccept("受付処理履歴_給付情報"), "[世帯コード]").
+                Where(Function(r) CLng(r("世帯コード")) = household)
+            Assert.NotEmpty(history)
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+End Class
