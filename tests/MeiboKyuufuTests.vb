@@ -31,8 +31,10 @@ Public Class MeiboKyuufuTests
         Return 900000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L
     End Function
 
-    ' One person of the fixed benefit (kind 1), put in the register by the import's own code.
-    Private Shared Sub AddPerson(ByVal no As Long, ByVal household As Long, ByVal kana As String)
+    ' One person of the fixed benefit (kind 1), put in the register by the import's own code;
+    ' order is the person's place in the household (臨給表示順, an extra column of the import).
+    Private Shared Sub AddPerson(ByVal no As Long, ByVal household As Long, ByVal kana As String,
+                                 ByVal relation As String, ByVal order As String)
         Dim p As New C選挙人台帳管理.st選挙人台帳
         p.個人番号 = no.ToString
         p.国籍区分 = "0"
@@ -42,8 +44,9 @@ Public Class MeiboKyuufuTests
         p.カナ氏名 = kana
         p.性別 = "1"
         p.生年月日 = "19800501"
-        p.続柄コード = "02"
+        p.続柄コード = relation
         p.定額給付額区分 = "1"
+        p.独自追加項目 = New Hashtable From {{"臨給表示順", New C選挙人台帳管理.Info独自追加項目("flag", order)}}
         Dim ledger As New C選挙人台帳管理
         Assert.True(ledger.選挙人台帳補正登録(p, gobjDBRelate.GetGovernmentName()), ledger.エラー内容)
     End Sub
@@ -116,7 +119,7 @@ Public Class MeiboKyuufuTests
     Public Sub 名簿データ個別更新_saves_a_changed_field_with_its_history_row()
         Ready()
         Dim no As Long = NewHousehold() + 1
-        AddPerson(no, no - 1, "ｼｹﾝ ｲﾁﾛｳ")
+        AddPerson(no, no - 1, "ｼｹﾝ ｲﾁﾛｳ", "1", "01")
         Dim screen = OpenPerson(no)
         Try
             screen.txtNowTelNumber.Text = "03-1234-5678"
@@ -138,7 +141,7 @@ Public Class MeiboKyuufuTests
     Public Sub 名簿データ個別更新_refuses_a_person_without_kana_and_saves_nothing()
         Ready()
         Dim no As Long = NewHousehold() + 2
-        AddPerson(no, no - 2, "ｼｹﾝ ｼﾞﾛｳ")
+        AddPerson(no, no - 2, "ｼｹﾝ ｼﾞﾛｳ", "1", "01")
         Dim screen = OpenPerson(no)
         Try
             screen.txtPersonNameKana.Text = ""
@@ -159,8 +162,8 @@ Public Class MeiboKyuufuTests
     Public Sub 給付情報作成_makes_one_payment_row_for_a_household_of_two()
         Ready()
         Dim household As Long = NewHousehold() + 5
-        AddPerson(household + 1, household, "ｼｹﾝ ﾊﾅｺ")
-        AddPerson(household + 2, household, "ｼｹﾝ ﾀﾛｳ")
+        AddPerson(household + 1, household, "ｼｹﾝ ﾀﾛｳ", "1", "01")
+        AddPerson(household + 2, household, "ｼｹﾝ ﾊﾅｺ", "2", "02")
 
         Dim screen As New frm給付情報作成()
         Try
