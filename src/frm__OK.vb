@@ -6,6 +6,17 @@ Imports ADODB
 Public Class frm振込OK
     Inherits EturanKanri.frm受付系画面ベース
 
+    ''' <summary>The 状態フラグ values this screen reads and writes, as ProgressCode holds them (the batch 振込OK does the same step).</summary>
+    Private Enum ActionStatus As Integer
+        給付済 = ProgressCode.データ作成P
+        後処理済 = ProgressCode.振込P
+    End Enum
+
+    ''' <summary>The 振込み結果 code written, as TransferResultCode holds it.</summary>
+    Private Enum VariousResults As Integer
+        OK = TransferResultCode.振込OK
+    End Enum
+
     Private Sub ActionFunction12(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnF12.Click '終了
 
         Me.Close()

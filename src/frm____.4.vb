@@ -128,6 +128,43 @@ Public Class frm状況監視
         支給率 = 22
     End Enum
 
+    ''' <summary>The 状態フラグ values of 定額給付情報 counted here, as ProgressCode holds them.</summary>
+    Private Enum Me定額給付情報_状態フラグ As Integer
+        入力済み = ProgressCode.未発送P
+        発送済み = ProgressCode.発送P
+        返戻 = ProgressCode.返戻P
+        審査NG = ProgressCode.再発送P
+        発行済み = ProgressCode.受付P
+        受付済み = ProgressCode.審査P
+        口座情報入力済み = ProgressCode.口座登録P
+        口座情報出力済み = ProgressCode.データ作成P
+        振込み済み = ProgressCode.振込P
+        返金対象 = ProgressCode.返金対象P
+        返金口座情報入力済み = ProgressCode.返金口座登録P
+        返金口座情報出力済み = ProgressCode.返金データ作成P
+        返金済み = ProgressCode.返金済P
+        完了 = ProgressCode.完了
+    End Enum
+
+    ''' <summary>The 審査結果 codes, as InspectResultCode holds them.</summary>
+    Private Enum Me審査結果 As Integer
+        審査OK = InspectResultCode.審査OK
+        審査NG = InspectResultCode.審査NG
+        審査保留 = InspectResultCode.保留
+        未審査 = InspectResultCode.審査中
+    End Enum
+
+    ''' <summary>The 振込み結果 codes, as TransferResultCode holds them.</summary>
+    Private Enum Me振込み結果 As Integer
+        成功 = TransferResultCode.振込OK
+        失敗 = TransferResultCode.振込NG
+    End Enum
+
+    ''' <summary>The 辞退フラグ codes, as PersonDeclineCode holds them.</summary>
+    Private Enum Me辞退フラグ As Integer
+        辞退 = PersonDeclineCode.辞退
+    End Enum
+
     ''' <summary>
     ''' フォームが読み込まれた時の処理
     ''' </summary>
