@@ -143,9 +143,9 @@ Public Class Cログイン処理
         End If
         If LoginValue = LoginState.ログイン可 Then
             If bolSystemModeExtra Then
-                mLoggedinSystemMode = CInt(ログインフォーム.enuSystemMode.EXTRA)
+                mLoggedinSystemMode = CInt(frmログイン.enuSystemMode.EXTRA)
             Else
-                mLoggedinSystemMode = CInt(ログインフォーム.enuSystemMode.STANDARD)
+                mLoggedinSystemMode = CInt(frmログイン.enuSystemMode.STANDARD)
             End If
 
             mLoggedinUserID = strUseID '※検証後に取得した値を設定

@@ -5,6 +5,11 @@ Option Infer Off
 
 Partial Public Class frmログイン
     Inherits frm受付系画面ベース
+    ''' <summary>Cログイン処理 stores the mode chosen here: EXTRA for the first mode (optMode1), STANDARD for the second.</summary>
+    Public Enum enuSystemMode
+        EXTRA = 0
+        STANDARD = 1
+    End Enum
     ''' <summary>受付場所名</summary>
     Private d受付場所名() As String
     ''' <summary>受付場所コード</summary>
