@@ -3,7 +3,7 @@ Option Explicit On
 Partial Public Class frm交付決定書印刷
 	Inherits frm受付系画面ベース
 	Protected mstrエラー内容 As String
-    Private dKyuufuData As List(Of KYUUFU_DATA)
+    Private dKyuufuData As New List(Of KYUUFU_DATA)
     Private max書留番号 As String
     Private headerNum As Long
     Private minSequence As Integer
@@ -49,6 +49,7 @@ Partial Public Class frm交付決定書印刷
             dKyuufuData.Add(d)
         Next
 
+        pRecordCount = dKyuufuData.Count - 1
         GetPrintData2 = True
     End Function
     Private Function CountUp書留番号() As String

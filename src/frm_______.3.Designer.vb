@@ -66,4 +66,6 @@ Partial Class frm交付決定書印刷
     Friend WithEvents cmdTest As System.Windows.Forms.Button
     Friend WithEvents chk1_6 As System.Windows.Forms.CheckBox
     Friend WithEvents lbl番号入力 As System.Windows.Forms.Label
+    Friend WithEvents chk1_7 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk1_8 As System.Windows.Forms.CheckBox
 End Class

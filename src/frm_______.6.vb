@@ -42,6 +42,8 @@ Partial Public Class frm交付決定書印刷
         Dim i As Long
         For i = 0 To pRecordCount
             dPrintData(i).代表者番号 = dKyuufuData(i).代表者番号
+            dPrintData(i).世帯コード = dKyuufuData(i).世帯コード
+            dPrintData(i).国籍区分 = dKyuufuData(i).国籍区分
             dPrintData(i).バーコード = dKyuufuData(i).バーコード
             dPrintData(i).本世帯コード = dKyuufuData(i).本世帯コード
             dPrintData(i).世帯人数 = dKyuufuData(i).世帯人数

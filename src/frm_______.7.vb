@@ -436,8 +436,8 @@ conErr:
             mSQL_Template += " SET "
             ' Besides the dispatch date, this marks each household as 審査完了 with result 不支給.
             mSQL_Template += " 支給通知書発送日 = " & CDB.To日付型(d発送日)
-            mSQL_Template += ", [状態フラグ] = " & StatusFlags.審査完了 & " "
-            mSQL_Template += ", [審査結果] = '" & 審査結果.不支給 & "' "
+            mSQL_Template += ", [状態フラグ] = " & ProgressCode.審査P & " "
+            mSQL_Template += ", [審査結果] = '" & InspectResultCode.不支給 & "' "
             mSQL_Template += " WHERE"
             mSQL_Template += " 世帯コード IN ({0})"
             mSQL_Template += " AND 国籍区分 = {1}"

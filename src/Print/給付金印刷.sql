@@ -68,20 +68,18 @@ CREATE TABLE 申請書 (
     氏名16 TEXT, 氏名カナ16 TEXT, 続柄16 TEXT, 生年月日16 TEXT, 性別16 TEXT, 給付額16 TEXT, 年齢16 TEXT, 給付対象16 TEXT, 申請16 TEXT, 国籍区分16 TEXT, 個人番号16 TEXT, 対象者16 TEXT
 );
 
--- 交付通知書: 交付通知書印刷 (one row per household; the detail layout also fills members 1 to 16).
+-- 交付通知書: 交付通知書印刷 (one row per household, or per member for the detail layout).
 CREATE TABLE 交付通知書 (
     バーコード TEXT,
     照会番号 TEXT,
     市区町村名 TEXT,
     市区町村長名 TEXT,
-    市区町村長役職 TEXT,
     カスタマーバーコード TEXT,
     郵便番号 TEXT,
     住所1 TEXT,
     住所2 TEXT,
     住所3 TEXT,
     住所4 TEXT,
-    住所コード TEXT,
     給付額計 TEXT,
     発送日 TEXT,
     審査日 TEXT,
@@ -97,23 +95,5 @@ CREATE TABLE 交付通知書 (
     口座番号 TEXT,
     口座名義人 TEXT,
     記号番号 TEXT,
-    給付金タイトル TEXT,
-    文書管理番号 TEXT,
-    給付対象数 TEXT,
-    氏名1 TEXT, 続柄1 TEXT, 生年月日1 TEXT, 給付額1 TEXT, 加算対象番号1 TEXT,
-    氏名2 TEXT, 続柄2 TEXT, 生年月日2 TEXT, 給付額2 TEXT, 加算対象番号2 TEXT,
-    氏名3 TEXT, 続柄3 TEXT, 生年月日3 TEXT, 給付額3 TEXT, 加算対象番号3 TEXT,
-    氏名4 TEXT, 続柄4 TEXT, 生年月日4 TEXT, 給付額4 TEXT, 加算対象番号4 TEXT,
-    氏名5 TEXT, 続柄5 TEXT, 生年月日5 TEXT, 給付額5 TEXT, 加算対象番号5 TEXT,
-    氏名6 TEXT, 続柄6 TEXT, 生年月日6 TEXT, 給付額6 TEXT, 加算対象番号6 TEXT,
-    氏名7 TEXT, 続柄7 TEXT, 生年月日7 TEXT, 給付額7 TEXT, 加算対象番号7 TEXT,
-    氏名8 TEXT, 続柄8 TEXT, 生年月日8 TEXT, 給付額8 TEXT, 加算対象番号8 TEXT,
-    氏名9 TEXT, 続柄9 TEXT, 生年月日9 TEXT, 給付額9 TEXT, 加算対象番号9 TEXT,
-    氏名10 TEXT, 続柄10 TEXT, 生年月日10 TEXT, 給付額10 TEXT, 加算対象番号10 TEXT,
-    氏名11 TEXT, 続柄11 TEXT, 生年月日11 TEXT, 給付額11 TEXT, 加算対象番号11 TEXT,
-    氏名12 TEXT, 続柄12 TEXT, 生年月日12 TEXT, 給付額12 TEXT, 加算対象番号12 TEXT,
-    氏名13 TEXT, 続柄13 TEXT, 生年月日13 TEXT, 給付額13 TEXT, 加算対象番号13 TEXT,
-    氏名14 TEXT, 続柄14 TEXT, 生年月日14 TEXT, 給付額14 TEXT, 加算対象番号14 TEXT,
-    氏名15 TEXT, 続柄15 TEXT, 生年月日15 TEXT, 給付額15 TEXT, 加算対象番号15 TEXT,
-    氏名16 TEXT, 続柄16 TEXT, 生年月日16 TEXT, 給付額16 TEXT, 加算対象番号16 TEXT
+    給付金タイトル TEXT
 );
