@@ -302,15 +302,15 @@ Partial Public Class frm交付決定書印刷
     End Sub
 
     ''' <summary>
-    ''' The period is read against 審査日, 振込予定日 (振込み日 for 交付決定通知) or 口座登録日; the
-    ''' period boxes stay usable for each of them, and the label says which date they hold.
+    ''' The period is read against 審査日, 振込予定日 (振込み日 for 交付決定通知) or 口座登録日: whichever
+    ''' is chosen, the period boxes and their calendars are in use.
     ''' </summary>
     Private Sub optType2_CheckedChanged(sender As Object, e As EventArgs) Handles optType2_1.CheckedChanged, optType2_2.CheckedChanged, optType2_3.CheckedChanged
-        Dim opt As RadioButton = DirectCast(sender, RadioButton)
-        If Not opt.Checked Then Return
-        txt日付開始.Enabled = True
-        txt日付終了.Enabled = True
-        Label4.Text = opt.Text
+        Dim 期間 As Boolean = optType2_1.Checked OrElse optType2_2.Checked OrElse optType2_3.Checked
+        txt日付開始.Enabled = 期間
+        txt日付終了.Enabled = 期間
+        cmdカレンダー開始.Enabled = 期間
+        cmdカレンダー終了.Enabled = 期間
     End Sub
 
     ''' <summary>

@@ -1,0 +1,107 @@
+' The print path of mdlACPrin: 申請書印刷 (frm申請書印刷) writes one household's rows into the print
+' database, and 交付通知書印刷 (frm交付決定書印刷) selects the households of one option. Both run on
+' the seeded database (db/setup.sh) through the screens' own steps, without showing the screens.
+Imports System.Reflection
+
+Public Class PrintTests
+
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    ' What Sub Main sets up before any screen: kyuufu.ini, the database, its definitions.
+    Private Shared Sub OpenProgramDatabase()
+        mdlメイン.gobjErrorLog = New Cエラーログ出力()
+        mdlメイン.gobjIni情報 = New CIni情報()
+        Assert.True(mdlメイン.gobjIni情報.取得(), mdlメイン.gobjIni情報.エラー内容)
+        mdlメイン.gobjDB = New CDB()
+        mdlメイン.gobjDB.ConServer = mdlメイン.gobjIni情報.DB_Server
+        mdlメイン.gobjDB.ConDatabase = mdlメイン.gobjIni情報.DB_DatabaseU
+        mdlメイン.gobjDB.ConUserID = mdlメイン.gobjIni情報.DB_User
+        mdlメイン.gobjDB.ConPassword = mdlメイン.gobjIni情報.DB_Password
+        Assert.True(mdlメイン.gobjDB.OpenDataBase(), mdlメイン.gobjDB.エラー内容)
+        mdlメイン.gobjDBRelate = New Cデータベース関連定義
+        mdlメイン.gSystemMode = 0
+        mdlメイン.gDATE_DATUM = New Date(2026, 4, 1)
+    End Sub
+
+    Private Shared Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
+        form.GetType().GetField(name, Flags).SetValue(form, value)
+    End Sub
+
+    Private Shared Function CallPrivate(ByVal form As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
+    End Function
+
+    ' The rows of a table of the print database that the last run filled.
+    Private Shared Function PrintRows(ByVal sql As String) As List(Of Dictionary(Of String, String))
+        ' The program's folder, where CIni情報 reads kyuufu.ini and the screens copy 給付金印刷.org.
+        Dim ini As String = CStr(GetType(CIni情報).GetField("mstrIni", Flags).GetValue(New CIni情報()))
+        Dim mdb As String = ini.Substring(0, ini.LastIndexOf(""c) + 1) & "給付金印刷.mdb"
+        Dim con As New ADODB.Connection
+        con.Open(mdlACPrin.cProvMdb & mdb & ";")
+        Dim rows As New List(Of Dictionary(Of String, String))
+        Dim rs As ADODB.Recordset = con.Execute(sql)
+        Do Until rs.EOF
+            Dim row As New Dictionary(Of String, String)
+            For i As Integer = 0 To rs.Fields.Count - 1
+                row(rs.Fields(i).Name) = CStr(CDB.NullToSpace(rs.Fields(i).Value))
+            Next
+            rows.Add(row)
+            rs.MoveNext()
+        Loop
+        con.Close()
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub 申請書印刷_writes_the_rows_of_one_household_into_the_print_database()
+        OpenProgramDatabase()
+        Using form As New frm申請書印刷()
+            ' 再発行 of household 1001: its barcode, the settings Load would read.
+            form.pバーコード = "000000100101"
+            SetField(form, "PMaxCnt", 15)
+            SetField(form, "DaihyoCnt", 1)
+            SetField(form, "d発送日", New Date(2026, 5, 1))
+            Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
+            CallPrivate(form, "MakePrintData2")
+            Assert.True(CBool(CallPrivate(form, "SetPrintData", "1", "確認書", 0)))
+        End Using
+
+        Dim settings = PrintRows("SELECT Set1, Set2 FROM 設定")
+        Assert.Equal("確認書", settings.Single()("Set2"))
+        Dim row = PrintRows("SELECT * FROM 申請書").Single()
+        Assert.Equal("000000100101", row("照会番号"))
+        Assert.Equal("100-0001", row("郵便番号"))
+        Assert.Equal("10000011-1-1", row("カスタマーバーコード"))
+        ' The representative first, then the other members in display order.
+        Assert.Equal("給付　太郎", row("氏名1"))
+        Assert.Equal("給付　花子", row("氏名2"))
+        Assert.Equal("2", row("給付対象数"))
+        Assert.Equal("給付　太郎", row("送付氏名1"))
+    End Sub
+
+    <Fact>
+    Public Sub 交付通知書印刷_selects_the_households_with_account_data_examined_in_the_period()
+        OpenProgramDatabase()
+        Using form As New frm交付決定書印刷()
+            ' 口座情報入力済み, 審査済み日 from 2026-02-01 to 2026-02-28, 振込支給, 交付決定通知.
+            form.chk1_1.Checked = True
+            form.optType2_1.Checked = True
+            form.optType1.Checked = True
+            SetField(form, "d開始日", New Date(2026, 2, 1))
+            SetField(form, "d終了日", New Date(2026, 2, 28))
+            SetField(form, "d発送日", New Date(2026, 5, 1))
+            SetField(form, "dレイアウト", 1)
+            SetField(form, "d支給", 0)
+            SetField(form, "pバーコード", "")
+            Assert.True(CBool(CallPrivate(form, "GetPrintData")))
+            CallPrivate(form, "MakePrintData")
+            Assert.True(CBool(CallPrivate(form, "SetPrintData", "1", "交付決定通知書")))
+        End Using
+
+        ' Household 1003 (state 6, examined 2026-02-04); 1001 and 1002 have no account data.
+        Dim row = PrintRows("SELECT * FROM 交付通知書").Single()
+        Assert.Equal("000000100301", row("照会番号"))
+        Assert.Equal("例示　三郎", row("送付氏名1"))
+    End Sub
+
+End Class
