@@ -143,6 +143,35 @@ Partial Public Class frm交付決定書印刷
     Private dRePrint As Boolean
 #End Region
 
+    ''' <summary>The 支給番号 of the household that pバーコード names, shown when opened for it.</summary>
+    Public p支給番号 As String = ""
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>True once a run has recorded its dispatch dates.</summary>
+    Public ReadOnly Property IsUpdated() As Boolean
+        Get
+            Return mIsUpdated
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opened for one household (pバーコード set by the caller), the screen shows that household's
+    ''' 支給番号 over the period boxes and offers 再プレビュー and 再印刷.
+    ''' </summary>
+    Private Sub frm交付決定書印刷_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If Not String.IsNullOrEmpty(pバーコード) Then
+            Me.pnl出力分印刷.Top = 53
+            Me.pnl出力分印刷.Left = 5
+            Me.pnl出力分印刷.Visible = True
+            Me.cmdRePreview.Visible = True
+            Me.cmdRePrint.Visible = True
+        End If
+        Me.lbl支給番号.Text = Me.p支給番号
+    End Sub
+
     ''' <summary>Cross-database prefix of the reception database, such as "Udb.dbo.".</summary>
     Friend ReadOnly Property 受付ＤＢ物理名() As String
         Get
