@@ -38,6 +38,7 @@ Partial Public Class frm交付決定書印刷
             d.口座番号 = mdlACPrin.pKyuufuData(idx).口座番号
             d.口座名義人カナ = mdlACPrin.pKyuufuData(idx).口座名義人カナ
             d.氏名 = mdlACPrin.pKyuufuData(idx).氏名
+            d.送付先氏名 = mdlACPrin.pKyuufuData(idx).氏名
             d.生年月日 = mdlACPrin.pKyuufuData(idx).生年月日
             d.続柄コード = mdlACPrin.pKyuufuData(idx).続柄コード
             d.続柄名 = mdlACPrin.pKyuufuData(idx).続柄名
