@@ -10,26 +10,15 @@ Imports Npgsql
 Namespace ADODB
 
     Public Enum CursorTypeEnum
-        adOpenUnspecified = -1
         adOpenForwardOnly = 0
-        adOpenKeyset = 1
-        adOpenDynamic = 2
-        adOpenStatic = 3
     End Enum
 
     Public Enum LockTypeEnum
         adLockUnspecified = -1
-        adLockReadOnly = 1
-        adLockPessimistic = 2
-        adLockOptimistic = 3
-        adLockBatchOptimistic = 4
     End Enum
 
     Public Enum ExecuteOptionEnum
-        adOptionUnspecified = -1
-        adAsyncExecute = 16
         adAsyncFetch = 32
-        adAsyncFetchNonBlocking = 64
         adExecuteNoRecords = 128
     End Enum
 
@@ -44,7 +33,7 @@ Namespace ADODB
         Public Property ConnectionString As String = ""
         Public Property CommandTimeout As Integer = 30
 
-        Public Sub Open(Optional ByVal ConnectionString As String = "", Optional ByVal UserID As String = "", Optional ByVal Password As String = "", Optional ByVal Options As Integer = -1)
+        Public Sub Open(Optional ByVal ConnectionString As String = "")
             If ConnectionString <> "" Then Me.ConnectionString = ConnectionString
             If mConnection IsNot Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is open.")
             Dim parts As New DbConnectionStringBuilder()
@@ -58,8 +47,8 @@ Namespace ADODB
                 target.Host = server(0).Trim()
                 If server.Length > 1 Then target.Port = CInt(server(1).Trim())
                 target.Database = PostgresDatabase
-                target.Username = If(UserID <> "", UserID, Part(parts, "User ID"))
-                target.Password = If(Password <> "", Password, Part(parts, "Password"))
+                target.Username = Part(parts, "User ID")
+                target.Password = Part(parts, "Password")
                 target.IncludeErrorDetail = True
                 Dim schema As String = Part(parts, "Database")
                 If schema <> "" Then target.SearchPath = schema.ToLowerInvariant() & ", public"
@@ -174,16 +163,23 @@ Namespace ADODB
     ''' Holds every row of the first result that has columns; the rows are read when it opens.
     ''' </summary>
     Public Class Recordset
+        Private mSource As String
+        Private mConnection As Connection
         Private mFields As Fields
         Private mRows As List(Of Object())
         Private mPosition As Integer
 
-        Public Sub Open(Optional ByVal Source As Object = Nothing, Optional ByVal ActiveConnection As Object = Nothing, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenUnspecified, Optional ByVal LockType As LockTypeEnum = LockTypeEnum.adLockUnspecified, Optional ByVal Options As Integer = -1)
+        ''' <summary>
+        ''' Without a source and connection it runs again those of the last Open. Cursor, lock and
+        ''' options make no difference: every row is read at once.
+        ''' </summary>
+        Public Sub Open(Optional ByVal Source As Object = Nothing, Optional ByVal ActiveConnection As Object = Nothing, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenForwardOnly, Optional ByVal LockType As LockTypeEnum = LockTypeEnum.adLockUnspecified, Optional ByVal Options As Integer = -1)
             If mRows IsNot Nothing Then Throw New InvalidOperationException("Operation is not allowed when the object is open.")
-            Dim connection As Connection = TryCast(ActiveConnection, Connection)
-            If connection Is Nothing Then Throw New ArgumentException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
+            If Source IsNot Nothing Then mSource = CStr(Source)
+            If ActiveConnection IsNot Nothing Then mConnection = TryCast(ActiveConnection, Connection)
+            If mConnection Is Nothing Then Throw New ArgumentException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
             ' A command that returns no rows leaves the recordset closed, as in ADO.
-            connection.Run(CStr(Source), Function(command) Load(command))
+            mConnection.Run(mSource, Function(command) Load(command))
         End Sub
 
         Friend Function Load(ByVal command As DbCommand) As Integer
