@@ -141,22 +141,24 @@ Namespace ADODB
         End Function
 
         Public Sub CommitTrans()
-            ActiveTransaction().Commit()
-            mTransaction.Dispose()
-            mTransaction = Nothing
+            EndTransaction(True)
         End Sub
 
         Public Sub RollbackTrans()
-            ActiveTransaction().Rollback()
-            mTransaction.Dispose()
-            mTransaction = Nothing
+            EndTransaction(False)
         End Sub
 
-        Private Function ActiveTransaction() As DbTransaction
+        ' The transaction is over even when its commit fails (the database has rolled it back).
+        Private Sub EndTransaction(ByVal commit As Boolean)
             OpenConnection()
             If mTransaction Is Nothing Then Throw New InvalidOperationException("No transaction is active.")
-            Return mTransaction
-        End Function
+            Try
+                If commit Then mTransaction.Commit() Else mTransaction.Rollback()
+            Finally
+                mTransaction.Dispose()
+                mTransaction = Nothing
+            End Try
+        End Sub
     End Class
 
     ''' <summary>
