@@ -22,6 +22,23 @@ Namespace ADODB
         adExecuteNoRecords = 128
     End Enum
 
+    Public Enum CommandTypeEnum
+        adCmdText = 1
+    End Enum
+
+    Public Enum DataTypeEnum
+        adInteger = 3
+        adCurrency = 6
+        adDate = 7
+        adBigInt = 20
+        adNumeric = 131
+        adVarWChar = 202
+    End Enum
+
+    Public Enum ParameterDirectionEnum
+        adParamInput = 1
+    End Enum
+
     Public Class Connection
         ' The one PostgreSQL database; PGDATABASE names another (a test database).
         Private Shared ReadOnly PostgresDatabase As String = If(Environment.GetEnvironmentVariable("PGDATABASE"), "eturankanri")
@@ -29,6 +46,7 @@ Namespace ADODB
         Private mConnection As DbConnection
         Private mTransaction As DbTransaction
         Private mIsPostgres As Boolean
+        Private ReadOnly mSpellings As New Dictionary(Of String, String)(StringComparer.Ordinal)
 
         Public Property ConnectionString As String = ""
         Public Property CommandTimeout As Integer = 30
@@ -72,11 +90,24 @@ Namespace ADODB
 
             Try
                 mConnection.Open()
+                If mIsPostgres Then ReadSpellings()
             Catch
                 mConnection.Dispose()
                 mConnection = Nothing
                 Throw
             End Try
+        End Sub
+
+        Private Sub ReadSpellings()
+            mSpellings.Clear()
+            Using command As DbCommand = mConnection.CreateCommand()
+                command.CommandText = "SELECT name, spelling FROM public.tsql_column_spelling"
+                Using reader As DbDataReader = command.ExecuteReader()
+                    While reader.Read()
+                        mSpellings(reader.GetString(0)) = reader.GetString(1)
+                    End While
+                End Using
+            End Using
         End Sub
 
         Private Shared Function Part(ByVal parts As DbConnectionStringBuilder, ByVal key As String) As String
@@ -102,28 +133,38 @@ Namespace ADODB
 
         Public Function Execute(ByVal CommandText As String, Optional ByRef RecordsAffected As Object = Nothing, Optional ByVal Options As Integer = -1) As Recordset
             If Options <> -1 AndAlso (Options And ExecuteOptionEnum.adExecuteNoRecords) <> 0 Then
-                RecordsAffected = Run(CommandText, Function(command) command.ExecuteNonQuery())
+                RecordsAffected = Run(CommandText, Nothing, CommandTimeout, Function(command, names) command.ExecuteNonQuery())
                 Return Nothing
             End If
             Dim records As New Recordset
-            RecordsAffected = Run(CommandText, Function(command) records.Load(command))
+            RecordsAffected = Run(CommandText, Nothing, CommandTimeout, AddressOf records.Load)
             Return records
         End Function
 
-        ' Runs one command text. Inside a transaction a failed statement is undone alone and the
-        ' transaction goes on, as in SQL Server.
-        Friend Function Run(ByVal CommandText As String, ByVal action As Func(Of DbCommand, Integer)) As Integer
+        ' Runs one command text, with the values of its ? markers when parameters are given. The
+        ' action gets the command and the spelling of each result column's name. Inside a
+        ' transaction a failed statement is undone alone and the transaction goes on, as in SQL
+        ' Server.
+        Friend Function Run(ByVal CommandText As String, ByVal parameters As List(Of Parameter), ByVal timeout As Integer,
+                            ByVal action As Func(Of DbCommand, Func(Of String, String), Integer)) As Integer
             Dim connection As DbConnection = OpenConnection()
             Using command As DbCommand = connection.CreateCommand()
-                command.CommandText = If(mIsPostgres, TSql.Rewrite(CommandText), CommandText)
-                command.CommandTimeout = CommandTimeout
+                Dim written As New Dictionary(Of String, String)(StringComparer.Ordinal)
+                command.CommandText = If(mIsPostgres, TSql.Rewrite(CommandText, parameters IsNot Nothing, written), CommandText)
+                command.CommandTimeout = timeout
                 command.Transaction = mTransaction
+                If parameters IsNot Nothing Then
+                    For Each given As Parameter In parameters
+                        command.Parameters.Add(given.ToDbParameter(command))
+                    Next
+                End If
+                Dim names As Func(Of String, String) = Function(name) Spelling(name, written)
                 Dim savepoint As NpgsqlTransaction = If(mIsPostgres, TryCast(mTransaction, NpgsqlTransaction), Nothing)
-                If savepoint Is Nothing Then Return action(command)
+                If savepoint Is Nothing Then Return action(command, names)
                 savepoint.Save("adodb_statement")
                 Dim affected As Integer
                 Try
-                    affected = action(command)
+                    affected = action(command, names)
                 Catch
                     savepoint.Rollback("adodb_statement")
                     Throw
@@ -131,6 +172,14 @@ Namespace ADODB
                 savepoint.Release("adodb_statement")
                 Return affected
             End Using
+        End Function
+
+        ' A column's name as the program spells it: as the statement wrote it, else as the
+        ' database's table tsql_column_spelling gives it, else as PostgreSQL reports it.
+        Private Function Spelling(ByVal name As String, ByVal written As Dictionary(Of String, String)) As String
+            Dim spelled As String = Nothing
+            If written.TryGetValue(name, spelled) OrElse mSpellings.TryGetValue(name, spelled) Then Return spelled
+            Return name
         End Function
 
         Public Function BeginTrans() As Integer
@@ -162,6 +211,72 @@ Namespace ADODB
     End Class
 
     ''' <summary>
+    ''' A statement with ? markers for its values; on PostgreSQL the markers become $1, $2, ...
+    ''' </summary>
+    Public Class Command
+        Private ReadOnly mParameters As New Parameters
+
+        Public Property ActiveConnection As Connection
+        Public Property CommandText As String = ""
+        Public Property CommandTimeout As Integer = 30
+        Public Property CommandType As CommandTypeEnum = CommandTypeEnum.adCmdText
+
+        Public ReadOnly Property Parameters As Parameters
+            Get
+                Return mParameters
+            End Get
+        End Property
+
+        Public Function CreateParameter(ByVal Name As String, ByVal Type As DataTypeEnum, ByVal Direction As ParameterDirectionEnum, ByVal Size As Integer, ByVal Value As Object) As Parameter
+            Return New Parameter(Type, Value)
+        End Function
+
+        Public Function Execute(Optional ByRef RecordsAffected As Object = Nothing) As Recordset
+            If ActiveConnection Is Nothing Then Throw New InvalidOperationException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
+            Dim records As New Recordset
+            RecordsAffected = ActiveConnection.Run(CommandText, mParameters.Items, CommandTimeout, AddressOf records.Load)
+            Return records
+        End Function
+    End Class
+
+    Public Class Parameters
+        Friend ReadOnly Items As New List(Of Parameter)
+
+        Public Sub Append(ByVal Object1 As Parameter)
+            Items.Add(Object1)
+        End Sub
+    End Class
+
+    Public Class Parameter
+        Private ReadOnly mType As DataTypeEnum
+        Private ReadOnly mValue As Object
+
+        Friend Sub New(ByVal type As DataTypeEnum, ByVal value As Object)
+            mType = type
+            mValue = value
+        End Sub
+
+        ' Nothing is NULL; a date is a timestamp without time zone, money a numeric.
+        Friend Function ToDbParameter(ByVal command As DbCommand) As DbParameter
+            Dim result As DbParameter = command.CreateParameter()
+            Select Case mType
+                Case DataTypeEnum.adVarWChar
+                    result.DbType = DbType.String
+                Case DataTypeEnum.adInteger
+                    result.DbType = DbType.Int32
+                Case DataTypeEnum.adBigInt
+                    result.DbType = DbType.Int64
+                Case DataTypeEnum.adDate
+                    result.DbType = DbType.DateTime2
+                Case DataTypeEnum.adCurrency, DataTypeEnum.adNumeric
+                    result.DbType = DbType.Decimal
+            End Select
+            result.Value = If(mValue, DBNull.Value)
+            Return result
+        End Function
+    End Class
+
+    ''' <summary>
     ''' Holds every row of the first result that has columns; the rows are read when it opens.
     ''' </summary>
     Public Class Recordset
@@ -181,10 +296,10 @@ Namespace ADODB
             If ActiveConnection IsNot Nothing Then mConnection = TryCast(ActiveConnection, Connection)
             If mConnection Is Nothing Then Throw New ArgumentException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.")
             ' A command that returns no rows leaves the recordset closed, as in ADO.
-            mConnection.Run(mSource, Function(command) Load(command))
+            mConnection.Run(mSource, Nothing, mConnection.CommandTimeout, AddressOf Load)
         End Sub
 
-        Friend Function Load(ByVal command As DbCommand) As Integer
+        Friend Function Load(ByVal command As DbCommand, ByVal spelling As Func(Of String, String)) As Integer
             Using reader As DbDataReader = command.ExecuteReader()
                 Do While reader.FieldCount = 0
                     If Not reader.NextResult() Then Return reader.RecordsAffected
@@ -202,7 +317,7 @@ Namespace ADODB
                 ' The later results are run too, so that their errors are seen.
                 While reader.NextResult()
                 End While
-                mFields = New Fields(Me, names)
+                mFields = New Fields(Me, names, spelling)
                 mRows = rows
                 mPosition = 0
                 Return reader.RecordsAffected
@@ -258,20 +373,20 @@ Namespace ADODB
     Public Class Fields
         Private ReadOnly mFields() As Field
 
-        Friend Sub New(ByVal records As Recordset, ByVal names() As String)
+        Friend Sub New(ByVal records As Recordset, ByVal names() As String, ByVal spelling As Func(Of String, String))
             ReDim mFields(names.Length - 1)
             For i As Integer = 0 To names.Length - 1
-                mFields(i) = New Field(records, i, names(i))
+                mFields(i) = New Field(records, i, spelling(names(i)), names(i).Normalize(Text.NormalizationForm.FormKC))
             Next
         End Sub
 
-        ''' <summary>By position (a number) or by name, in any case and width (the database's names are NFKC).</summary>
+        ''' <summary>By position (a number) or by name, in any case and width.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Object) As Field
             Get
                 If TypeOf Index Is String Then
                     Dim name As String = CStr(Index).Normalize(Text.NormalizationForm.FormKC)
                     For Each candidate As Field In mFields
-                        If String.Equals(candidate.Name, name, StringComparison.OrdinalIgnoreCase) Then Return candidate
+                        If String.Equals(candidate.Key, name, StringComparison.OrdinalIgnoreCase) Then Return candidate
                     Next
                 ElseIf Index IsNot Nothing AndAlso IsNumeric(Index) AndAlso CInt(Index) >= 0 AndAlso CInt(Index) < mFields.Length Then
                     Return mFields(CInt(Index))
@@ -291,11 +406,13 @@ Namespace ADODB
         Private ReadOnly mRecords As Recordset
         Private ReadOnly mIndex As Integer
         Private ReadOnly mName As String
+        Friend ReadOnly Key As String   ' the name in NFKC form, for Fields(name)
 
-        Friend Sub New(ByVal records As Recordset, ByVal index As Integer, ByVal name As String)
+        Friend Sub New(ByVal records As Recordset, ByVal index As Integer, ByVal name As String, ByVal key As String)
             mRecords = records
             mIndex = index
             mName = name
+            Me.Key = key
         End Sub
 
         Public ReadOnly Property Name As String

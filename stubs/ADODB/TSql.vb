@@ -2,8 +2,9 @@
 ' SQL Server into what PostgreSQL reads the same way. Only names and syntax are rewritten, and never
 ' inside string literals: names are brought to their NFKC form (SQL Server's Japanese collation
 ' does not tell full-width from half-width letters), [name] brackets, db.dbo.table, TOP n, N'...',
-' the type names of CAST/CONVERT, and UPDATE alias ... FROM table alias INNER JOIN. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text,
-' tsql_convert, ...) are defined by the database script, not here.
+' the type names of CAST/CONVERT, DELETE without FROM, UPDATE alias ... FROM table alias INNER
+' JOIN, and ADO's ? markers. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's
+' styles, + on text, tsql_convert, ...) are defined by the database script, not here.
 Imports System.Text
 
 Namespace ADODB
@@ -20,19 +21,39 @@ Namespace ADODB
         Private Class Token
             Public Kind As TokenKind
             Public Text As String       ' text sent to PostgreSQL
-            Public Word As String       ' identifier as written, for Name tokens
+            Public Word As String       ' identifier in NFKC form, for Name tokens
+            Public Written As String    ' identifier as the program wrote it
             Public Bracketed As Boolean
 
-            Public Sub New(ByVal kind As TokenKind, ByVal text As String, Optional ByVal word As String = Nothing, Optional ByVal bracketed As Boolean = False)
+            Public Sub New(ByVal kind As TokenKind, ByVal text As String, Optional ByVal written As String = Nothing, Optional ByVal bracketed As Boolean = False)
                 Me.Kind = kind
                 Me.Text = text
-                Me.Word = word
+                Me.Written = written
+                If written IsNot Nothing Then Me.Word = written.Normalize(NormalizationForm.FormKC)
                 Me.Bracketed = bracketed
             End Sub
         End Class
 
-        Friend Function Rewrite(ByVal sql As String) As String
+        ''' <summary>
+        ''' With numberMarkers, each ? becomes $1, $2, ... Each name the statement writes is put in
+        ''' written under the name PostgreSQL will report for it (an alias after AS first).
+        ''' </summary>
+        Friend Function Rewrite(ByVal sql As String, ByVal numberMarkers As Boolean, ByVal written As Dictionary(Of String, String)) As String
             Dim tokens As List(Of Token) = Tokenize(sql)
+            Dim marker As Integer = 0
+            For i As Integer = 0 To tokens.Count - 1
+                If numberMarkers AndAlso IsMark(tokens, i, "?") Then
+                    marker += 1
+                    tokens(i).Text = "$" & marker
+                ElseIf IsWord(tokens, i, "DELETE") AndAlso Not IsWord(tokens, PreviousSolid(tokens, i), "THEN") Then
+                    ' DELETE t WHERE ... is DELETE FROM t WHERE ...
+                    Dim target As Integer = NextSolid(tokens, i)
+                    If IsName(tokens, target) AndAlso Not IsWord(tokens, target, "FROM") Then tokens(i).Text &= " FROM"
+                ElseIf tokens(i).Kind = TokenKind.Name Then
+                    Dim folded As String = Fold(tokens(i).Word)
+                    If Not written.ContainsKey(folded) OrElse IsWord(tokens, PreviousSolid(tokens, i), "AS") Then written(folded) = tokens(i).Written
+                End If
+            Next
             JoinQualifiedNames(tokens)
             RewriteTop(tokens)
             RewriteTypes(tokens)
@@ -46,20 +67,16 @@ Namespace ADODB
 
         ' PostgreSQL folds unquoted names to lowercase (ASCII letters only); the database script
         ' creates every name unquoted, so a quoted name must be folded the same way.
-        Private Function QuoteName(ByVal name As String) As String
-            Dim folded As New StringBuilder(name.Length + 2)
-            folded.Append(""""c)
+        Private Function Fold(ByVal name As String) As String
+            Dim folded As New StringBuilder(name.Length)
             For Each c As Char In name
-                If c >= "A"c AndAlso c <= "Z"c Then
-                    folded.Append(ChrW(AscW(c) + 32))
-                ElseIf c = """"c Then
-                    folded.Append("""""")
-                Else
-                    folded.Append(c)
-                End If
+                folded.Append(If(c >= "A"c AndAlso c <= "Z"c, ChrW(AscW(c) + 32), c))
             Next
-            folded.Append(""""c)
             Return folded.ToString()
+        End Function
+
+        Private Function QuoteName(ByVal name As String) As String
+            Return """" & Fold(name).Replace("""", """""") & """"
         End Function
 
         Private Function IsWordChar(ByVal c As Char) As Boolean
@@ -106,17 +123,17 @@ Namespace ADODB
                         ' A literal is the one text that stays as it is.
                         tokens.Add(New Token(TokenKind.Literal, text))
                     Else
-                        Dim inner As String = text.Substring(1, Math.Max(0, text.Length - 2)).Replace(close & close, close).Normalize(NormalizationForm.FormKC)
-                        tokens.Add(New Token(TokenKind.Name, QuoteName(inner), inner, True))
+                        Dim inner As String = text.Substring(1, Math.Max(0, text.Length - 2)).Replace(close & close, close)
+                        tokens.Add(New Token(TokenKind.Name, QuoteName(inner.Normalize(NormalizationForm.FormKC)), inner, True))
                     End If
                 ElseIf IsWordChar(c) Then
                     While j < n AndAlso IsWordChar(sql(j))
                         j += 1
                     End While
-                    Dim word As String = sql.Substring(i, j - i).Normalize(NormalizationForm.FormKC)
+                    Dim word As String = sql.Substring(i, j - i)
                     ' N'...' is a Unicode literal in T-SQL; every literal is Unicode in PostgreSQL.
                     If Not (word.Equals("N", StringComparison.OrdinalIgnoreCase) AndAlso j < n AndAlso sql(j) = "'"c) Then
-                        tokens.Add(New Token(TokenKind.Name, word, word))
+                        tokens.Add(New Token(TokenKind.Name, word.Normalize(NormalizationForm.FormKC), word))
                     End If
                 Else
                     tokens.Add(New Token(TokenKind.Other, c.ToString().Normalize(NormalizationForm.FormKC)))
@@ -177,11 +194,11 @@ Namespace ADODB
                     If tokens(i).Word.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso IsName(tokens, i + 2) Then
                         tokens.RemoveRange(i, 2)
                     ElseIf IsMark(tokens, i + 2, ".") AndAlso IsName(tokens, i + 3) Then
-                        tokens(i) = New Token(TokenKind.Name, QuoteName(tokens(i).Word), tokens(i).Word, True)
+                        tokens(i) = New Token(TokenKind.Name, QuoteName(tokens(i).Word), tokens(i).Written, True)
                         tokens.RemoveAt(i + 2)
                     ElseIf IsName(tokens, i + 2) AndAlso tokens(i + 2).Word.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso
                         IsMark(tokens, i + 3, ".") AndAlso IsName(tokens, i + 4) Then
-                        tokens(i) = New Token(TokenKind.Name, QuoteName(tokens(i).Word), tokens(i).Word, True)
+                        tokens(i) = New Token(TokenKind.Name, QuoteName(tokens(i).Word), tokens(i).Written, True)
                         tokens.RemoveRange(i + 1, 2)
                     End If
                 End If
