@@ -80,7 +80,6 @@ Namespace ADODB
                 If Not IO.File.Exists(file) Then Throw New IO.FileNotFoundException("Could not find file '" & file & "'.", file)
                 Dim target As New SqliteConnectionStringBuilder()
                 target.DataSource = file
-                target.FailIfMissing = True
                 mConnection = New SqliteConnection(target.ConnectionString)
                 mIsPostgres = False
 
