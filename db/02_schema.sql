@@ -203,6 +203,9 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   基準日住所1 varchar(200),
   基準日住所2 varchar(200),
   電話番号 varchar(50),
+  申請方法 varchar(1),
+  代理人氏名 varchar(200),
+  施設入所フラグ varchar(1),
   在留資格 varchar(10),
   在留始期 timestamp,
   在留終期 timestamp,
@@ -403,3 +406,28 @@ CREATE OR REPLACE FUNCTION %I.asfn_税非課(text, text, text) RETURNS varchar
                 ELSE '9' END $b$$f$, s);
   END LOOP;
 END $do$;
+
+-- How the program spells the columns whose names above are the NFKC form: SQL Server would
+-- hand back the name as its table defines it (full-width digits, ＤＶ, ID), and the program
+-- looks some of them up by that exact text (a Hashtable keyed by Field.Name in 個別受付 and
+-- 給付情報個別修正, the history grid's headers). The ADODB stand-in reads this table once per
+-- connection and gives a result column this spelling when the statement itself does not spell
+-- it (see SQL-CONTRACT.md).
+CREATE TABLE IF NOT EXISTS public.tsql_column_spelling (
+  name varchar(128) PRIMARY KEY,
+  spelling varchar(128) NOT NULL
+);
+INSERT INTO public.tsql_column_spelling (name, spelling) VALUES
+  ('キー1', 'キー１'), ('キー2', 'キー２'), ('翻訳1', '翻訳１'), ('翻訳2', '翻訳２'),
+  ('属性1', '属性１'), ('属性2', '属性２'), ('属性3', '属性３'), ('属性4', '属性４'),
+  ('属性5', '属性５'), ('属性6', '属性６'), ('属性7', '属性７'),
+  ('dvフラグ', 'ＤＶフラグ'), ('ユーザーid', 'ユーザーID'), ('除外1', '除外１'),
+  ('現住所1', '現住所１'), ('現住所2', '現住所２'), ('異動先住所1', '異動先住所１'),
+  ('異動先住所2', '異動先住所２'), ('送付先住所1', '送付先住所１'), ('送付先住所2', '送付先住所２'),
+  ('基準日住所1', '基準日住所１'), ('基準日住所2', '基準日住所２'),
+  ('加算項目01', '加算項目０１'), ('加算項目02', '加算項目０２'), ('加算項目03', '加算項目０３'),
+  ('加算項目04', '加算項目０４'), ('加算項目05', '加算項目０５'), ('加算項目06', '加算項目０６'),
+  ('加算項目07', '加算項目０７'), ('加算項目08', '加算項目０８'), ('加算項目09', '加算項目０９'),
+  ('加算項目10', '加算項目１０'), ('加算項目11', '加算項目１１'), ('加算項目12', '加算項目１２'),
+  ('加算項目13', '加算項目１３'), ('加算項目14', '加算項目１４')
+ON CONFLICT (name) DO UPDATE SET spelling = EXCLUDED.spelling;

@@ -2,7 +2,8 @@
 # Creates the EturanKanri database on this machine's PostgreSQL (Debian's package), the stand-in
 # for the program's SQL Server databases (see db/01_compat.sql .. db/03_seed.sql).
 #   db/setup.sh           start PostgreSQL if needed; create role and database if absent and
-#                         load the scripts; quick when all is there already.
+#                         load the scripts; quick when all is there already. A database that
+#                         was loaded from other versions of the scripts is built again.
 #   db/setup.sh --reset   drop the database and create it again from the scripts.
 # Role and password are the ones src/kyuufu.ini names ([DB] User, Password): eturan / eturan.
 # Runs as root (CI), as postgres, or as a user who may sudo to postgres.
@@ -14,6 +15,8 @@ ROLE=eturan
 PASSWORD=eturan
 PORT=5432
 SCRIPTS=(01_compat.sql 02_schema.sql 03_seed.sql)
+# The scripts are UTF-8 whatever the locale of the shell that runs this.
+export PGCLIENTENCODING=UTF8
 
 reset=0
 case "${1:-}" in
@@ -41,7 +44,7 @@ if [ -z "$cluster" ]; then
 fi
 if [ -z "$cluster" ]; then
   ver=$(ls /usr/lib/postgresql | sort -V | tail -1)
-  pg_createcluster --port="$PORT" "$ver" main >/dev/null
+  pg_createcluster --port="$PORT" --locale=C.UTF-8 "$ver" main >/dev/null
   cluster="$ver main down"
 fi
 read -r ver name status <<<"$cluster"
@@ -63,10 +66,15 @@ if [ "$reset" = 1 ]; then
   psql_admin -d postgres -c "DROP DATABASE IF EXISTS $DB WITH (FORCE);"
 fi
 
-# Quick path: the database exists and was loaded from these very scripts.
+# Quick path: the database exists and was loaded from these very scripts. A database loaded
+# from other (older) scripts is built again, as --reset does.
+exists=$(psql_admin -d postgres -tA -c "SELECT 1 FROM pg_database WHERE datname = '$DB';")
 loaded=$(psql_admin -d postgres -tA -c "SELECT shobj_description(oid, 'pg_database') FROM pg_database WHERE datname = '$DB';")
-if [ "$loaded" = "$sum" ]; then
+if [ -n "$exists" ] && [ "$loaded" = "$sum" ]; then
   exit 0
+fi
+if [ -n "$exists" ]; then
+  psql_admin -d postgres -c "DROP DATABASE $DB WITH (FORCE);"
 fi
 
 psql_admin -d postgres <<SQL
@@ -81,11 +89,9 @@ if [ -z "$(psql_admin -d postgres -tA -c "SELECT 1 FROM pg_database WHERE datnam
   psql_admin -d postgres -c "CREATE DATABASE $DB OWNER $ROLE ENCODING 'UTF8' TEMPLATE template0;"
 fi
 
-# The scripts run as the owner role, so the program's login owns every object. They only add
-# what is absent, so a changed script is applied to an existing database as far as that goes;
-# --reset rebuilds it from scratch.
+# The scripts run as the owner role, so the program's login owns every object.
 for f in "${SCRIPTS[@]}"; do
-  as_postgres env PGOPTIONS="-c role=$ROLE -c client_min_messages=warning" \
+  as_postgres env PGCLIENTENCODING=UTF8 PGOPTIONS="-c role=$ROLE -c client_min_messages=warning" \
     psql -X -q -v ON_ERROR_STOP=1 -p "$port" -d "$DB" -f - <"$f" >/dev/null
 done
 psql_admin -d postgres -c "COMMENT ON DATABASE $DB IS '$sum';"
