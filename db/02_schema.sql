@@ -147,7 +147,9 @@ CREATE TABLE IF NOT EXISTS kyuufu_m.メモ情報 (
 );
 
 -- 個人情報: the resident register as imported (C選挙人台帳管理, Cホスト項目設定管理), one row per
--- person. 生年月日 and the other dates are compared with 'yyyy/MM/dd' text, so timestamp.
+-- person. 生年月日 is compared with 'yyyy/MM/dd' text, sorted and given to ASFN_年齢/日付変換,
+-- so timestamp; the other dates are kept as the host file gives them (住民日 and 消除日 are read
+-- back as yyyyMMdd text by 個別受付), so text.
 DO $$
 DECLARE
   s text;
@@ -178,14 +180,14 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   現住所郵便番号 varchar(10),
   現住所1 varchar(200),
   現住所2 varchar(200),
-  住民日 timestamp,
-  住民届出日 timestamp,
+  住民日 varchar(10),
+  住民届出日 varchar(10),
   住定事由コード varchar(10),
-  住定日 timestamp,
-  住定届出日 timestamp,
+  住定日 varchar(10),
+  住定届出日 varchar(10),
   消除事由コード varchar(10),
-  消除日 timestamp,
-  消除届出日 timestamp,
+  消除日 varchar(10),
+  消除届出日 varchar(10),
   異動先自治体コード varchar(10),
   異動先住所コード varchar(20),
   異動先郵便番号 varchar(10),
@@ -207,8 +209,8 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   代理人氏名 varchar(200),
   施設入所フラグ varchar(1),
   在留資格 varchar(10),
-  在留始期 timestamp,
-  在留終期 timestamp,
+  在留始期 varchar(10),
+  在留終期 varchar(10),
   申請書画像ファイル名 varchar(200),
   申請書画像パス varchar(400),
   申請書整理番号 varchar(30),
@@ -216,15 +218,15 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   定額給付額区分 varchar(1),
   定額給付リスト区分 varchar(10),
   定額給付辞退フラグ varchar(1),
-  定額給付辞退日 timestamp,
+  定額給付辞退日 varchar(10),
   臨時給付返金フラグ varchar(1),
-  臨時給付返金日 timestamp,
+  臨時給付返金日 varchar(10),
   臨時給付判定履歴 varchar(50),
   子育て給付金フラグ varchar(1),
   子育て給付辞退フラグ varchar(1),
-  子育て給付辞退日 timestamp,
+  子育て給付辞退日 varchar(10),
   子育て給付返金フラグ varchar(1),
-  子育て給付返金日 timestamp,
+  子育て給付返金日 varchar(10),
   子育て給付判定履歴 varchar(50),
   子育公務員 varchar(1),
   成年被後見人フラグ varchar(1),
@@ -239,7 +241,7 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   その他申請 varchar(1),
   その他申請子育て varchar(1),
   補正登録フラグ varchar(1),
-  修正日 timestamp,
+  修正日 varchar(10),
   修正理由 varchar(200),
   除外1 varchar(10),
   加算項目01 varchar(1), 加算項目02 varchar(1), 加算項目03 varchar(1), 加算項目04 varchar(1),

@@ -160,8 +160,11 @@ INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1
   ('66', '1', '0', '回数', '1', '', '', NULL),
   ('66', '2', '0', '回数', '1', '', '', NULL),
   ('67', '1', '0', '前年度口座不使用', NULL, '0', '0', '0'),
-  -- Z4 日付形式, Z9 和暦元号
-  ('Z4', '1', '0', 'gy年M月d日', NULL, NULL, NULL, NULL),
+  -- Z4 日付形式, Z9 和暦元号 (キー1 the era digit of host files, 翻訳1 its name)
+  -- Z4: 翻訳1 name, 翻訳2 example, 属性1 the format the host file's dates are read with
+  ('Z4', '1', '0', '西暦8桁', '20140401', 'yyyyMMdd', NULL, NULL),
+  ('Z4', '2', '0', '西暦スラッシュ', '2014/04/01', 'yyyy/MM/dd', NULL, NULL),
+  ('Z4', '3', '0', '和暦7桁（元号数字）', '4260401', 'gyyMMdd', NULL, NULL),
   ('Z9', '1', '0', '明治', 'M', '1868/01/25', NULL, NULL),
   ('Z9', '2', '0', '大正', 'T', '1912/07/30', NULL, NULL),
   ('Z9', '3', '0', '昭和', 'S', '1926/12/25', NULL, NULL),
@@ -219,6 +222,9 @@ VALUES
    '1000003', '見本市緑町3番3号', NULL, '000-000-0003',
    '0', '0', '2', '2', '0', '0', '0', '0', '1', '0', '0', '02', '02')
 ON CONFLICT DO NOTHING$q$, s);
+    -- Dates as the host file gives them (yyyyMMdd text).
+    EXECUTE format('UPDATE %I.個人情報 SET 住民日 = CASE WHEN 生年月日 > ''2000-01-01'' THEN to_char(生年月日, ''YYYYMMDD'')'
+                   ' ELSE ''20000401'' END WHERE 住民日 IS NULL', s);
   END LOOP;
 END $$;
 
