@@ -6,6 +6,7 @@
 --   kyuufu_jk [DB] DatabaseJK  受給者DB of the online mode: same tables as kyuufu_j
 --   kyuufu_m  [DB] DatabaseM   メモ情報
 --   kyuufu_rq [DB] DatabaseRQ  ASFN_税非課
+--   臨時福祉給付金_メモ           the memo database's default name: a view of kyuufu_m.メモ情報
 -- Identifiers are unquoted and in Unicode NFKC form (キー1, not キー１): the ADODB stand-in
 -- normalises the program's names the same way, since SQL Server's Japanese collation does not
 -- tell full-width from half-width. Codes the program writes in quotes stay text; numbers it
@@ -145,6 +146,11 @@ CREATE TABLE IF NOT EXISTS kyuufu_m.メモ情報 (
   世帯コード bigint NOT NULL,
   メモ text
 );
+
+-- The memo database's default name (Cデータベース関連定義.DBNAME_DEFAULT_MEMO, used when
+-- [DB] DatabaseM is empty) reaches the same table.
+CREATE SCHEMA IF NOT EXISTS 臨時福祉給付金_メモ;
+CREATE OR REPLACE VIEW 臨時福祉給付金_メモ.メモ情報 AS SELECT * FROM kyuufu_m.メモ情報;
 
 -- 個人情報: the resident register as imported (C選挙人台帳管理, Cホスト項目設定管理), one row per
 -- person. 生年月日 is compared with 'yyyy/MM/dd' text, sorted and given to ASFN_年齢/日付変換,
