@@ -49,6 +49,10 @@ if [ -z "$cluster" ]; then
 fi
 read -r ver name status <<<"$cluster"
 if [ "$status" != online ]; then
+  # In a fresh container nothing has made the socket directory yet.
+  if [ ! -d /var/run/postgresql ] && [ "$(id -u)" = 0 ]; then
+    install -d -o postgres -g postgres -m 2775 /var/run/postgresql
+  fi
   pg_ctlcluster "$ver" "$name" start
 fi
 port=$(pg_lsclusters -h | awk -v v="$ver" -v n="$name" '$1 == v && $2 == n { print $3 }')
