@@ -11,21 +11,23 @@
 -- 受付場所 (v項目名_受付場所): 1 本庁舎, 2 出張所.
 
 INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3) VALUES
-  -- 00 項目種別名: the categories; キー2 '1' lists them in 項目名登録.
-  ('00', '01', '1', '性別', NULL, NULL, NULL, NULL),
-  ('00', '02', '1', '続柄', NULL, NULL, NULL, NULL),
-  ('00', '11', '1', '住定事由', NULL, NULL, NULL, NULL),
-  ('00', '12', '1', '消除事由', NULL, NULL, NULL, NULL),
-  ('00', '22', '1', '町丁目', NULL, NULL, NULL, NULL),
+  -- 00 項目種別名: the categories; キー2 '1' lists them in 項目名登録, which titles the grid's
+  -- columns with 翻訳2 and 属性1..
+  ('00', '01', '1', '性別', '略称', NULL, NULL, NULL),
+  ('00', '02', '1', '続柄', NULL, NULL, '世帯主(1)', NULL),
+  ('00', '11', '1', '住定事由', NULL, 'ホストコード', NULL, NULL),
+  ('00', '12', '1', '消除事由', NULL, 'ホストコード', NULL, NULL),
+  ('00', '22', '1', '町丁目', NULL, 'ホストコード', NULL, NULL),
   ('00', '33', '1', '返戻理由', NULL, NULL, NULL, NULL),
   ('00', '35', '1', '不備理由', NULL, NULL, NULL, NULL),
-  ('00', '39', '1', '定額給付額区分', NULL, NULL, NULL, NULL),
-  ('00', '41', '0', '詳細設定', NULL, NULL, NULL, NULL),
-  ('00', '42', '1', 'ユーザー', NULL, NULL, NULL, NULL),
+  ('00', '39', '1', '定額給付額区分', '給付額', 'ホストコード', '対象(1)', NULL),
+  ('00', '41', '0', '詳細設定', NULL, '設定値', NULL, NULL),
+  ('00', '42', '1', 'ユーザー', '氏名', 'ユーザー区分', NULL, NULL),
   ('00', '43', '1', '自治体', NULL, NULL, NULL, NULL),
   ('00', '44', '1', '受付場所', NULL, NULL, NULL, NULL),
-  ('00', '46', '1', '子育て給付金区分', NULL, NULL, NULL, NULL),
+  ('00', '46', '1', '子育て給付金区分', '給付額', 'ホストコード', '対象(1)', NULL),
   ('00', '47', '1', '基準日', NULL, NULL, NULL, NULL),
+  ('00', '48', '1', '加算対象項目', NULL, NULL, NULL, NULL),
   ('00', '50', '1', '振込み障害理由', NULL, NULL, NULL, NULL),
   ('00', '51', '1', '組戻し理由', NULL, NULL, NULL, NULL),
   ('00', '52', '1', '返金理由', NULL, NULL, NULL, NULL),
