@@ -210,6 +210,65 @@ INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1
   ('Z9', '5', '0', '令和', 'R', '2019/05/01', NULL, NULL)
 ON CONFLICT DO NOTHING;
 
+-- Host file import (Cホストデータ管理): X* are the settings of one kind of file, Y* its items.
+-- The screens only update these rows, never add them, so every item a file may carry is here:
+-- キー1 item code (as C選挙人台帳管理 knows them), 翻訳1 name, 翻訳2 check (date, flag, cNN = code
+-- of 項目名 category NN, nNN = number of up to NN digits, zNN = NN full-width characters, NN =
+-- up to NN characters), 属性1 size of a code, 属性2 order, 属性3 1 = required, 属性4 date
+-- format (Z4 code), 属性5 column in the CSV file, 属性6 length, 属性7 the value meaning "yes".
+-- X1/Y1 住基データ, X2/Y2 住基異動データ (one CSV line per person, UTF-8), XB/YB and XD/YD the
+-- bank accounts of the two benefits.
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 属性1)
+SELECT x.kind, s.code, '0', s.name, s.value
+FROM (VALUES ('X1', 'Host\jyuki.csv'), ('X2', 'Host\idou.csv'),
+             ('XB', 'Host\kouza.csv'), ('XD', 'Host\kouza_k.csv')) AS x(kind, file)
+CROSS JOIN LATERAL (VALUES
+  ('001', 'ホストデータファイル', x.file), ('002', 'レコード長', ''), ('003', '改行コード有無', '1'),
+  ('004', 'ファイル形式', '1'), ('005', '文字コード', '4'), ('006', '日付エラーシステム修正', '0'),
+  ('007', '住所１分割', '0')) AS s(code, name, value)
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3, 属性4, 属性5, 属性6, 属性7)
+SELECT y.kind, i.code, '0', i.name, i.chk, i.size, i.ord, i.req, i.fmt, i.ord, '', i.yes
+FROM (VALUES ('Y1'), ('Y2')) AS y(kind)
+CROSS JOIN (VALUES
+  ('001', '個人番号', 'n15', '', '1', '1', '', ''),
+  ('002', '国籍区分', 'n1', '', '2', '0', '', ''),
+  ('106', '世帯コード', 'n15', '', '3', '1', '', ''),
+  ('801', 'バーコード', 'N20', '', '4', '0', '', ''),
+  ('011', '漢字氏名', '100', '', '5', '0', '', ''),
+  ('012', 'カナ氏名', '100', '', '6', '0', '', ''),
+  ('013', '性別', 'c01', '1', '7', '0', '', ''),
+  ('014', '生年月日', 'date', '', '8', '0', '1', ''),
+  ('107', '続柄コード', 'c02', '2', '9', '0', '', ''),
+  ('108', '続柄名', '50', '', '10', '0', '', ''),
+  ('101', '現住所自治体コード', '10', '', '11', '0', '', ''),
+  ('102', '現住所住所コード', '20', '', '12', '0', '', ''),
+  ('103', '現住所郵便番号', '10', '', '13', '0', '', ''),
+  ('104', '現住所１', '200', '', '14', '0', '', ''),
+  ('105', '現住所２', '200', '', '15', '0', '', ''),
+  ('201', '住民日', 'date', '', '16', '0', '1', ''),
+  ('501', '消除日', 'date', '', '17', '0', '1', ''),
+  ('901', '定額給付額区分', 'c39', '1', '18', '0', '', ''),
+  ('911', '子育て給付金フラグ', 'c46', '1', '19', '0', '', ''),
+  ('931', 'ＤＶフラグ', 'flag', '', '20', '0', '', '1')) AS i(code, name, chk, size, ord, req, fmt, yes)
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3, 属性4, 属性5, 属性6, 属性7)
+SELECT y.kind, i.code, '0', i.name, i.chk, '', i.ord, i.req, '', i.ord, '', ''
+FROM (VALUES ('YB'), ('YD')) AS y(kind)
+CROSS JOIN (VALUES
+  ('001', '個人番号', 'n15', '1', '1'),
+  ('A11', '金融機関コード', 'n4', '2', '0'),
+  ('A12', '支店コード', 'n3', '3', '0'),
+  ('A13', '科目', 'n1', '4', '0'),
+  ('A14', '口座番号', 'n7', '5', '0'),
+  ('A31', 'ゆうちょ銀行金融機関コード', 'n4', '6', '0'),
+  ('A32', 'ゆうちょ銀行記号', 'n5', '7', '0'),
+  ('A33', 'ゆうちょ銀行番号', 'n8', '8', '0'),
+  ('A91', '口座名義人', '100', '9', '0')) AS i(code, name, chk, ord, req)
+ON CONFLICT DO NOTHING;
+
 -- The recipient databases carry a copy of 項目名 (their v項目名_* views read it).
 INSERT INTO kyuufu_j.項目名 SELECT * FROM kyuufu_u.項目名 ON CONFLICT DO NOTHING;
 INSERT INTO kyuufu_jk.項目名 SELECT * FROM kyuufu_u.項目名 ON CONFLICT DO NOTHING;
