@@ -6,6 +6,7 @@
 --   kyuufu_jk [DB] DatabaseJK  受給者DB of the online mode: same tables as kyuufu_j
 --   kyuufu_m  [DB] DatabaseM   メモ情報
 --   kyuufu_rq [DB] DatabaseRQ  ASFN_税非課
+--   臨時福祉給付金_メモ           the memo database's default name: a view of kyuufu_m.メモ情報
 -- Identifiers are unquoted and in Unicode NFKC form (キー1, not キー１): the ADODB stand-in
 -- normalises the program's names the same way, since SQL Server's Japanese collation does not
 -- tell full-width from half-width. Codes the program writes in quotes stay text; numbers it
@@ -146,8 +147,15 @@ CREATE TABLE IF NOT EXISTS kyuufu_m.メモ情報 (
   メモ text
 );
 
+-- The memo database's default name (Cデータベース関連定義.DBNAME_DEFAULT_MEMO, used when
+-- [DB] DatabaseM is empty) reaches the same table.
+CREATE SCHEMA IF NOT EXISTS 臨時福祉給付金_メモ;
+CREATE OR REPLACE VIEW 臨時福祉給付金_メモ.メモ情報 AS SELECT * FROM kyuufu_m.メモ情報;
+
 -- 個人情報: the resident register as imported (C選挙人台帳管理, Cホスト項目設定管理), one row per
--- person. 生年月日 and the other dates are compared with 'yyyy/MM/dd' text, so timestamp.
+-- person. 生年月日 is compared with 'yyyy/MM/dd' text, sorted and given to ASFN_年齢/日付変換,
+-- so timestamp; the other dates are kept as the host file gives them (住民日 and 消除日 are read
+-- back as yyyyMMdd text by 個別受付), so text.
 DO $$
 DECLARE
   s text;
@@ -178,14 +186,14 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   現住所郵便番号 varchar(10),
   現住所1 varchar(200),
   現住所2 varchar(200),
-  住民日 timestamp,
-  住民届出日 timestamp,
+  住民日 varchar(10),
+  住民届出日 varchar(10),
   住定事由コード varchar(10),
-  住定日 timestamp,
-  住定届出日 timestamp,
+  住定日 varchar(10),
+  住定届出日 varchar(10),
   消除事由コード varchar(10),
-  消除日 timestamp,
-  消除届出日 timestamp,
+  消除日 varchar(10),
+  消除届出日 varchar(10),
   異動先自治体コード varchar(10),
   異動先住所コード varchar(20),
   異動先郵便番号 varchar(10),
@@ -203,9 +211,12 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   基準日住所1 varchar(200),
   基準日住所2 varchar(200),
   電話番号 varchar(50),
+  申請方法 varchar(1),
+  代理人氏名 varchar(200),
+  施設入所フラグ varchar(1),
   在留資格 varchar(10),
-  在留始期 timestamp,
-  在留終期 timestamp,
+  在留始期 varchar(10),
+  在留終期 varchar(10),
   申請書画像ファイル名 varchar(200),
   申請書画像パス varchar(400),
   申請書整理番号 varchar(30),
@@ -213,15 +224,15 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   定額給付額区分 varchar(1),
   定額給付リスト区分 varchar(10),
   定額給付辞退フラグ varchar(1),
-  定額給付辞退日 timestamp,
+  定額給付辞退日 varchar(10),
   臨時給付返金フラグ varchar(1),
-  臨時給付返金日 timestamp,
+  臨時給付返金日 varchar(10),
   臨時給付判定履歴 varchar(50),
   子育て給付金フラグ varchar(1),
   子育て給付辞退フラグ varchar(1),
-  子育て給付辞退日 timestamp,
+  子育て給付辞退日 varchar(10),
   子育て給付返金フラグ varchar(1),
-  子育て給付返金日 timestamp,
+  子育て給付返金日 varchar(10),
   子育て給付判定履歴 varchar(50),
   子育公務員 varchar(1),
   成年被後見人フラグ varchar(1),
@@ -236,7 +247,7 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   その他申請 varchar(1),
   その他申請子育て varchar(1),
   補正登録フラグ varchar(1),
-  修正日 timestamp,
+  修正日 varchar(10),
   修正理由 varchar(200),
   除外1 varchar(10),
   加算項目01 varchar(1), 加算項目02 varchar(1), 加算項目03 varchar(1), 加算項目04 varchar(1),
@@ -403,3 +414,28 @@ CREATE OR REPLACE FUNCTION %I.asfn_税非課(text, text, text) RETURNS varchar
                 ELSE '9' END $b$$f$, s);
   END LOOP;
 END $do$;
+
+-- How the program spells the columns whose names above are the NFKC form: SQL Server would
+-- hand back the name as its table defines it (full-width digits, ＤＶ, ID), and the program
+-- looks some of them up by that exact text (a Hashtable keyed by Field.Name in 個別受付 and
+-- 給付情報個別修正, the history grid's headers). The ADODB stand-in reads this table once per
+-- connection and gives a result column this spelling when the statement itself does not spell
+-- it (see SQL-CONTRACT.md).
+CREATE TABLE IF NOT EXISTS public.tsql_column_spelling (
+  name varchar(128) PRIMARY KEY,
+  spelling varchar(128) NOT NULL
+);
+INSERT INTO public.tsql_column_spelling (name, spelling) VALUES
+  ('キー1', 'キー１'), ('キー2', 'キー２'), ('翻訳1', '翻訳１'), ('翻訳2', '翻訳２'),
+  ('属性1', '属性１'), ('属性2', '属性２'), ('属性3', '属性３'), ('属性4', '属性４'),
+  ('属性5', '属性５'), ('属性6', '属性６'), ('属性7', '属性７'),
+  ('dvフラグ', 'ＤＶフラグ'), ('ユーザーid', 'ユーザーID'), ('除外1', '除外１'),
+  ('現住所1', '現住所１'), ('現住所2', '現住所２'), ('異動先住所1', '異動先住所１'),
+  ('異動先住所2', '異動先住所２'), ('送付先住所1', '送付先住所１'), ('送付先住所2', '送付先住所２'),
+  ('基準日住所1', '基準日住所１'), ('基準日住所2', '基準日住所２'),
+  ('加算項目01', '加算項目０１'), ('加算項目02', '加算項目０２'), ('加算項目03', '加算項目０３'),
+  ('加算項目04', '加算項目０４'), ('加算項目05', '加算項目０５'), ('加算項目06', '加算項目０６'),
+  ('加算項目07', '加算項目０７'), ('加算項目08', '加算項目０８'), ('加算項目09', '加算項目０９'),
+  ('加算項目10', '加算項目１０'), ('加算項目11', '加算項目１１'), ('加算項目12', '加算項目１２'),
+  ('加算項目13', '加算項目１３'), ('加算項目14', '加算項目１４')
+ON CONFLICT (name) DO UPDATE SET spelling = EXCLUDED.spelling;

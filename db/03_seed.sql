@@ -11,21 +11,23 @@
 -- 受付場所 (v項目名_受付場所): 1 本庁舎, 2 出張所.
 
 INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3) VALUES
-  -- 00 項目種別名: the categories; キー2 '1' lists them in 項目名登録.
-  ('00', '01', '1', '性別', NULL, NULL, NULL, NULL),
-  ('00', '02', '1', '続柄', NULL, NULL, NULL, NULL),
-  ('00', '11', '1', '住定事由', NULL, NULL, NULL, NULL),
-  ('00', '12', '1', '消除事由', NULL, NULL, NULL, NULL),
-  ('00', '22', '1', '町丁目', NULL, NULL, NULL, NULL),
+  -- 00 項目種別名: the categories; キー2 '1' lists them in 項目名登録, which titles the grid's
+  -- columns with 翻訳2 and 属性1..
+  ('00', '01', '1', '性別', '略称', NULL, NULL, NULL),
+  ('00', '02', '1', '続柄', NULL, NULL, '世帯主(1)', NULL),
+  ('00', '11', '1', '住定事由', NULL, 'ホストコード', NULL, NULL),
+  ('00', '12', '1', '消除事由', NULL, 'ホストコード', NULL, NULL),
+  ('00', '22', '1', '町丁目', NULL, 'ホストコード', NULL, NULL),
   ('00', '33', '1', '返戻理由', NULL, NULL, NULL, NULL),
   ('00', '35', '1', '不備理由', NULL, NULL, NULL, NULL),
-  ('00', '39', '1', '定額給付額区分', NULL, NULL, NULL, NULL),
-  ('00', '41', '0', '詳細設定', NULL, NULL, NULL, NULL),
-  ('00', '42', '1', 'ユーザー', NULL, NULL, NULL, NULL),
+  ('00', '39', '1', '定額給付額区分', '給付額', 'ホストコード', '対象(1)', NULL),
+  ('00', '41', '0', '詳細設定', NULL, '設定値', NULL, NULL),
+  ('00', '42', '1', 'ユーザー', '氏名', 'ユーザー区分', NULL, NULL),
   ('00', '43', '1', '自治体', NULL, NULL, NULL, NULL),
   ('00', '44', '1', '受付場所', NULL, NULL, NULL, NULL),
-  ('00', '46', '1', '子育て給付金区分', NULL, NULL, NULL, NULL),
+  ('00', '46', '1', '子育て給付金区分', '給付額', 'ホストコード', '対象(1)', NULL),
   ('00', '47', '1', '基準日', NULL, NULL, NULL, NULL),
+  ('00', '48', '1', '加算対象項目', NULL, NULL, NULL, NULL),
   ('00', '50', '1', '振込み障害理由', NULL, NULL, NULL, NULL),
   ('00', '51', '1', '組戻し理由', NULL, NULL, NULL, NULL),
   ('00', '52', '1', '返金理由', NULL, NULL, NULL, NULL),
@@ -109,14 +111,50 @@ INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1
   ('42', 'staff', '0', 'staff', '従事者スタッフ', '4', NULL, NULL),
   ('42', 'madoguchi', '0', 'madoguchi', '窓口', '5', NULL, NULL),
   -- 43 自治体: 1 name, 2 mayor, 3 title, 4 application deadline, 5 contact, 6 phone,
-  -- 84 municipality code
+  -- 81 office postcode, 82 office address, 83 section, 84 municipality code
   ('43', '1', '0', '見本市', NULL, NULL, NULL, NULL),
   ('43', '2', '0', '見本　一郎', NULL, NULL, NULL, NULL),
   ('43', '3', '0', '見本市長', NULL, NULL, NULL, NULL),
   ('43', '4', '0', '2027/03/31', NULL, NULL, NULL, NULL),
   ('43', '5', '0', '見本市役所　福祉課　給付金担当', NULL, NULL, NULL, NULL),
   ('43', '6', '0', '000-000-0000', NULL, NULL, NULL, NULL),
+  ('43', '81', '0', '1000000', NULL, NULL, NULL, NULL),
+  ('43', '82', '0', '見本市本町一丁目1番地', NULL, NULL, NULL, NULL),
+  ('43', '83', '0', '福祉課', NULL, NULL, NULL, NULL),
   ('43', '84', '0', '999999', NULL, NULL, NULL, NULL),
+  -- 43, keys 7..22 (臨時福祉給付金) and 57..72 (子育て): the bank transfer file (振込データ出力)
+  ('43', '7', '0', '0000000001', NULL, NULL, NULL, NULL),
+  ('43', '8', '0', 'ﾐﾎﾝｼ', NULL, NULL, NULL, NULL),
+  ('43', '9', '0', 'FURIKOMI.txt', NULL, NULL, NULL, NULL),
+  ('43', '10', '0', '00000', NULL, NULL, NULL, NULL),
+  ('43', '11', '0', '0000000001', NULL, NULL, NULL, NULL),
+  ('43', '12', '0', 'ﾐﾎﾝｼ', NULL, NULL, NULL, NULL),
+  ('43', '13', '0', '1', NULL, NULL, NULL, NULL),
+  ('43', '14', '0', '1234567', NULL, NULL, NULL, NULL),
+  ('43', '15', '0', 'YUCHO.txt', NULL, NULL, NULL, NULL),
+  ('43', '16', '0', '0001', NULL, NULL, NULL, NULL),
+  ('43', '17', '0', '001', NULL, NULL, NULL, NULL),
+  ('43', '18', '0', '21', NULL, NULL, NULL, NULL),
+  ('43', '19', '0', 'ﾐﾎﾝｷﾞﾝｺｳ', NULL, NULL, NULL, NULL),
+  ('43', '20', '0', 'ﾎﾝﾃﾝ', NULL, NULL, NULL, NULL),
+  ('43', '21', '0', '見本銀行', NULL, NULL, NULL, NULL),
+  ('43', '22', '0', '本店', NULL, NULL, NULL, NULL),
+  ('43', '57', '0', '0000000002', NULL, NULL, NULL, NULL),
+  ('43', '58', '0', 'ﾐﾎﾝｼ', NULL, NULL, NULL, NULL),
+  ('43', '59', '0', 'FURIKOMI_K.txt', NULL, NULL, NULL, NULL),
+  ('43', '60', '0', '00000', NULL, NULL, NULL, NULL),
+  ('43', '61', '0', '0000000002', NULL, NULL, NULL, NULL),
+  ('43', '62', '0', 'ﾐﾎﾝｼ', NULL, NULL, NULL, NULL),
+  ('43', '63', '0', '1', NULL, NULL, NULL, NULL),
+  ('43', '64', '0', '7654321', NULL, NULL, NULL, NULL),
+  ('43', '65', '0', 'YUCHO_K.txt', NULL, NULL, NULL, NULL),
+  ('43', '66', '0', '0001', NULL, NULL, NULL, NULL),
+  ('43', '67', '0', '001', NULL, NULL, NULL, NULL),
+  ('43', '68', '0', '21', NULL, NULL, NULL, NULL),
+  ('43', '69', '0', 'ﾐﾎﾝｷﾞﾝｺｳ', NULL, NULL, NULL, NULL),
+  ('43', '70', '0', 'ﾎﾝﾃﾝ', NULL, NULL, NULL, NULL),
+  ('43', '71', '0', '見本銀行', NULL, NULL, NULL, NULL),
+  ('43', '72', '0', '本店', NULL, NULL, NULL, NULL),
   -- 44 受付場所
   ('44', '1', '0', '本庁舎', NULL, NULL, NULL, NULL),
   ('44', '2', '0', '出張所', NULL, NULL, NULL, NULL),
@@ -160,13 +198,75 @@ INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1
   ('66', '1', '0', '回数', '1', '', '', NULL),
   ('66', '2', '0', '回数', '1', '', '', NULL),
   ('67', '1', '0', '前年度口座不使用', NULL, '0', '0', '0'),
-  -- Z4 日付形式, Z9 和暦元号
-  ('Z4', '1', '0', 'gy年M月d日', NULL, NULL, NULL, NULL),
+  -- Z4 日付形式, Z9 和暦元号 (キー1 the era digit of host files, 翻訳1 its name)
+  -- Z4: 翻訳1 name, 翻訳2 example, 属性1 the format the host file's dates are read with
+  ('Z4', '1', '0', '西暦8桁', '20140401', 'yyyyMMdd', NULL, NULL),
+  ('Z4', '2', '0', '西暦スラッシュ', '2014/04/01', 'yyyy/MM/dd', NULL, NULL),
+  ('Z4', '3', '0', '和暦7桁（元号数字）', '4260401', 'gyyMMdd', NULL, NULL),
   ('Z9', '1', '0', '明治', 'M', '1868/01/25', NULL, NULL),
   ('Z9', '2', '0', '大正', 'T', '1912/07/30', NULL, NULL),
   ('Z9', '3', '0', '昭和', 'S', '1926/12/25', NULL, NULL),
   ('Z9', '4', '0', '平成', 'H', '1989/01/08', NULL, NULL),
   ('Z9', '5', '0', '令和', 'R', '2019/05/01', NULL, NULL)
+ON CONFLICT DO NOTHING;
+
+-- Host file import (Cホストデータ管理): X* are the settings of one kind of file, Y* its items.
+-- The screens only update these rows, never add them, so every item a file may carry is here:
+-- キー1 item code (as C選挙人台帳管理 knows them), 翻訳1 name, 翻訳2 check (date, flag, cNN = code
+-- of 項目名 category NN, nNN = number of up to NN digits, zNN = NN full-width characters, NN =
+-- up to NN characters), 属性1 size of a code, 属性2 order, 属性3 1 = required, 属性4 date
+-- format (Z4 code), 属性5 column in the CSV file, 属性6 length, 属性7 the value meaning "yes".
+-- X1/Y1 住基データ, X2/Y2 住基異動データ (one CSV line per person, UTF-8), XB/YB and XD/YD the
+-- bank accounts of the two benefits.
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 属性1)
+SELECT x.kind, s.code, '0', s.name, s.value
+FROM (VALUES ('X1', 'Host\jyuki.csv'), ('X2', 'Host\idou.csv'),
+             ('XB', 'Host\kouza.csv'), ('XD', 'Host\kouza_k.csv')) AS x(kind, file)
+CROSS JOIN LATERAL (VALUES
+  ('001', 'ホストデータファイル', x.file), ('002', 'レコード長', ''), ('003', '改行コード有無', '1'),
+  ('004', 'ファイル形式', '1'), ('005', '文字コード', '4'), ('006', '日付エラーシステム修正', '0'),
+  ('007', '住所１分割', '0')) AS s(code, name, value)
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3, 属性4, 属性5, 属性6, 属性7)
+SELECT y.kind, i.code, '0', i.name, i.chk, i.size, i.ord, i.req, i.fmt, i.ord, '', i.yes
+FROM (VALUES ('Y1'), ('Y2')) AS y(kind)
+CROSS JOIN (VALUES
+  ('001', '個人番号', 'n15', '', '1', '1', '', ''),
+  ('002', '国籍区分', 'n1', '', '2', '0', '', ''),
+  ('106', '世帯コード', 'n15', '', '3', '1', '', ''),
+  ('801', 'バーコード', 'N20', '', '4', '0', '', ''),
+  ('011', '漢字氏名', '100', '', '5', '0', '', ''),
+  ('012', 'カナ氏名', '100', '', '6', '0', '', ''),
+  ('013', '性別', 'c01', '1', '7', '0', '', ''),
+  ('014', '生年月日', 'date', '', '8', '0', '1', ''),
+  ('107', '続柄コード', 'c02', '2', '9', '0', '', ''),
+  ('108', '続柄名', '50', '', '10', '0', '', ''),
+  ('101', '現住所自治体コード', '10', '', '11', '0', '', ''),
+  ('102', '現住所住所コード', '20', '', '12', '0', '', ''),
+  ('103', '現住所郵便番号', '10', '', '13', '0', '', ''),
+  ('104', '現住所１', '200', '', '14', '0', '', ''),
+  ('105', '現住所２', '200', '', '15', '0', '', ''),
+  ('201', '住民日', 'date', '', '16', '0', '1', ''),
+  ('501', '消除日', 'date', '', '17', '0', '1', ''),
+  ('901', '定額給付額区分', 'c39', '1', '18', '0', '', ''),
+  ('911', '子育て給付金フラグ', 'c46', '1', '19', '0', '', ''),
+  ('931', 'ＤＶフラグ', 'flag', '', '20', '0', '', '1')) AS i(code, name, chk, size, ord, req, fmt, yes)
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3, 属性4, 属性5, 属性6, 属性7)
+SELECT y.kind, i.code, '0', i.name, i.chk, '', i.ord, i.req, '', i.ord, '', ''
+FROM (VALUES ('YB'), ('YD')) AS y(kind)
+CROSS JOIN (VALUES
+  ('001', '個人番号', 'n15', '1', '1'),
+  ('A11', '金融機関コード', 'n4', '2', '0'),
+  ('A12', '支店コード', 'n3', '3', '0'),
+  ('A13', '科目', 'n1', '4', '0'),
+  ('A14', '口座番号', 'n7', '5', '0'),
+  ('A31', 'ゆうちょ銀行金融機関コード', 'n4', '6', '0'),
+  ('A32', 'ゆうちょ銀行記号', 'n5', '7', '0'),
+  ('A33', 'ゆうちょ銀行番号', 'n8', '8', '0'),
+  ('A91', '口座名義人', '100', '9', '0')) AS i(code, name, chk, ord, req)
 ON CONFLICT DO NOTHING;
 
 -- The recipient databases carry a copy of 項目名 (their v項目名_* views read it).
@@ -219,6 +319,9 @@ VALUES
    '1000003', '見本市緑町3番3号', NULL, '000-000-0003',
    '0', '0', '2', '2', '0', '0', '0', '0', '1', '0', '0', '02', '02')
 ON CONFLICT DO NOTHING$q$, s);
+    -- Dates as the host file gives them (yyyyMMdd text).
+    EXECUTE format('UPDATE %I.個人情報 SET 住民日 = CASE WHEN 生年月日 > ''2000-01-01'' THEN to_char(生年月日, ''YYYYMMDD'')'
+                   ' ELSE ''20000401'' END WHERE 住民日 IS NULL', s);
   END LOOP;
 END $$;
 
