@@ -81,23 +81,26 @@ Public Enum ProgressCode
     ResultRescission = 2147483646
 
     ''' <summary>
+    ''' Bounds used by frm個別受付 (DoSearch_SetControl): 受付 may be set from 審査001 to 振込001
+    ''' (発送P to 口座登録P) and undone below 発送001 (受付P), as its derived screens check.
+    ''' </summary>
+    審査001 = 発送P
+
+    振込001 = 口座登録P
+
+    発送001 = 受付P
+
+    ''' <summary>
     ''' Other names screens give the same codes. 審査済P, 審査中P and 完了 are the inspection step
-    ''' (the 審査中 result is a 審査P state with 審査結果 審査中). 審査001..振込001 is the span where
-    ''' the accept button works, from 未発送P up to データ作成P, and acceptance can be taken back
-    ''' below 発送001 (before the transfer data is made). 拡張..住行確P are the refund steps, which
-    ''' count as accepted, all of them above 不支給 (辞退P).
+    ''' (the 審査中 result is a 審査P state with 審査結果 審査中). 拡張..住行確P are the refund steps,
+    ''' which count as accepted, all of them above 不支給 (辞退P).
     ''' </summary>
     審査済P = 審査P
     審査中P = 審査P
     完了 = 審査P
-    審査001 = 未発送P
-    振込001 = データ作成P
-    発送001 = データ作成P
     拡張 = 返金対象P
     住行確P = 返金済P
     不支給 = 辞退P
-
-
 
 End Enum
 

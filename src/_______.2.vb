@@ -3,7 +3,7 @@ Option Explicit On
 Partial Public Class frm交付決定書印刷
 	Inherits frm受付系画面ベース
 	Protected mstrエラー内容 As String
-    Private dKyuufuData As List(Of KYUUFU_DATA)
+    Private dKyuufuData As New List(Of KYUUFU_DATA)
     Private max書留番号 As String
     Private headerNum As Long
     Private minSequence As Integer
@@ -38,6 +38,7 @@ Partial Public Class frm交付決定書印刷
             d.口座番号 = mdlACPrin.pKyuufuData(idx).口座番号
             d.口座名義人カナ = mdlACPrin.pKyuufuData(idx).口座名義人カナ
             d.氏名 = mdlACPrin.pKyuufuData(idx).氏名
+            d.送付先氏名 = mdlACPrin.pKyuufuData(idx).氏名
             d.生年月日 = mdlACPrin.pKyuufuData(idx).生年月日
             d.続柄コード = mdlACPrin.pKyuufuData(idx).続柄コード
             d.続柄名 = mdlACPrin.pKyuufuData(idx).続柄名
@@ -49,6 +50,7 @@ Partial Public Class frm交付決定書印刷
             dKyuufuData.Add(d)
         Next
 
+        pRecordCount = dKyuufuData.Count - 1
         GetPrintData2 = True
     End Function
     Private Function CountUp書留番号() As String
