@@ -925,12 +925,6 @@ Public Class MessageDialog
         Return ShowQuestion(frmOwner, strMsgText, bolFocusOK, MessageIconKind.SYS_QUESTION)
     End Function
     ''' <summary>
-    ''' 質問メッセージ(フォーカスはOK側)
-    ''' </summary>
-    Public Overloads Function ShowQuestion(ByVal frmOwner As Form, ByRef strMsgText As String) As Boolean
-        Return ShowQuestion(frmOwner, strMsgText, True)
-    End Function
-    ''' <summary>
     ''' 質問メッセージ
     ''' </summary>
     ''' <param name="frmOwner">メッセージ表示オーナーとなるForm</param>
