@@ -51,8 +51,9 @@ Public Class TextBoxNumber
 				End If
 			End If
 		Next indexCnt
-		'' テキストを置換する。
-		Text = strWork
+		'' テキストを置換する。Mono raises TextChanged even when the same text is set again, so only a
+		'' changed text is set (an unchanged one would recurse without end).
+		If Text <> strWork Then Text = strWork
 
 		'' 規定動作を行う。
 		MyBase.OnTextChanged(e)
