@@ -90,9 +90,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Friend Sub Spool(ByVal text As String, ByVal preview As Boolean)
-            Dim strTitle As String = Path.GetFileNameWithoutExtension(mPath)
-            PrintSpool.WriteText(strTitle, preview, text)
-            PrintSpool.CopyFile(strTitle, preview, mPath)
+            PrintSpool.Print(Path.GetFileNameWithoutExtension(mPath), preview, text, mPath)
         End Sub
     End Class
 

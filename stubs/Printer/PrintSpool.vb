@@ -3,10 +3,12 @@
 ' would print to this class, which writes it as a UTF-8 text file into the folder PRINTOUT beside
 ' the program, where a person can read it. A preview is written the same way, marked in its name.
 '
-'   PrintSpool.Folder                          the PRINTOUT folder (made on first use)
-'   PrintSpool.WriteText(title, preview, text) writes "<time>_<title>[_preview].txt", returns its path
-'   PrintSpool.CopyFile(title, preview, path)  copies a document (e.g. the printed workbook) there as
-'                                              "<time>_<title>[_preview]<extension>", returns its path
+'   PrintSpool.Folder
+'       the folder PRINTOUT beside the program (made when missing)
+'   PrintSpool.Print(title, preview, text[, document])
+'       writes text as "<yyyyMMdd-HHmmss-fff>_<title>[_preview].txt" and, when given, copies the
+'       document file that was printed (a workbook, a database) beside it under the same name with
+'       its own extension; returns the path of the text file
 Imports System.IO
 Imports System.Text
 
@@ -26,34 +28,34 @@ Namespace Printer
             End Get
         End Property
 
-        ''' <summary>Writes the text that would be printed (or previewed) and returns the file's path.</summary>
-        Public Shared Function WriteText(ByVal title As String, ByVal preview As Boolean, ByVal text As String) As String
-            Dim strPath As String = NewPath(title, preview, ".txt")
-            File.WriteAllText(strPath, text, New UTF8Encoding(True))
-            Return strPath
+        ''' <summary>
+        ''' Writes the text that would be printed (or previewed) and a copy of the printed document,
+        ''' if one is given; returns the text file's path.
+        ''' </summary>
+        Public Shared Function Print(ByVal title As String, ByVal preview As Boolean, ByVal text As String,
+                                     Optional ByVal document As String = Nothing) As String
+            Dim strBase As String = NewBase(title, preview, If(document Is Nothing, "", Path.GetExtension(document)))
+            File.WriteAllText(strBase & ".txt", text, New UTF8Encoding(True))
+            If document IsNot Nothing Then
+                File.Copy(document, strBase & Path.GetExtension(document), True)
+            End If
+            Return strBase & ".txt"
         End Function
 
-        ''' <summary>Copies the document that would be printed (or previewed) and returns the copy's path.</summary>
-        Public Shared Function CopyFile(ByVal title As String, ByVal preview As Boolean, ByVal sourcePath As String) As String
-            Dim strPath As String = NewPath(title, preview, Path.GetExtension(sourcePath))
-            File.Copy(sourcePath, strPath, True)
-            Return strPath
-        End Function
-
-        ' A name that sorts by time and does not repeat within one run.
-        Private Shared Function NewPath(ByVal title As String, ByVal preview As Boolean, ByVal extension As String) As String
+        ' A name that sorts by time and is not yet taken (neither as .txt nor with the document's extension).
+        Private Shared Function NewBase(ByVal title As String, ByVal preview As Boolean, ByVal extension As String) As String
             Dim strTitle As String = If(String.IsNullOrEmpty(title), "print", title)
             For Each c As Char In Path.GetInvalidFileNameChars()
                 strTitle = strTitle.Replace(c, "_"c)
             Next
-            Dim strBase As String = Path.Combine(Folder, DateTime.Now.ToString("yyyyMMdd-HHmmss-fff") & "_" & strTitle & If(preview, "_preview", ""))
-            Dim strPath As String = strBase & extension
+            Dim strStart As String = Path.Combine(Folder, DateTime.Now.ToString("yyyyMMdd-HHmmss-fff") & "_" & strTitle & If(preview, "_preview", ""))
+            Dim strBase As String = strStart
             Dim intNo As Integer = 1
-            While File.Exists(strPath)
+            While File.Exists(strBase & ".txt") OrElse (extension <> "" AndAlso File.Exists(strBase & extension))
                 intNo += 1
-                strPath = strBase & "(" & intNo & ")" & extension
+                strBase = strStart & "(" & intNo & ")"
             End While
-            Return strPath
+            Return strBase
         End Function
 
     End Class
