@@ -1,5 +1,0 @@
-' Stand-in placeholder: filled by its own issue.
-Namespace ElTabelleStandIn
-    Friend Module Placeholder
-    End Module
-End Namespace
