@@ -111,15 +111,14 @@ Namespace GrapeCity.Win.ElTabelle.Editors
             Return Editor.ValueOf(Convert.ToString(formattedValue, CultureInfo.CurrentCulture))
         End Function
 
-        Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
-            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
-            Dim objCombo As ComboBox = TryCast(DataGridView.EditingControl, ComboBox)
-            If objCombo IsNot Nothing AndAlso Editor IsNot Nothing Then
-                objCombo.DropDownStyle = If(Editor.Editable, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
-                Dim strText As String = Convert.ToString(initialFormattedValue, CultureInfo.CurrentCulture)
-                objCombo.SelectedIndex = objCombo.Items.IndexOf(strText)
-                If Editor.Editable AndAlso objCombo.SelectedIndex < 0 Then objCombo.Text = strText
-            End If
+        ''' <summary>Sets up the drop-down list that edits this cell (Sheet calls it when editing starts).</summary>
+        Friend Sub PrepareCombo(ByVal combo As ComboBox)
+            If Editor Is Nothing Then Return
+            combo.DropDownStyle = If(Editor.Editable, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+            If Editor.DropDownWidth > 0 Then combo.DropDownWidth = Editor.DropDownWidth
+            Dim strText As String = Editor.TextOf(Value)
+            combo.SelectedIndex = combo.Items.IndexOf(strText)
+            If Editor.Editable AndAlso combo.SelectedIndex < 0 Then combo.Text = strText
         End Sub
     End Class
 

@@ -22,6 +22,7 @@ Namespace GrapeCity.Win.ElTabelle
         Private mEditType As EditType = EditType.Normal
         Private mCellRange As New Range(0, 0, 0, 0)
         Private mWriting As Integer = 0
+        Private mEditStartText As String = Nothing
         Private mClipMode As DataTransferMode = DataTransferMode.Value
         Private mHighlightEditText As Boolean = True
         Private mAllowCellOverflow As Boolean = False
@@ -77,6 +78,7 @@ Namespace GrapeCity.Win.ElTabelle
             AddHandler mGrid.CellValueChanged, AddressOf Grid_CellValueChanged
             AddHandler mGrid.CellBeginEdit, AddressOf Grid_CellBeginEdit
             AddHandler mGrid.CellPainting, AddressOf Grid_CellPainting
+            AddHandler mGrid.EditingControlShowing, AddressOf Grid_EditingControlShowing
             AddHandler mGrid.DataError, Sub(s, e) e.ThrowException = False
         End Sub
 
@@ -85,6 +87,13 @@ Namespace GrapeCity.Win.ElTabelle
                 Return New Size(320, 200)
             End Get
         End Property
+
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            ' Mono's DataGridView ends the current edit when the form first makes its BindingContext,
+            ' which its combo cell asks for as its editing starts: made here, before any editing.
+            If mGrid.BindingContext Is Nothing Then Return
+        End Sub
 
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
             MyBase.OnGotFocus(e)
@@ -430,7 +439,11 @@ Namespace GrapeCity.Win.ElTabelle
                         objNew.Style = objCell.Style
                         objNew.Tag = objCell.Tag
                         Dim objValue As Object = objCell.Value
-                        mGrid.Rows(objCell.RowIndex).Cells(objCell.ColumnIndex) = objNew
+                        Dim objCells As DataGridViewCellCollection = mGrid.Rows(objCell.RowIndex).Cells
+                        Dim intColumn As Integer = objCell.ColumnIndex
+                        objCells(intColumn) = objNew
+                        ' Mono's DataGridView inserts the new cell before the old one: drop the old one.
+                        If objCells.Count > mGrid.ColumnCount Then objCells.RemoveAt(intColumn + 1)
                         objNew.Value = objValue
                     Next
                 Finally
@@ -478,16 +491,41 @@ Namespace GrapeCity.Win.ElTabelle
             Friend Bottom As BorderLine
         End Class
 
+        ''' <summary>
+        ''' Paints a cell: its text is drawn here, clipped at the cell, because the grid under Mono draws
+        ''' no text at all in a row lower than the font's line; then the lines that SetBorder set.
+        ''' </summary>
         Private Sub Grid_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
-            Dim objBorder As CellBorder = TryCast(mGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag, CellBorder)
-            If objBorder Is Nothing Then Return
-            e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+            e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
             Dim objBounds As Rectangle = e.CellBounds
-            DrawLine(e.Graphics, objBorder.Left, objBounds.Left, objBounds.Top, objBounds.Left, objBounds.Bottom - 1)
-            DrawLine(e.Graphics, objBorder.Top, objBounds.Left, objBounds.Top, objBounds.Right - 1, objBounds.Top)
-            DrawLine(e.Graphics, objBorder.Right, objBounds.Right - 1, objBounds.Top, objBounds.Right - 1, objBounds.Bottom - 1)
-            DrawLine(e.Graphics, objBorder.Bottom, objBounds.Left, objBounds.Bottom - 1, objBounds.Right - 1, objBounds.Bottom - 1)
+            If (e.PaintParts And DataGridViewPaintParts.ContentForeground) <> 0 Then
+                Dim strText As String = Convert.ToString(e.FormattedValue, CultureInfo.CurrentCulture)
+                If strText <> "" Then
+                    Dim blnSelected As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
+                    Using objFormat As New StringFormat(StringFormatFlags.NoWrap)
+                        objFormat.LineAlignment = StringAlignment.Center
+                        objFormat.Trimming = StringTrimming.EllipsisCharacter
+                        Select Case e.CellStyle.Alignment
+                            Case DataGridViewContentAlignment.TopCenter, DataGridViewContentAlignment.MiddleCenter, DataGridViewContentAlignment.BottomCenter
+                                objFormat.Alignment = StringAlignment.Center
+                            Case DataGridViewContentAlignment.TopRight, DataGridViewContentAlignment.MiddleRight, DataGridViewContentAlignment.BottomRight
+                                objFormat.Alignment = StringAlignment.Far
+                        End Select
+                        Using objBrush As New SolidBrush(If(blnSelected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor))
+                            Dim objText As New RectangleF(objBounds.Left + 2, objBounds.Top, objBounds.Width - 4, objBounds.Height - 1)
+                            e.Graphics.DrawString(strText, e.CellStyle.Font, objBrush, objText, objFormat)
+                        End Using
+                    End Using
+                End If
+            End If
+            Dim objBorder As CellBorder = TryCast(mGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag, CellBorder)
+            If objBorder IsNot Nothing Then
+                DrawLine(e.Graphics, objBorder.Left, objBounds.Left, objBounds.Top, objBounds.Left, objBounds.Bottom - 1)
+                DrawLine(e.Graphics, objBorder.Top, objBounds.Left, objBounds.Top, objBounds.Right - 1, objBounds.Top)
+                DrawLine(e.Graphics, objBorder.Right, objBounds.Right - 1, objBounds.Top, objBounds.Right - 1, objBounds.Bottom - 1)
+                DrawLine(e.Graphics, objBorder.Bottom, objBounds.Left, objBounds.Bottom - 1, objBounds.Right - 1, objBounds.Bottom - 1)
+            End If
             e.Handled = True
         End Sub
 
@@ -522,7 +560,11 @@ Namespace GrapeCity.Win.ElTabelle
                 Dim objRowX As DataGridViewRow = DirectCast(x, DataGridViewRow)
                 Dim objRowY As DataGridViewRow = DirectCast(y, DataGridViewRow)
                 For Each objItem As SortItem In mItems
-                    Dim intResult As Integer = CompareText(mSheet.TextOf(objRowX.Cells(objItem.Index)), mSheet.TextOf(objRowY.Cells(objItem.Index)), objItem.CaseSensitive)
+                    Dim strX As String = mSheet.TextOf(objRowX.Cells(objItem.Index)).Trim
+                    Dim strY As String = mSheet.TextOf(objRowY.Cells(objItem.Index)).Trim
+                    ' Empty cells go last in either order.
+                    If (strX = "") <> (strY = "") Then Return If(strX = "", 1, -1)
+                    Dim intResult As Integer = CompareText(strX, strY, objItem.CaseSensitive)
                     If intResult <> 0 Then
                         Return If(objItem.Order = SortOrder.Descending, -intResult, intResult)
                     End If
@@ -531,11 +573,8 @@ Namespace GrapeCity.Win.ElTabelle
                 Return objRowX.Index.CompareTo(objRowY.Index)
             End Function
 
-            ''' <summary>Empty cells go last; numbers compare as numbers, other text as text.</summary>
+            ''' <summary>Numbers compare as numbers, other text as text.</summary>
             Private Shared Function CompareText(ByVal strX As String, ByVal strY As String, ByVal blnCaseSensitive As Boolean) As Integer
-                If strX.Trim = "" OrElse strY.Trim = "" Then
-                    Return (strX.Trim = "").CompareTo(strY.Trim = "") * -1
-                End If
                 Dim decX As Decimal
                 Dim decY As Decimal
                 If Decimal.TryParse(strX, NumberStyles.Number, CultureInfo.CurrentCulture, decX) AndAlso Decimal.TryParse(strY, NumberStyles.Number, CultureInfo.CurrentCulture, decY) Then
@@ -618,11 +657,22 @@ Namespace GrapeCity.Win.ElTabelle
         Private Sub Grid_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
             If mEditType = EditType.ReadOnly OrElse CBool(mGrid.Columns(e.ColumnIndex).Tag) Then
                 e.Cancel = True
+            Else
+                mEditStartText = TextOf(GridCell(e.ColumnIndex, e.RowIndex))
+            End If
+        End Sub
+
+        Private Sub Grid_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+            Dim objCombo As Editors.ComboCell = TryCast(mGrid.CurrentCell, Editors.ComboCell)
+            If objCombo IsNot Nothing AndAlso TypeOf e.Control Is ComboBox Then
+                objCombo.PrepareCombo(DirectCast(e.Control, ComboBox))
             End If
         End Sub
 
         Private Sub Grid_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             If mWriting > 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' Leaving a cell's editing without a change is no change.
+            If TextOf(GridCell(e.ColumnIndex, e.RowIndex)) = mEditStartText Then Return
             RaiseEvent ValueChanged(Me, New ValueChangedEventArgs(New Position(e.ColumnIndex, e.RowIndex)))
         End Sub
 #End Region
