@@ -918,6 +918,16 @@ Public Class MessageDialog
     ''' </summary>
     ''' <param name="frmOwner">メッセージ表示オーナーとなるForm</param>
     ''' <param name="strMsgText">表示メッセージ本体</param>
+    ''' <returns>True:選択で「OK」が選ばれた場合</returns>
+    ''' <remarks>フォーカスは OK ボタンに当てます。</remarks>
+    Public Overloads Function ShowQuestion(ByVal frmOwner As Form, ByRef strMsgText As String) As Boolean
+        Return ShowQuestion(frmOwner, strMsgText, True)
+    End Function
+    ''' <summary>
+    ''' 質問メッセージ
+    ''' </summary>
+    ''' <param name="frmOwner">メッセージ表示オーナーとなるForm</param>
+    ''' <param name="strMsgText">表示メッセージ本体</param>
     ''' <param name="bolFocusOK">Wait中フォーカスがOK側にあたっている時Trueを指す</param>
     ''' <returns>True:選択で「OK」が選ばれた場合</returns>
     ''' <remarks></remarks>

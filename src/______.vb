@@ -17,6 +17,13 @@ Public Class frm返戻一括更新
         End Select
     End Sub
 
+    ''' <summary>
+    ''' 返戻のモードで開きます。
+    ''' </summary>
+    Friend Sub New()
+        Me.New(返戻一括画面モード.返戻)
+    End Sub
+
     Private mFormMode As 返戻一括画面モード
     Friend Enum 返戻一括画面モード
         返戻
@@ -181,7 +188,7 @@ Public Class frm返戻一括更新
                 ElseIf enmProgress = ProgressCode.ResultRescission Then
                     '※再審査結果の更新
                     strBuf &= " SET [状態フラグ]=" & CType(ProgressCode.審査済P, Integer).ToString & _
-                    ",[審査結果]='" & CType(ResultMode.審査結果restoreN, Integer).ToString & "'"
+                    ",[審査結果]='" & CType(InspectResultCode.不支給, Integer).ToString & "'"
                 Else
                     ' The return date is stamped only when the new status is 返戻P, but the reason
                     ' code is written for every other status in this branch.

@@ -97,7 +97,7 @@ Public Class frm不支給一括更新
                         End Select
 
                         strSQL = "UPDATE " & TableRecipient("個人情報") _
-                                & " SET " & strTempName & "='" & CInt(ApplicationCategory.不支給).ToString & "'"
+                                & " SET " & strTempName & "='" & CInt(PersonDeclineCode.不支給).ToString & "'"
                         strSQL &= " WHERE [個人番号]=" & infTarget.個人番号L(index).ToString
                         strSQL &= " AND [世帯コード]=" & infTarget.世帯コードL.ToString
                         strSQL &= ";"

@@ -2692,6 +2692,17 @@ Partial Public Class frm受付一括系ベース
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
+    ''' <summary>
+    ''' 世帯の中にオンライン申請済み（その他申請が 1 以上）の人がいるか
+    ''' </summary>
+    ''' <param name="infData">確認するデータ DataSearchTemp</param>
+    ''' <returns>True=オンライン申請済みの人がいる</returns>
+    ''' <remarks></remarks>
+    Protected Function IsOnline(ByVal infData As DataSearchTemp) As Boolean
+        If infData.その他申請I Is Nothing Then Return False
+        Return infData.その他申請I.Any(Function(intその他申請) intその他申請 > 0)
+    End Function
+
     Protected Overridable Function ValidateLoadState_Error_Person_Fammily(ByVal infData As frm受付一括系ベース.DataSearchTemp) As String
         ' The online rejection can be turned off per government through ExturnOnline.
         If ExturnOnline AndAlso IsOnline(infData) Then
