@@ -283,6 +283,7 @@ Public Class frm日別進捗一覧
             excel.Cell(("**期間")).Str = C日付.和暦変換(d開始日, "gy年M月d日") & "～" & C日付.和暦変換(d終了日, "gy年M月d日")
 
             Dim posDgv As System.Drawing.Size = excel.GetVarNamePos("**dgvDaily", 0)
+            excel.Pos(posDgv.Width, posDgv.Height).Str = "日付"
             For colCnt As Integer = 0 To dgvDaily.ColumnCount - 1
                 excel.Pos(posDgv.Width + colCnt + 1, posDgv.Height).Str = CStr(dgvDaily.Columns(colCnt).HeaderCell.Value)
             Next colCnt
