@@ -1,0 +1,231 @@
+Imports System.Windows.Forms
+
+' The batch screens on frm受付一括系ベース (issue 14: 振込OK一括, one step and one refusal; issue 16:
+' オンライン給付一括) and the selections of 受付状況詳細印刷 and 日別進捗一覧 (issue 16), against the
+' PostgreSQL database that kyuufu.ini names. The tests add their own households (世帯コード
+' 999140001 to 999140004, dates in May 2031) and remove them afterwards.
+Public Class 一括画面Tests
+    Implements IDisposable
+
+    Private Const FAMILY As Long = 999140001
+
+    ' Reaches the Protected members that the screens' own buttons use.
+    Private Class 振込OK一括 : Inherits frm振込OK一括
+        Public Function Read(ByVal lngFamily As Long) As Integer
+            txtBarcode.Text = barcodeOf(lngFamily)
+            DoSearch(txtBarcode)
+            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+        End Function
+        Public Function Apply() As Boolean
+            Return UpdateAction(New DataUpdateSetTemp)
+        End Function
+    End Class
+
+    Private Class オンライン給付一括 : Inherits frmオンライン給付一括
+        Public Function Read(ByVal lngFamily As Long) As Integer
+            txtBarcode.Text = barcodeOf(lngFamily)
+            DoSearch(txtBarcode)
+            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+        End Function
+        Public Function Apply() As Boolean
+            Return UpdateAction(New DataUpdateSetTemp)
+        End Function
+    End Class
+
+    Private Class 受付状況詳細 : Inherits frm受付状況詳細印刷
+        Public Function Rows() As List(Of String)
+            Assert.True(CheckInput())
+            Assert.True(GetPrintData())
+            Return dDetailData.Select(Function(d) d.日付.ToString("MMdd") & " " & d.状態 & " " & d.世帯コード & " " & d.氏名).ToList()
+        End Function
+    End Class
+
+    Private Class 日別進捗 : Inherits frm日別進捗一覧
+        Public Function Counts() As Long(,)
+            Assert.True(checkInput())
+            Assert.True(getDailyData())
+            Return dDailyData
+        End Function
+    End Class
+
+    ' Every modal form is closed as it opens; a MessageDialog's text is kept.
+    Private ReadOnly mMessages As New List(Of String)
+    Private WithEvents mCloser As New Timer() With {.Interval = 100}
+
+    Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal Then
+                If TypeOf f Is MessageDialog Then mMessages.Add(DirectCast(f, MessageDialog).MessageText)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function barcodeOf(ByVal lngFamily As Long) As String
+        Return lngFamily.ToString() & "0"
+    End Function
+
+    Public Sub New()
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        gobjDB = New CDB()
+        gobjDB.ConServer = gobjIni情報.DB_Server
+        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
+        gobjDB.ConUserID = gobjIni情報.DB_User
+        gobjDB.ConPassword = gobjIni情報.DB_Password
+        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
+        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "1"}
+        gSystemMode = 0
+        g受付場所コード = "01"
+        g受付場所名 = "本庁"
+        removeHouseholds()
+        mCloser.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mCloser.Stop()
+        removeHouseholds()
+        gobjDB.CloseDataBase()
+    End Sub
+
+    Private Sub execute(ByVal strSQL As String)
+        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
+    End Sub
+
+    Private Function readValue(ByVal strSQL As String) As Object
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect(strSQL, rs), gobjDB.エラー内容)
+        Try
+            Return If(rs.EOF, Nothing, rs.Fields(0).Value)
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
+    Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
+        Return CStr(readValue("SELECT [" & strColumn & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & lngFamily & ";")).Trim()
+    End Function
+
+    Private Sub removeHouseholds()
+        Dim strWhere As String = " WHERE [世帯コード] BETWEEN " & FAMILY & " AND " & (FAMILY + 3) & ";"
+        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "振込情報", "定額給付情報"}
+            execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
+        Next
+        execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
+    End Sub
+
+    ' One household of one person; strSet overrides columns of 定額給付情報 (状態フラグ 発送済み by default).
+    Private Sub addHousehold(ByVal lngFamily As Long, ByVal strName As String, ByVal strOnline As String, ByVal strSet As String)
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") &
+                "([種別コード],[国籍区分],[世帯コード],[バーコード],[支給番号],[代表者番号],[状態フラグ],[世帯人数],[給付額計],[受付場所コード])" &
+                "VALUES(0,0," & lngFamily & ",'" & barcodeOf(lngFamily) & "'," & lngFamily & "," & lngFamily & ",1,1,0,'1');")
+        If strSet <> "" Then
+            execute("UPDATE " & gobjDBRelate.TableAccept("定額給付情報") & " SET " & strSet & " WHERE [世帯コード]=" & lngFamily & ";")
+        End If
+        execute("INSERT INTO " & gobjDBRelate.TableRecipient("個人情報") &
+                "([国籍区分],[世帯コード],[個人番号],[バーコード],[漢字氏名],[カナ氏名],[生年月日],[性別],[続柄コード],[住民区分],[定額給付額区分],[その他申請])" &
+                "VALUES(0," & lngFamily & "," & lngFamily & ",'" & barcodeOf(lngFamily) & "','" & strName & "','ｲｯｶﾂ','19800101','1','02','0','1'," &
+                If(strOnline Is Nothing, "NULL", "'" & strOnline & "'") & ");")
+    End Sub
+
+    <Fact>
+    Public Sub 振込OK一括_sets_the_listed_households_transferred_with_history()
+        For i As Integer = 0 To 1
+            addHousehold(FAMILY + i, "振込　" & i, Nothing, "[状態フラグ]=7,[給付方法]='1',[振込み日]='2031-05-10'")
+        Next
+        Using form As New 振込OK一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            Assert.Equal(2, form.Read(FAMILY + 1))
+            Assert.True(form.Apply())
+        End Using
+        For i As Integer = 0 To 1
+            Assert.Equal("8", household(FAMILY + i, "状態フラグ"))
+            Assert.Equal("0", household(FAMILY + i, "振込み結果"))
+            Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & (FAMILY + i) & ";")) > 0)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub 振込OK一括_refuses_a_household_not_in_データ作成()
+        addHousehold(FAMILY, "受付　前", Nothing, "")
+        Using form As New 振込OK一括()
+            form.Show()
+            Application.DoEvents()
+            Assert.Equal(0, form.Read(FAMILY))
+        End Using
+        Assert.Contains("進捗状況が振込データ作成ではありません。", mMessages)
+        Assert.Equal("1", household(FAMILY, "状態フラグ"))
+    End Sub
+
+    <Fact>
+    Public Sub オンライン給付一括_marks_online_households_paid_and_refuses_one_without()
+        addHousehold(FAMILY, "電子　一", "1", "")
+        addHousehold(FAMILY + 1, "電子　二", "2", "")
+        addHousehold(FAMILY + 2, "紙　三", Nothing, "")
+        Using form As New オンライン給付一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.Read(FAMILY + 1)
+            Assert.Equal(2, form.Read(FAMILY + 2))
+            Assert.True(form.Apply())
+        End Using
+        Assert.Contains("オンライン申請の対象者ではありません。", mMessages)
+        For i As Integer = 0 To 1
+            Assert.Equal("8", household(FAMILY + i, "状態フラグ"))
+            Assert.Equal("3", household(FAMILY + i, "給付方法"))
+            Assert.Equal("0", household(FAMILY + i, "振込み結果"))
+            Assert.Equal("4", CStr(readValue("SELECT [支給方法区分] FROM " & gobjDBRelate.TableAccept("振込情報") & " WHERE [世帯コード]=" & (FAMILY + i) & ";")).Trim())
+        Next
+        Assert.Equal("1", household(FAMILY + 2, "状態フラグ"))
+    End Sub
+
+    ' 受付 on the 1st and 2nd, 審査OK on the 3rd, an NG review and a 受付 outside the period.
+    Private Sub addDatedHouseholds()
+        addHousehold(FAMILY, "日付　一", Nothing, "[受付日]='2031-05-01'")
+        addHousehold(FAMILY + 1, "日付　二", Nothing, "[受付日]='2031-05-02',[審査日]='2031-05-03',[審査結果]=0")
+        addHousehold(FAMILY + 2, "日付　三", Nothing, "[受付日]='2031-05-04',[審査日]='2031-05-03',[審査結果]=1")
+    End Sub
+
+    <Fact>
+    Public Sub 受付状況詳細印刷_lists_each_application_of_the_chosen_states_in_the_period()
+        addDatedHouseholds()
+        Using form As New 受付状況詳細()
+            form.Show()
+            Application.DoEvents()
+            form.txt日付開始.Text = "2031/05/01"
+            form.txt日付終了.Text = "2031/05/03"
+            form.chk2_1.Checked = True
+            form.chk1_3.Checked = True
+            form.chk1_4.Checked = True
+            Assert.Equal(New String() {"0501 受付済み " & FAMILY & " 日付　一",
+                                       "0502 受付済み " & (FAMILY + 1) & " 日付　二",
+                                       "0503 審査OK分 " & (FAMILY + 1) & " 日付　二"},
+                         form.Rows().Where(Function(r) r.Contains("日付　")).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 日別進捗一覧_counts_受付_審査_振込_per_day_of_the_period()
+        addDatedHouseholds()
+        Using form As New 日別進捗()
+            form.Show()
+            Application.DoEvents()
+            form.txt日付開始.Text = "2031/05/01"
+            form.txt日付終了.Text = "2031/05/04"
+            Dim counts As Long(,) = form.Counts()
+            Assert.Equal(3, UBound(counts, 1))
+            Assert.Equal({1L, 1L, 0L, 1L}, Enumerable.Range(0, 4).Select(Function(d) counts(d, 0)).ToArray())
+            Assert.Equal({0L, 0L, 2L, 0L}, Enumerable.Range(0, 4).Select(Function(d) counts(d, 1)).ToArray())
+            Assert.Equal(0L, Enumerable.Range(0, 4).Sum(Function(d) counts(d, 2)))
+        End Using
+    End Sub
+
+End Class
