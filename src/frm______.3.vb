@@ -424,9 +424,9 @@ Public Class frm対象者リスト
             If gSystemMode = DATA_KIND.CHIIKI_LIFE Then
                 ' Rows where the flag is NULL also drop out, since a comparison with NULL is not
                 ' true.
-                sWhere2 = " (" & 受給者ＤＢ物理名 & "[個人情報].[定額給付辞退フラグ] <> '" & CInt(DATA_JITAI.辞退).ToString & "')"
+                sWhere2 = " (" & 受給者ＤＢ物理名 & "[個人情報].[定額給付辞退フラグ] <> '" & CInt(PersonDeclineCode.辞退).ToString & "')"
             ElseIf gSystemMode = DATA_KIND.KOUSEI Then
-                sWhere2 = " (" & 受給者ＤＢ物理名 & "[個人情報].[子育て給付辞退フラグ] <> '" & CInt(DATA_JITAI.辞退).ToString & "')"
+                sWhere2 = " (" & 受給者ＤＢ物理名 & "[個人情報].[子育て給付辞退フラグ] <> '" & CInt(PersonDeclineCode.辞退).ToString & "')"
             End If
             sSQL = sSQL & sWhere2
         End If
