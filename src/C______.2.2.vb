@@ -79,7 +79,7 @@ Public Class C詳細設定管理
                 ' An unknown code is ignored. If a code appears twice, the later row's value is
                 ' kept. On a failed search no field is changed.
                 For intLoop As Integer = 0 To .項目名件数 - 1
-                    With .Item(intLoop)
+                    With .項目名(intLoop)
                         表示方法 = .属性１
                         Select Case .キー１
                             Case mc帳票ファイル出力先

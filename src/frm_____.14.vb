@@ -185,7 +185,7 @@ Public Class frm銀行マスタ
             setState(pnlTarget, 0, strState)
         Else
             '進捗表示を決定
-            setState(pnlTarget, (intCurrent / intMax), strState)
+            setState(pnlTarget, CSng(intCurrent / intMax), strState)
         End If
 
     End Sub

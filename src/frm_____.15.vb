@@ -99,10 +99,10 @@ Public Class frm項目名登録
 
             '項目種別名一覧情報の取得
             For i = 0 To .項目名件数 - 1
-                objコンボアイテム.アイテム追加(.Item(i).翻訳１, .Item(i).キー１)
+                objコンボアイテム.アイテム追加(.項目名(i).翻訳１, .項目名(i).キー１)
                 ' Kept in combo order, so the combo's SelectedIndex can index this array in
                 ' 項目名設定表示.
-                mobj項目種別(i) = .Item(i)
+                mobj項目種別(i) = .項目名(i)
             Next
 
             objコンボアイテム.コンボ設定(cbo種別)
@@ -157,7 +157,7 @@ Public Class frm項目名登録
             elt項目名.MaxRows = .項目名件数
 
             For i = 0 To .項目名件数 - 1
-                With .Item(i)
+                With .項目名(i)
                     elt項目名.Item(col.項目CD, i).Value = .キー１
 
                     elt項目名.Item(col.項目名, i).Value = .翻訳１

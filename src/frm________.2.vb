@@ -149,7 +149,7 @@ Partial Public Class frm口座情報取り込み
 		End With
 
 		'ホスト項目設定クラスのインスタンス生成
-		mobj項目設定管理 = New Cホスト項目設定管理
+		mobj項目設定管理 = New Cホスト項目設定管理(False, False)
 		With mobj項目設定管理
 			.口座取り込み用初期設定(mSystemMode, mint国籍区分)
 
