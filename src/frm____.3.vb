@@ -39,6 +39,11 @@ Public Class frm履歴情報
 #End Region
 
 #Region " イベント "
+    ''' <summary>From the main menu: no barcode, so the screen is not locked to one household.</summary>
+    Public Sub New()
+        Me.New(Nothing)
+    End Sub
+
     Public Sub New(ByRef strバーコード As String)
 
         ' この呼び出しはデザイナーで必要です。
