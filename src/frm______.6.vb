@@ -319,7 +319,7 @@ Public Class frm受付一括更新
         If (eProgress = ProgressCode.None) Then
             strSQL &= " SET [状態フラグ]=" & CInt(infTarget.進捗状況I).ToString
         ElseIf (eProgress = ProgressCode.ResultRescission) Then
-            strSQL &= " SET [状態フラグ]=" & CInt(ProgressCode.審査P).ToString & ",[審査結果]='" & CInt(ResultCode.No).ToString & "'"
+            strSQL &= " SET [状態フラグ]=" & CInt(ProgressCode.審査P).ToString & ",[審査結果]='" & CInt(InspectResultCode.不支給).ToString & "'"
         Else
             strSQL &= " SET [状態フラグ]=" & CInt(eProgress).ToString
             strSQL &= ",[受付日]=" & CDB.To日付型(infInput.受付日D)

@@ -47,7 +47,7 @@ Public Class frm不支給一括更新
             strSQL &= " SET [状態フラグ]=" & CInt(infTarget.進捗状況I).ToString
         ElseIf (intProgress = ProgressCode.ResultRescission) OrElse (intProgress = ProgressCode.審査P) Then
             strSQL &= " SET [状態フラグ]=" & CInt(ProgressCode.審査P).ToString _
-                    & ",[審査結果]='" & CInt(ResultCode.不支給).ToString & "'"
+                    & ",[審査結果]='" & CInt(InspectResultCode.不支給).ToString & "'"
         Else
             strSQL &= " SET [状態フラグ]=" & CInt(intProgress).ToString
         End If
