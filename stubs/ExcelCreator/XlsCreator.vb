@@ -9,7 +9,7 @@
 '   writing over a name, copying rows or pasting does not move it. Names left unfilled are cleared
 '   when the book is saved.
 ' - Cell("A1") / Cell("A1:P32") and Pos(x, y) / Pos(x1, y1, x2, y2) address cells directly.
-' - RowCopy(from, to) writes the cells, styles and height of one row over another (nothing is
+' - RowCopy(from, to) writes the cells, styles, merged cells and height of one row over another (nothing is
 '   inserted); Copy and Paste do the same for a range.
 ' All of it works on the current sheet (SheetNo).
 Imports System.Drawing
@@ -143,18 +143,17 @@ Namespace ExcelCreator
                 mVarNames.Remove(mBook.GetSheetAt(SheetNo))
                 mBook.RemoveSheetAt(SheetNo)
             Next
-            If mSheetNo >= SheetNo + Count Then
-                mSheetNo -= Count
-            ElseIf mSheetNo >= SheetNo Then
-                mSheetNo = SheetNo
-            End If
-            mSheetNo = Math.Max(0, Math.Min(mSheetNo, mBook.NumberOfSheets - 1))
-            If intActive >= SheetNo + Count Then
-                intActive -= Count
-            ElseIf intActive >= SheetNo Then
-                intActive = SheetNo
-            End If
-            ActiveSheet = Math.Max(0, Math.Min(intActive, mBook.NumberOfSheets - 1))
+            ' A sheet number after the deleted ones moves down; one of a deleted sheet goes to the sheet now in its place.
+            Dim renumber = Function(ByVal no As Integer) As Integer
+                               If no >= SheetNo + Count Then
+                                   no -= Count
+                               ElseIf no >= SheetNo Then
+                                   no = SheetNo
+                               End If
+                               Return Math.Max(0, Math.Min(no, mBook.NumberOfSheets - 1))
+                           End Function
+            mSheetNo = renumber(mSheetNo)
+            ActiveSheet = renumber(intActive)
         End Sub
 
         ''' <summary>Copies sheet SrcSheetNo to a new sheet named SheetName that stands at DstSheetNo.</summary>
@@ -181,6 +180,11 @@ Namespace ExcelCreator
             Next
             rowDst.Height = rowSrc.Height
             rowDst.ZeroHeight = rowSrc.ZeroHeight
+            ' The merged cells of the row go with it, in place of those the target row had.
+            For i As Integer = objSheet.NumMergedRegions - 1 To 0 Step -1
+                Dim rng As CellRangeAddress = objSheet.GetMergedRegion(i)
+                If rng.FirstRow = DstRow AndAlso rng.LastRow = DstRow Then objSheet.RemoveMergedRegion(i)
+            Next
             For i As Integer = objSheet.NumMergedRegions - 1 To 0 Step -1
                 Dim rng As CellRangeAddress = objSheet.GetMergedRegion(i)
                 If rng.FirstRow = SrcRow AndAlso rng.LastRow = SrcRow Then
