@@ -101,7 +101,8 @@ Namespace GrapeCity.Win.ElTabelle
         ''' <summary>The font of the column's cells (the sheet's font unless the column sets one).</summary>
         Public Property Font As Font
             Get
-                Return mColumn.InheritedStyle.Font
+                If mColumn.DefaultCellStyle.Font IsNot Nothing Then Return mColumn.DefaultCellStyle.Font
+                Return If(mColumn.DataGridView.DefaultCellStyle.Font, mColumn.DataGridView.Font)
             End Get
             Set(ByVal value As Font)
                 mColumn.DefaultCellStyle.Font = value
