@@ -373,14 +373,9 @@ Namespace GrapeCity.Win.ElTabelle
                 Return TextOf(GridCell(mCellRange.FirstColumn, mCellRange.FirstRow))
             End Get
             Set(ByVal value As String)
-                mWriting += 1
-                Try
-                    For Each objCell As DataGridViewCell In RangeCells(mCellRange)
-                        objCell.Value = value
-                    Next
-                Finally
-                    mWriting -= 1
-                End Try
+                For Each objCell As DataGridViewCell In RangeCells(mCellRange)
+                    WriteValue(objCell.ColumnIndex, objCell.RowIndex, value)
+                Next
             End Set
         End Property
 
@@ -709,6 +704,12 @@ Namespace GrapeCity.Win.ElTabelle
                 If e.KeyCode = Keys.Down AndAlso mSheet.AutoExtendLastRow AndAlso mSheet.EditType <> EditType.ReadOnly _
                         AndAlso RowCount > 0 AndAlso CurrentCellAddress.Y = RowCount - 1 Then
                     mSheet.MaxRows += 1
+                End If
+                ' Copied here: Mono's grid copies nothing on Ctrl+C.
+                If e.KeyData = (Keys.Control Or Keys.C) AndAlso ClipboardCopyMode <> DataGridViewClipboardCopyMode.Disable Then
+                    Dim objData As DataObject = GetClipboardContent()
+                    If objData IsNot Nothing Then Clipboard.SetDataObject(objData)
+                    Return True
                 End If
                 Return MyBase.ProcessDataGridViewKey(e)
             End Function
