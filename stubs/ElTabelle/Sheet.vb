@@ -79,7 +79,6 @@ Namespace GrapeCity.Win.ElTabelle
             AddHandler mGrid.CellBeginEdit, AddressOf Grid_CellBeginEdit
             AddHandler mGrid.CellPainting, AddressOf Grid_CellPainting
             AddHandler mGrid.EditingControlShowing, AddressOf Grid_EditingControlShowing
-            AddHandler mGrid.DataError, Sub(s, e) e.ThrowException = False
         End Sub
 
         Protected Overrides ReadOnly Property DefaultSize As Size
