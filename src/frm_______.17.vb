@@ -47,7 +47,7 @@ Public Class frm不支給一括更新
             strSQL &= " SET [状態フラグ]=" & CInt(infTarget.進捗状況I).ToString
         ElseIf (intProgress = ProgressCode.ResultRescission) OrElse (intProgress = ProgressCode.審査P) Then
             strSQL &= " SET [状態フラグ]=" & CInt(ProgressCode.審査P).ToString _
-                    & ",[審査結果]='" & CInt(ResultCode.不支給).ToString & "'"
+                    & ",[審査結果]='" & CInt(InspectResultCode.不支給).ToString & "'"
         Else
             strSQL &= " SET [状態フラグ]=" & CInt(intProgress).ToString
         End If
@@ -97,7 +97,7 @@ Public Class frm不支給一括更新
                         End Select
 
                         strSQL = "UPDATE " & TableRecipient("個人情報") _
-                                & " SET " & strTempName & "='" & CInt(ApplicationCategory.不支給).ToString & "'"
+                                & " SET " & strTempName & "='" & CInt(PersonDeclineCode.不支給).ToString & "'"
                         strSQL &= " WHERE [個人番号]=" & infTarget.個人番号L(index).ToString
                         strSQL &= " AND [世帯コード]=" & infTarget.世帯コードL.ToString
                         strSQL &= ";"
