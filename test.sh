@@ -7,10 +7,12 @@ if [ -x db/setup.sh ]; then db/setup.sh; fi
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 out=tests/bin/Debug/net48
 run() { MONO_IOMAP=all mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
+rm -f "$out/results.xml"
 set +e
 if [ -z "${DISPLAY:-}" ] && command -v xvfb-run >/dev/null; then xvfb-run -a bash -c "$(declare -f run); runner='$runner' out='$out' run"; else run; fi
 rc=$?
 set -e
+[ -f "$out/results.xml" ] || { echo "0 passed, 1 failed (the test run did not finish)"; exit 1; }
 total=$(grep -o 'total="[0-9]*"' "$out/results.xml" | head -1 | grep -o '[0-9]*')
 failed=$(grep -o 'failed="[0-9]*"' "$out/results.xml" | head -1 | grep -o '[0-9]*')
 echo "$((total - failed)) passed, $failed failed"

@@ -35,7 +35,7 @@ Public Class PrintTests
     Private Shared Function PrintRows(ByVal sql As String) As List(Of Dictionary(Of String, String))
         ' The program's folder, where CIni情報 reads kyuufu.ini and the screens copy 給付金印刷.org.
         Dim ini As String = CStr(GetType(CIni情報).GetField("mstrIni", Flags).GetValue(New CIni情報()))
-        Dim mdb As String = ini.Substring(0, ini.LastIndexOf(""c) + 1) & "給付金印刷.mdb"
+        Dim mdb As String = ini.Substring(0, ini.LastIndexOf("\"c) + 1) & "給付金印刷.mdb"
         Dim con As New ADODB.Connection
         con.Open(mdlACPrin.cProvMdb & mdb & ";")
         Dim rows As New List(Of Dictionary(Of String, String))
