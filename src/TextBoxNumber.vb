@@ -52,7 +52,9 @@ Public Class TextBoxNumber
 			End If
 		Next indexCnt
 		'' テキストを置換する。
-		Text = strWork
+		' Empty text is set as "", not Nothing: Mono's TextBox raises TextChanged again for
+		' Nothing even when the box is already empty, which would recurse without end.
+		Text = If(strWork, String.Empty)
 
 		'' 規定動作を行う。
 		MyBase.OnTextChanged(e)

@@ -5,10 +5,13 @@ Imports System.Windows.Forms
 
 Public Class MeiboKyuufuTests
 
-    ' The program's globals as Sub Main and the login leave them, for a fixed-benefit staff user.
+    ' The program's globals as Sub Main and the login leave them, for a fixed-benefit staff user
+    ' at the seed's first place of acceptance.
     Private Shared Sub Ready()
         gSystemMode = cモード.c定額
         gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "2"}
+        g受付場所コード = "1"
+        g受付場所名 = "本庁舎"
         If gobjDB IsNot Nothing Then Return
         gobjErrorLog = New Cエラーログ出力()
         gobjIni情報 = New CIni情報()
