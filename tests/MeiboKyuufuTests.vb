@@ -1,6 +1,8 @@
-' 名簿データ個別更新 (one person of the register saved, with its history row, or refused) and
-' 給付情報作成 (the payment rows made from the register), run through their screens against the
+' 名簿データ個別更新 (one person of the register saved, with its history row, or refused),
+' 給付情報作成 (the payment rows made from the register) and 給付情報個別更新 (one household's
+' payment row saved with its history row, or refused), run through their screens against the
 ' database that kyuufu.ini names, with every message box answered by its first button.
+Imports System.Reflection
 Imports System.Windows.Forms
 
 Public Class MeiboKyuufuTests
@@ -31,7 +33,7 @@ Public Class MeiboKyuufuTests
 
     ' A household code no earlier run used; its members are code + 1, code + 2, ...
     Private Shared Function NewHousehold() As Long
-        Return 900000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L
+        Return 900000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 20L
     End Function
 
     ' One person of the fixed benefit (kind 1), put in the register by the import's own code;
@@ -156,6 +158,73 @@ Public Class MeiboKyuufuTests
             Assert.Equal("ｼｹﾝ ｼﾞﾛｳ", CStr(person("カナ氏名")))
             Assert.True(IsDBNull(person("電話番号")) OrElse CStr(person("電話番号")) = "")
             Assert.Empty(Of個人(Rows(gobjDBRelate.TableAccept("受付処理履歴_個人情報"), "[個人番号]"), no))
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+    ' A household of two (head first) with its payment row, made by C給付情報管理, shown on
+    ' 給付情報個別更新 through its barcode box (Enter there runs barcodeSearch).
+    Private Shared Function OpenHousehold(ByVal household As Long) As frm給付情報個別修正
+        AddPerson(household + 1, household, "ｼｹﾝ ｲﾁﾛｳ", "1", "01")
+        AddPerson(household + 2, household, "ｼｹﾝ ﾊﾅｺ", "2", "02")
+        Dim row As New C給付情報管理.st給付対象世帯情報 With {
+            .個人番号 = (household + 1).ToString, .国籍区分 = "0", .世帯コード = household.ToString,
+            .バーコード = household.ToString, .人数 = "2", .発送日 = Date.Today.ToString("yyyy/MM/dd")}
+        Dim payment As New C給付情報管理
+        Assert.True(payment.定額給付情報登録(cモード.c定額, row), payment.エラー内容)
+
+        Dim screen As New frm給付情報個別修正()
+        Open(screen)
+        screen.txtBarcode.Text = household.ToString
+        Dim search As MethodInfo = GetType(frm給付情報個別修正).GetMethod("barcodeSearch", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, Type.EmptyTypes, Nothing)
+        Assert.Empty(Answering(screen, Sub() Assert.True(CBool(search.Invoke(screen, Nothing)))))
+        Assert.Equal(2, screen.dgvFamilyInfo.RowCount)
+        Return screen
+    End Function
+
+    Private Shared Function PaymentRow(ByVal household As Long) As Dictionary(Of String, Object)
+        Return Rows(gobjDBRelate.TableAccept("定額給付情報"), "[種別コード],[世帯コード],[世帯人数],[代表者番号],[給付額計]").
+            Single(Function(r) CLng(r("世帯コード")) = household AndAlso CInt(r("種別コード")) = 0)
+    End Function
+
+    Private Shared Function HistoryCount(ByVal household As Long) As Integer
+        Return Rows(gobjDBRelate.TableAccept("受付処理履歴_給付情報"), "[世帯コード]").Where(Function(r) CLng(r("世帯コード")) = household).Count()
+    End Function
+
+    <Fact>
+    Public Sub 給付情報個別更新_saves_a_new_representative_and_amount_with_its_history_row()
+        Ready()
+        Dim household As Long = NewHousehold() + 10
+        Dim screen = OpenHousehold(household)
+        Try
+            Dim before As Integer = HistoryCount(household)
+            screen.dgvFamilyInfo.CurrentCell = screen.dgvFamilyInfo(1, 1)
+            screen.chkHouseholder.Checked = True
+            Dim captions = Answering(screen, Sub() screen.btnUpdate.PerformClick())
+            Assert.Equal({"給付情報更新", "給付情報更新"}, captions)
+
+            Dim row = PaymentRow(household)
+            Assert.Equal(household + 2, CLng(row("代表者番号")))
+            ' Both members are of kind 1 (15000 each in the seed's code rows).
+            Assert.Equal(30000, CInt(row("給付額計")))
+            Assert.Equal(before + 1, HistoryCount(household))
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報個別更新_refuses_a_household_without_representative()
+        Ready()
+        Dim household As Long = NewHousehold() + 15
+        Dim screen = OpenHousehold(household)
+        Try
+            Dim before As Integer = HistoryCount(household)
+            screen.chkHouseholder.Checked = False
+            Assert.Equal({"入力確認"}, Answering(screen, Sub() screen.btnUpdate.PerformClick()))
+            Assert.Equal(household + 1, CLng(PaymentRow(household)("代表者番号")))
+            Assert.Equal(before, HistoryCount(household))
         Finally
             screen.Dispose()
         End Try
