@@ -87,6 +87,8 @@ Public Class frmオンライン給付一括
         Me.SetFontForPersonNameList(Me.col氏名)
         Me.SetFontForPersonNameList(Me.col現住所)
 
+        ' The menu passes no caption, so the form's own name is shown, as frmオンライン給付 does.
+        Me.FormNameText = Me.Text
         Me.Text = Me.ModeTitleText & " " & Me.Text
 
         Me.InitializeControl(Me.dgv一覧, Me.btn登録, Me.btn削除, Me.lblH_Barcode, Me.rdoSearchWayBarcode, Me.rdoSearchWayPersonNumber)
