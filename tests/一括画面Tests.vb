@@ -66,23 +66,7 @@ Public Class 一括画面Tests
     End Function
 
     Public Sub New()
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        gobjDB = New CDB()
-        gobjDB.ConServer = gobjIni情報.DB_Server
-        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-        gobjDB.ConUserID = gobjIni情報.DB_User
-        gobjDB.ConPassword = gobjIni情報.DB_Password
-        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "1"}
-        gSystemMode = 0
-        g受付場所コード = "01"
-        g受付場所名 = "本庁"
+        TestProgram.Start()
         removeHouseholds()
         mCloser.Start()
     End Sub
@@ -90,7 +74,6 @@ Public Class 一括画面Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         mCloser.Stop()
         removeHouseholds()
-        gobjDB.CloseDataBase()
     End Sub
 
     Private Sub execute(ByVal strSQL As String)
