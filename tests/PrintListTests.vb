@@ -1,0 +1,119 @@
+' The print and list screens of the 帳票出力 tab (issue 17): 受付状況一覧印刷 (frm受付状況印刷) counts the
+' households of the chosen states per day of the period, and refuses a selection that finds none
+' with its own message; 宛名ラベル印刷 (frm宛名ラベル印刷) writes the municipality's label into the print
+' database. They run on the seeded database (db/setup.sh) through the screens' own steps, without
+' showing the screens.
+Imports System.Reflection
+
+Public Class PrintListTests
+
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    ' What Sub Main sets up before any screen: kyuufu.ini, the database, its definitions.
+    Private Shared Sub OpenProgram()
+        mdlメイン.gobjErrorLog = New Cエラーログ出力()
+        mdlメイン.gobjIni情報 = New CIni情報()
+        Assert.True(mdlメイン.gobjIni情報.取得(), mdlメイン.gobjIni情報.エラー内容)
+        mdlメイン.gobjDB = New CDB()
+        mdlメイン.gobjDB.ConServer = mdlメイン.gobjIni情報.DB_Server
+        mdlメイン.gobjDB.ConDatabase = mdlメイン.gobjIni情報.DB_DatabaseU
+        mdlメイン.gobjDB.ConUserID = mdlメイン.gobjIni情報.DB_User
+        mdlメイン.gobjDB.ConPassword = mdlメイン.gobjIni情報.DB_Password
+        Assert.True(mdlメイン.gobjDB.OpenDataBase(), mdlメイン.gobjDB.エラー内容)
+        mdlメイン.gobjDBRelate = New Cデータベース関連定義
+        mdlメイン.gSystemMode = 0
+    End Sub
+
+    Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Flags).GetValue(target)
+    End Function
+
+    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Flags).SetValue(target, value)
+    End Sub
+
+    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
+    End Function
+
+    ' 受付状況一覧 of the households (世帯, 全庁分) from 2026-01-15 to 2026-02-03, with the states
+    ' the boxes select; returns the screen after GetPrintData (and SetPrintData when it succeeded).
+    Private Shared Function Select受付状況(ByVal form As frm受付状況印刷, ByVal personMode As Integer, ByVal ParamArray boxes() As CheckBox) As Boolean
+        form.chk2_1.Checked = True
+        form.chk2_2.Checked = False
+        For Each box As CheckBox In boxes
+            box.Checked = True
+        Next
+        SetField(form, "dDMode", personMode)
+        SetField(form, "dPlace", "00")
+        SetField(form, "d開始日", New Date(2026, 1, 15))
+        SetField(form, "d終了日", New Date(2026, 2, 3))
+        Dim found As Boolean = CBool(CallPrivate(form, "GetPrintData"))
+        If found Then CallPrivate(form, "SetPrintData")
+        Return found
+    End Function
+
+    ' One count of the per-day table, e.g. Day(form, 0, "Hassou").
+    Private Shared Function Day(ByVal form As Object, ByVal index As Integer, ByVal name As String) As Long
+        Dim row As Object = CType(Field(form, "dPrintData"), Array).GetValue(index)
+        Return CLng(row.GetType().GetField(name, Flags).GetValue(row))
+    End Function
+
+    <Fact>
+    Public Sub 受付状況一覧_counts_the_sent_and_accepted_households_per_day()
+        OpenProgram()
+        Using form As New frm受付状況印刷()
+            Assert.True(Select受付状況(form, 0, form.chk1_1, form.chk1_3), CStr(Field(form, "ErrorMSG")))
+            ' One row per day of the period; 1001, 1002 and 1003 were sent on the first day,
+            ' 1002 was accepted on 2026-02-02 and 1003 on 2026-02-03.
+            Assert.Equal(20, CType(Field(form, "dPrintData"), Array).Length)
+            Assert.Equal(3L, Day(form, 0, "Hassou"))
+            Assert.Equal(0L, Day(form, 0, "Uketuke"))
+            Assert.Equal(1L, Day(form, 18, "Uketuke"))
+            Assert.Equal(1L, Day(form, 19, "Uketuke"))
+            Assert.Equal(0L, Day(form, 1, "Hassou"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 受付状況一覧_in_persons_counts_the_members_of_the_households()
+        OpenProgram()
+        Using form As New frm受付状況印刷()
+            Assert.True(Select受付状況(form, 1, form.chk1_1))
+            ' 2 + 1 + 2 members.
+            Assert.Equal(5L, Day(form, 0, "Hassou"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 受付状況一覧_refuses_a_state_that_no_household_is_in()
+        OpenProgram()
+        Using form As New frm受付状況印刷()
+            ' No household of the seed has a refund (返金対象).
+            Assert.False(Select受付状況(form, 0, form.chk1_10))
+            Assert.Equal("該当する受付状況情報がありませんでした", CStr(Field(form, "ErrorMSG")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 宛名ラベル_writes_the_municipality_label_into_the_print_database()
+        OpenProgram()
+        Using form As New frm宛名ラベル印刷()
+            form.pラベル種類 = "2"
+            Assert.True(CBool(CallPrivate(form, "GetPrintData")))
+            Assert.True(CBool(CallPrivate(form, "SetPrintData", "1", "atena_sheet_s")))
+            Dim mdb As String = CStr(Field(form, "wMDB")) & ".mdb"
+            Dim con As New ADODB.Connection
+            con.Open(mdlACPrin.cProvMdb & mdb & ";")
+            Dim rs As ADODB.Recordset = con.Execute("SELECT 郵便番号, 住所1, 送付氏名1 FROM 申請書")
+            ' 43/81 postal code, 43/82 address, 43/5 contact of the seed.
+            Assert.Equal("100-0000", CStr(rs.Fields("郵便番号").Value))
+            Assert.Equal("見本市本町一丁目1番地", CStr(rs.Fields("住所1").Value))
+            Assert.Equal("見本市役所　福祉課　給付金担当", CStr(rs.Fields("送付氏名1").Value))
+            rs.MoveNext()
+            Assert.True(rs.EOF)
+            con.Close()
+        End Using
+    End Sub
+
+End Class
