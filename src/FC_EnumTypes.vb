@@ -90,6 +90,18 @@ Public Enum ProgressCode
 
     発送001 = 受付P
 
+    ''' <summary>
+    ''' Other names screens give the same codes. 審査済P, 審査中P and 完了 are the inspection step
+    ''' (the 審査中 result is a 審査P state with 審査結果 審査中). 拡張..住行確P are the refund steps,
+    ''' which count as accepted, all of them above 不支給 (辞退P).
+    ''' </summary>
+    審査済P = 審査P
+    審査中P = 審査P
+    完了 = 審査P
+    拡張 = 返金対象P
+    住行確P = 返金済P
+    不支給 = 辞退P
+
 End Enum
 
 ''' <summary>支払方法（振込状況登録時）</summary>
