@@ -145,7 +145,8 @@ Module mdlACPrin
         End If
 
         'WScript.Networkオブジェクトを作成する
-        Dim t As Type = Type.GetTypeFromProgID("WScript.Network")
+        ' Mono activates no COM class (GetTypeFromProgID throws); the stand-in class's full name is the ProgID.
+        Dim t As Type = Type.GetType("WScript.Network, WScript")
         Dim network As Object = Activator.CreateInstance(t)
 
         'デフォルトプリンタの変更
