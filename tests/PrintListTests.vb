@@ -38,10 +38,10 @@ Public Class PrintListTests
 
     ' 受付状況一覧 of the households (世帯, 全庁分) from 2026-01-15 to 2026-02-03, with the states
     ' the boxes select; returns the screen after GetPrintData (and SetPrintData when it succeeded).
-    Private Shared Function Select受付状況(ByVal form As frm受付状況印刷, ByVal personMode As Integer, ByVal ParamArray boxes() As CheckBox) As Boolean
+    Private Shared Function Select受付状況(ByVal form As frm受付状況印刷, ByVal personMode As Integer, ByVal ParamArray boxes() As System.Windows.Forms.CheckBox) As Boolean
         form.chk2_1.Checked = True
         form.chk2_2.Checked = False
-        For Each box As CheckBox In boxes
+        For Each box As System.Windows.Forms.CheckBox In boxes
             box.Checked = True
         Next
         SetField(form, "dDMode", personMode)
