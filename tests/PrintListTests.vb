@@ -1,8 +1,8 @@
 ' The print and list screens of the 帳票出力 tab (issue 17): 受付状況一覧印刷 (frm受付状況印刷) counts the
 ' households of the chosen states per day of the period, and refuses a selection that finds none
 ' with its own message; 宛名ラベル印刷 (frm宛名ラベル印刷) writes the municipality's label into the print
-' database. They run on the seeded database (db/setup.sh) through the screens' own steps, without
-' showing the screens.
+' database and makes the label printer the default through WMI. They run on the seeded database
+' (db/setup.sh) through the screens' own steps, without showing the screens.
 Imports System.Reflection
 
 Public Class PrintListTests
@@ -114,6 +114,22 @@ Public Class PrintListTests
             Assert.True(rs.EOF)
             con.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub 宛名ラベル_makes_only_an_installed_printer_the_default()
+        ' The printers of the print stand-in, which WMI (Win32_Printer) lists.
+        Dim list As String = Path.Combine(Printer.PrintSpool.Folder, "printers.txt")
+        File.WriteAllLines(list, {"PRINTOUT", "LABEL"})
+        Try
+            Assert.True(mdlACPrin.SetDefaultPrinter("LABEL"))
+            Assert.Equal("LABEL", Printer.Printers.DefaultPrinter)
+            Assert.False(mdlACPrin.SetDefaultPrinter("NOPE"))
+            Assert.Equal("LABEL", Printer.Printers.DefaultPrinter)
+        Finally
+            File.Delete(list)
+            File.Delete(Path.Combine(Printer.PrintSpool.Folder, "default-printer.txt"))
+        End Try
     End Sub
 
 End Class
