@@ -70,51 +70,60 @@ Public Class HostImportTests
         Return found
     End Function
 
+    ' What the reference screen showed at the end of an import.
+    Private Structure Result
+        Dim 正常件数 As String
+        Dim エラー件数 As String
+        Dim エラーメッセージ As String
+    End Structure
+
     ' Opens the import screen (Load and Shown read the shipped settings into the grid), points it
-    ' at the file and presses 取り込み; gives back the reference screen the import opened.
-    Private Shared Function Import(ByVal file As String) As frm取込データ参照
-        Dim logs As String = Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "Log")
-        Directory.CreateDirectory(logs)
-        Dim screen As New frmホストデータ取り込み(Cホストデータ管理.取り込みデータ種別enum.住基データ)
-        screen.Show()
-        For i As Integer = 1 To 50
-            Application.DoEvents()
-        Next
-        Assert.True(screen.cmd取り込み.Enabled, "the settings were not shown")
-        screen.txtデータファイル.Text = file
-        screen.optファイル形式_ＣＳＶ.Checked = True
-        screen.opt文字コード_UTF.Checked = True
-        screen.chk登録済みデータ削除.Checked = False
-        screen.chk異常データ表示.Checked = True
+    ' at the file and presses 取り込み, while a timer answers each box the screens open.
+    Private Shared Function Import(ByVal file As String) As Result
+        ' The import's log goes to Log under the program's folder (the runner's, here).
+        Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "Log"))
         Dim timer As New Timer() With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                        If box.Modal Then box.Controls.OfType(Of Button)().First().PerformClick()
                                    Next
                                End Sub
+        Dim screen As New frmホストデータ取り込み(Cホストデータ管理.取り込みデータ種別enum.住基データ)
         timer.Start()
         Try
+            screen.Show()
+            For i As Integer = 1 To 50
+                Application.DoEvents()
+            Next
+            Assert.True(screen.cmd取り込み.Enabled, "the settings were not shown")
+            screen.txtデータファイル.Text = file
+            screen.optファイル形式_ＣＳＶ.Checked = True
+            screen.opt文字コード_UTF.Checked = True
+            screen.chk登録済みデータ削除.Checked = False
+            screen.chk異常データ表示.Checked = True
             screen.cmd取り込み.PerformClick()
+            Dim view = Application.OpenForms.OfType(Of frm取込データ参照)().Single()
+            Dim shown As New Result With {.正常件数 = view.lbl正常件数.Text, .エラー件数 = view.lblエラー件数.Text,
+                                          .エラーメッセージ = view.エラーメッセージ()}
+            view.Close()
+            Return shown
         Finally
             timer.Stop()
             timer.Dispose()
+            screen.Close()
+            IO.File.Delete(file)
         End Try
-        Dim view = Application.OpenForms.OfType(Of frm取込データ参照)().Single()
-        view.Close()
-        screen.Close()
-        IO.File.Delete(file)
-        Return view
     End Function
 
     <Fact>
     Public Sub ホストデータ取り込み_writes_the_two_people_of_a_register_file_into_個人情報()
         Ready()
         Dim no As Long = NewNumbers()
-        Dim view = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
+        Dim shown = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
             Person(no + 1, "一郎", "1", "19700401", "1"), Person(no + 2, "花子", "2", "19721115", "2")}))
 
-        Assert.Equal("2", view.lbl正常件数.Text)
-        Assert.Equal("", view.エラーメッセージ())
+        Assert.Equal("2", shown.正常件数)
+        Assert.Equal("", shown.エラーメッセージ)
         Dim first = Row(no + 1)
         Dim second = Row(no + 2)
         Assert.True(first.HasValue AndAlso second.HasValue, "a person is missing from 個人情報")
@@ -129,12 +138,12 @@ Public Class HostImportTests
     Public Sub ホストデータ取り込み_refuses_a_line_whose_birth_date_does_not_read_and_takes_the_rest()
         Ready()
         Dim no As Long = NewNumbers()
-        Dim view = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
+        Dim shown = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
             Person(no + 1, "三郎", "1", "19801345", "1"), Person(no + 2, "四郎", "1", "19800501", "4")}))
 
-        Assert.Equal("1", view.lbl正常件数.Text)
-        Assert.Equal("1 (1)", view.lblエラー件数.Text)
-        Assert.Contains("指定された日付形式と異なる日付データがあります。", view.エラーメッセージ())
+        Assert.Equal("1", shown.正常件数)
+        Assert.Equal("1 (1)", shown.エラー件数)
+        Assert.Contains("指定された日付形式と異なる日付データがあります。", shown.エラーメッセージ)
         Assert.False(Row(no + 1).HasValue, "the refused line was written")
         Assert.True(Row(no + 2).HasValue, "the good line was not written")
     End Sub
