@@ -40,10 +40,10 @@ Public Class HostImportTests
             If settings(i).先頭位置 <> "" Then columns(settings(i).項目CD) = CInt(settings(i).先頭位置)
         Next
         Dim lines As New List(Of String)
-        For Each person In people
+        For Each one In people
             Dim fields(columns.Values.Max() - 1) As String
             For Each code In columns.Keys
-                fields(columns(code) - 1) = If(person.ContainsKey(code), person(code), "")
+                fields(columns(code) - 1) = If(one.ContainsKey(code), one(code), "")
             Next
             lines.Add(String.Join(",", fields))
         Next
