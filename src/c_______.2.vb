@@ -694,7 +694,7 @@ Public Class C選挙人台帳管理
         End If
         If Not obj選挙人台帳.生年月日 Is Nothing Then
             ' The birth date is normalized to yyyy/MM/dd to match the stored format.
-            Wherestr &= Typestr & " d.生年月日 = " & SqlString(C日付.西暦変換(obj選挙人台帳.生年月日, "yyyy/MM/dd"))
+            Wherestr &= Typestr & " d.生年月日 = " & SqlString(西暦変換(obj選挙人台帳.生年月日, "yyyy/MM/dd"))
             Typestr = " AND"
         End If
         If Not obj選挙人台帳.性別 Is Nothing Then
