@@ -143,7 +143,8 @@ Public Class frm状況監視
         返金口座情報入力済み = ProgressCode.返金口座登録P
         返金口座情報出力済み = ProgressCode.返金データ作成P
         返金済み = ProgressCode.返金済P
-        完了 = ProgressCode.完了
+        ' The bound below which a household is live, as the other screens write it ([状態フラグ]<90: 無効分 skipped).
+        完了 = ProgressCode.保留P
     End Enum
 
     ''' <summary>The 審査結果 codes, as InspectResultCode holds them.</summary>
