@@ -52,7 +52,7 @@ Public Class TextBoxNumber
 			End If
 		Next indexCnt
 		'' テキストを置換する。
-		Text = strWork
+		Text = If(strWork, String.Empty)
 
 		'' 規定動作を行う。
 		MyBase.OnTextChanged(e)
