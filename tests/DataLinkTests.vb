@@ -9,25 +9,6 @@ Imports System.Windows.Forms
 
 Public Class DataLinkTests
 
-    ' The program's globals as Sub Main and the login leave them, for a staff user who may update.
-    Private Shared Sub Ready()
-        gSystemMode = cモード.c定額
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "2"}
-        If gobjDB IsNot Nothing Then Return
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        Dim db As New CDB()
-        db.ConServer = gobjIni情報.DB_Server
-        db.ConDatabase = gobjIni情報.DB_DatabaseU
-        db.ConUserID = gobjIni情報.DB_User
-        db.ConPassword = gobjIni情報.DB_Password
-        Assert.True(db.OpenDataBase, db.エラー内容)
-        gobjDB = db
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-    End Sub
-
     ' Person numbers no earlier run used: base + 1, base + 2, ...
     Private Shared Function NewNumbers() As Long
         Return 800000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L
@@ -146,7 +127,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub ホストデータ取り込み_writes_the_two_people_of_a_register_file_into_個人情報()
-        Ready()
+        TestProgram.Start()
         Dim no As Long = NewNumbers()
         Dim shown = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
             Person(no + 1, "一郎", "1", "19700401", "1"), Person(no + 2, "花子", "2", "19721115", "2")}))
@@ -165,7 +146,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub ホストデータ取り込み_refuses_a_line_whose_birth_date_does_not_read_and_takes_the_rest()
-        Ready()
+        TestProgram.Start()
         Dim no As Long = NewNumbers()
         Dim shown = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {
             Person(no + 1, "三郎", "1", "19801345", "1"), Person(no + 2, "四郎", "1", "19800501", "4")}))
@@ -179,7 +160,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub 項目名登録_saves_a_code_row_added_to_a_category()
-        Ready()
+        TestProgram.Start()
         Dim codes As New C項目名管理
         Assert.True(codes.項目名検索("44"), codes.エラー内容)
         Dim before = Enumerable.Range(0, codes.項目名件数).Select(Function(i) codes(i)).ToArray()
@@ -206,7 +187,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub 詳細設定_saves_a_changed_setting()
-        Ready()
+        TestProgram.Start()
         Dim stored As New C詳細設定管理
         Assert.True(stored.詳細設定検索(), stored.エラー内容)
         Dim before As String = stored.機能使用_受付
@@ -244,7 +225,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub 銀行マスタ_reads_a_bank_file_into_the_table_and_銀行検索_finds_the_new_bank()
-        Ready()
+        TestProgram.Start()
         Dim before = BankLines()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bank_" & Guid.NewGuid().ToString("N") & ".txt")
         Dim sjis = Text.Encoding.GetEncoding("shift_jis")
@@ -279,7 +260,7 @@ Public Class DataLinkTests
 
     <Fact>
     Public Sub 受付日一覧CSV_writes_one_line_per_accepted_household()
-        Ready()
+        TestProgram.Start()
         Dim file As String = Path.Combine(Path.GetTempPath(), "uketsuke_" & Guid.NewGuid().ToString("N") & ".csv")
         Use(New frm受付日一覧CSV(), Sub(screen)
                                     For i As Integer = 1 To 200
