@@ -9,9 +9,11 @@ Imports System.Windows.Forms
 
 Public Class DataLinkTests
 
-    ' Person numbers no earlier run used: base + 1, base + 2, ...
+    ' Person numbers no earlier run or test used: base + 1, base + 2, ...
+    Private Shared mLastNumbers As Long
     Private Shared Function NewNumbers() As Long
-        Return 800000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L
+        mLastNumbers = Math.Max(mLastNumbers + 10L, 800000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L)
+        Return mLastNumbers
     End Function
 
     ' One CSV line per person: each value goes to the column that the shipped setting of its item
@@ -277,6 +279,48 @@ Public Class DataLinkTests
         IO.File.Delete(file)
         Assert.Equal(accepted, CLng(lines.Length))
         Assert.All(lines, Sub(line) Assert.Matches("^[0-9]*,[0-9]{4}/[0-9]{2}/[0-9]{2},$", line))
+    End Sub
+
+    ' (受付日一覧CSV has its button only for one municipality's GOVERNMENT_NAME.)
+    <Fact>
+    Public Sub メインメニュー_opens_the_screens_of_data_linking_and_masters()
+        TestProgram.Start()
+        Dim seen As New List(Of String)
+        Dim earlier = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim menu As frmメインメニュー = Nothing
+        ' Each tick notes the screens the menu opened and answers or closes the newest modal form
+        ' (a box's or dialog's first button is OK or Cancel).
+        Dim timer As New Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim open = Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot menu AndAlso Not earlier.Contains(f)).ToList()
+                                   For Each screen In open.OfType(Of frm受付系画面ベース)()
+                                       If Not seen.Contains(screen.GetType().Name) Then seen.Add(screen.GetType().Name)
+                                   Next
+                                   Dim newest = open.LastOrDefault(Function(f) f.Modal)
+                                   If TypeOf newest Is frm受付系画面ベース Then
+                                       newest.Close()
+                                   ElseIf newest IsNot Nothing Then
+                                       Controls(newest).OfType(Of Button)().First().PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            menu = New frmメインメニュー()
+            menu.Show()
+            Application.DoEvents()
+            For Each button In {menu.cmd項目名登録, menu.cmd住基口座データ取り込み, menu.cmdホストデータ取り込み, menu.cmd異動データ取り込み,
+                                menu.cmd詳細設定, menu.cmd銀行マスタ}
+                ' A button answers a click only on the menu page that is showing.
+                menu.TabMenu.SelectedIndex = menu.TabMenu.TabPages.IndexOf(DirectCast(button.Parent, TabMainMenuPage))
+                Assert.True(button.Visible AndAlso button.Enabled, button.Name & " cannot be pressed")
+                button.PerformClick()
+            Next
+        Finally
+            timer.Stop()
+            timer.Dispose()
+            If menu IsNot Nothing Then menu.Dispose()
+        End Try
+        Assert.Equal({"frm項目名登録", "frm口座情報取り込み", "frmホストデータ取り込み", "frm詳細設定", "frm銀行マスタ"}, seen)
     End Sub
 
 End Class
