@@ -31,9 +31,10 @@ Public Class frm返戻一括更新
     End Enum
     Protected Overrides Function IsTargetProgress(ByRef intProgress As ProgressCode) As Boolean
         If mFormMode = 返戻一括画面モード.返戻 Then
-            ' In 返戻 mode only progress from 受付P to 返戻P inclusive is a target. The other mode
-            ' accepts every progress value.
-            If intProgress < ProgressCode.受付P OrElse intProgress > ProgressCode.返戻P Then
+            ' In 返戻 mode progress from 未発送P to 返戻P inclusive is a target; a household further on
+            ' is sent back to 返戻 (counted and marked as such, as 受付一括 does past 受付P). The other
+            ' mode accepts every progress value.
+            If intProgress < ProgressCode.未発送P OrElse intProgress > ProgressCode.返戻P Then
                 Return False
             End If
             Return True

@@ -21,6 +21,22 @@ Public Class 一括画面Tests
         End Function
     End Class
 
+    Private Class 返戻一括 : Inherits frm返戻一括更新
+        Public Function Read(ByVal lngFamily As Long) As Integer
+            txtBarcode.Text = barcodeOf(lngFamily)
+            DoSearch(txtBarcode)
+            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+        End Function
+        Public Function SentBack() As Integer
+            Dim intCount As Integer, intSentBack As Integer
+            GetUpdateCount(dgv一覧, intCount, intSentBack)
+            Return intSentBack
+        End Function
+        Public Function Apply(ByVal strReason As String) As Boolean
+            Return UpdateAction(New DataUpdateSetTemp With {.事由コードS = strReason})
+        End Function
+    End Class
+
     Private Class オンライン給付一括 : Inherits frmオンライン給付一括
         Public Function Read(ByVal lngFamily As Long) As Integer
             txtBarcode.Text = barcodeOf(lngFamily)
@@ -145,6 +161,24 @@ Public Class 一括画面Tests
         End Using
         Assert.Contains("進捗状況が振込データ作成ではありません。", mMessages)
         Assert.Equal("1", household(FAMILY, "状態フラグ"))
+    End Sub
+
+    <Fact>
+    Public Sub 返戻一括_counts_only_a_household_past_返戻_as_sent_back()
+        addHousehold(FAMILY, "返戻　発送", Nothing, "")
+        addHousehold(FAMILY + 1, "返戻　受付", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
+        Using form As New 返戻一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            Assert.Equal(2, form.Read(FAMILY + 1))
+            Assert.Equal(1, form.SentBack())
+            Assert.True(form.Apply("1"))
+        End Using
+        For i As Integer = 0 To 1
+            Assert.Equal("2", household(FAMILY + i, "状態フラグ"))
+            Assert.Equal("1", household(FAMILY + i, "返戻理由"))
+        Next
     End Sub
 
     <Fact>
