@@ -9,21 +9,6 @@ Public Class PrintListTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
-    ' What Sub Main sets up before any screen: kyuufu.ini, the database, its definitions.
-    Private Shared Sub OpenProgram()
-        mdlメイン.gobjErrorLog = New Cエラーログ出力()
-        mdlメイン.gobjIni情報 = New CIni情報()
-        Assert.True(mdlメイン.gobjIni情報.取得(), mdlメイン.gobjIni情報.エラー内容)
-        mdlメイン.gobjDB = New CDB()
-        mdlメイン.gobjDB.ConServer = mdlメイン.gobjIni情報.DB_Server
-        mdlメイン.gobjDB.ConDatabase = mdlメイン.gobjIni情報.DB_DatabaseU
-        mdlメイン.gobjDB.ConUserID = mdlメイン.gobjIni情報.DB_User
-        mdlメイン.gobjDB.ConPassword = mdlメイン.gobjIni情報.DB_Password
-        Assert.True(mdlメイン.gobjDB.OpenDataBase(), mdlメイン.gobjDB.エラー内容)
-        mdlメイン.gobjDBRelate = New Cデータベース関連定義
-        mdlメイン.gSystemMode = 0
-    End Sub
-
     Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, Flags).GetValue(target)
     End Function
@@ -61,7 +46,7 @@ Public Class PrintListTests
 
     <Fact>
     Public Sub 受付状況一覧_counts_the_sent_and_accepted_households_per_day()
-        OpenProgram()
+        TestProgram.Start()
         Using form As New frm受付状況印刷()
             Assert.True(Select受付状況(form, 0, form.chk1_1, form.chk1_3), CStr(Field(form, "ErrorMSG")))
             ' One row per day of the period; 1001, 1002 and 1003 were sent on the first day,
@@ -77,7 +62,7 @@ Public Class PrintListTests
 
     <Fact>
     Public Sub 受付状況一覧_in_persons_counts_the_members_of_the_households()
-        OpenProgram()
+        TestProgram.Start()
         Using form As New frm受付状況印刷()
             Assert.True(Select受付状況(form, 1, form.chk1_1))
             ' 2 + 1 + 2 members.
@@ -87,7 +72,7 @@ Public Class PrintListTests
 
     <Fact>
     Public Sub 受付状況一覧_refuses_a_state_that_no_household_is_in()
-        OpenProgram()
+        TestProgram.Start()
         Using form As New frm受付状況印刷()
             ' No household of the seed has a refund (返金対象).
             Assert.False(Select受付状況(form, 0, form.chk1_10))
@@ -97,7 +82,7 @@ Public Class PrintListTests
 
     <Fact>
     Public Sub 宛名ラベル_writes_the_municipality_label_into_the_print_database()
-        OpenProgram()
+        TestProgram.Start()
         Using form As New frm宛名ラベル印刷()
             form.pラベル種類 = "2"
             Assert.True(CBool(CallPrivate(form, "GetPrintData")))
