@@ -1,0 +1,176 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' What Sub Main of mdlメイン sets up before the menu opens (settings, database, its maintenance and
+' the history tables), with the login's globals of a 管理者 at place 1 in mode 0. Other tests may
+' call it too.
+Friend Module ProgramStart
+    Friend Sub Open()
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        gobjDB = New CDB()
+        gobjDB.ConServer = gobjIni情報.DB_Server
+        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
+        gobjDB.ConUserID = gobjIni情報.DB_User
+        gobjDB.ConPassword = gobjIni情報.DB_Password
+        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
+        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "admin", .ユーザー区分 = "1"}
+        gSystemMode = 0
+        g受付場所コード = "1"
+        g受付場所名 = "本庁舎"
+    End Sub
+End Module
+
+' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs (issue 19), against the PostgreSQL
+' database that kyuufu.ini names. The tests add their own households (世帯コード 999190001 to
+' 999190004, 振込み日 in March 2032) and remove them afterwards.
+Public Class 状況履歴Tests
+    Implements IDisposable
+
+    Private Const FAMILY As Long = 999190001
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    ' Modal forms are answered as they open: a message box with Yes (the confirmations), any
+    ' other modal form is closed. The texts of the message boxes are kept.
+    Private ReadOnly mMessages As New List(Of String)
+    Private WithEvents mCloser As New Timer() With {.Interval = 100}
+
+    Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal AndAlso f.Visible Then
+                If f.GetType().Name.StartsWith("MessageBox") Then
+                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
+                    mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                    f.DialogResult = DialogResult.Yes
+                Else
+                    f.Close()
+                End If
+            End If
+        Next
+    End Sub
+
+    Public Sub New()
+        ProgramStart.Open()
+        removeHouseholds()
+        mCloser.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mCloser.Stop()
+        removeHouseholds()
+        gobjDB.CloseDataBase()
+    End Sub
+
+    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
+    End Function
+
+    Private Shared Function GetPrivate(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Flags).GetValue(target)
+    End Function
+
+    Private Sub execute(ByVal strSQL As String)
+        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
+    End Sub
+
+    Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT [" & strColumn & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & lngFamily & ";", rs), gobjDB.エラー内容)
+        Try
+            Return If(rs.EOF OrElse IsDBNull(rs.Fields(0).Value), Nothing, CStr(rs.Fields(0).Value).Trim())
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
+    Private Shared Function barcodeOf(ByVal lngFamily As Long) As String
+        Return lngFamily.ToString() & "01"
+    End Function
+
+    Private Sub removeHouseholds()
+        Dim strWhere As String = " WHERE [世帯コード] BETWEEN " & FAMILY & " AND " & (FAMILY + 3) & ";"
+        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "受付処理履歴_メモ情報", "振込情報", "定額給付情報"}
+            execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
+        Next
+        execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
+    End Sub
+
+    ' A household of intPersons people of the fixed benefit (15000 each); strSet sets columns of
+    ' 定額給付情報 (状態フラグ 発送済み by default).
+    Private Sub addHousehold(ByVal lngFamily As Long, ByVal intPersons As Integer, ByVal strSet As String)
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") &
+                "([種別コード],[国籍区分],[世帯コード],[バーコード],[支給番号],[代表者番号],[状態フラグ],[世帯人数],[給付額計],[受付場所コード])" &
+                "VALUES(0,0," & lngFamily & ",'" & barcodeOf(lngFamily) & "'," & lngFamily & "," & lngFamily * 10 & ",1," & intPersons & "," & 15000 * intPersons & ",'1');")
+        If strSet <> "" Then
+            execute("UPDATE " & gobjDBRelate.TableAccept("定額給付情報") & " SET " & strSet & " WHERE [世帯コード]=" & lngFamily & ";")
+        End If
+        For i As Integer = 0 To intPersons - 1
+            execute("INSERT INTO " & gobjDBRelate.TableRecipient("個人情報") &
+                    "([国籍区分],[世帯コード],[個人番号],[バーコード],[漢字氏名],[カナ氏名],[生年月日],[性別],[続柄コード],[住民区分],[定額給付額区分],[臨時給付判定履歴])" &
+                    "VALUES(0," & lngFamily & "," & (lngFamily * 10 + i) & ",'" & barcodeOf(lngFamily) & "','状況　" & i & "','ｼﾞｮｳｷｮｳ','19800101','1','02','0','1','1');")
+        Next
+    End Sub
+
+    ' The counts of 状況監視 (申請件数, 対象人数 per row) as the screen computes them.
+    Private Shared Function counts(ByVal form As frm状況監視) As Long(,)
+        Assert.True(CBool(CallPrivate(form, "getAggregateData")))
+        Return CType(CType(GetPrivate(form, "dAggregateData"), Long(,)).Clone(), Long(,))
+    End Function
+
+    <Fact>
+    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible()
+        Using form As New frm状況監視
+            form.Show()
+            Application.DoEvents()
+            Dim before As Long(,) = counts(form)
+            addHousehold(FAMILY, 2, "[状態フラグ]=6,[受付日]='2032-03-01',[審査結果]='0',[口座情報登録日]='2032-03-02'")
+            Dim after As Long(,) = counts(form)
+            ' Rows 10 口座情報入力済み and 15 支給対象: one household of two people more.
+            Assert.Equal(1L, after(10, 0) - before(10, 0))
+            Assert.Equal(2L, after(10, 1) - before(10, 1))
+            Assert.Equal(1L, after(15, 0) - before(15, 0))
+            Assert.Equal(2L, after(15, 1) - before(15, 1))
+            Assert.Equal(0L, after(4, 0) - before(4, 0))
+            form.Close()
+        End Using
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub 振込OK_marks_the_household_paid_and_処理履歴参照_finds_its_history()
+        addHousehold(FAMILY + 1, 1, "[状態フラグ]=7,[給付方法]='1',[振込み日]='2032-03-03'")
+        Using form As New frm振込OK
+            form.Show()
+            Application.DoEvents()
+            Dim day As String = C日付.和暦変換(New Date(2032, 3, 3), "gy年M月d日")
+            form.txtPeriodStartDate.Text = day
+            form.txtPeriodEndDate.Text = day
+            form.btnAccept.PerformClick()
+            form.Close()
+        End Using
+        Assert.Equal("8", household(FAMILY + 1, "状態フラグ"))
+        Assert.Equal("0", household(FAMILY + 1, "振込み結果"))
+
+        Using form As New frm履歴情報
+            form.Show()
+            Application.DoEvents()
+            form.txtBarcode.Text = barcodeOf(FAMILY + 1)
+            CallPrivate(form, "doSearch", True)
+            Dim grid As DataGridView = form.dgvHistory
+            Assert.Equal(1, grid.RowCount)
+            Dim state As DataGridViewColumn = grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.HeaderText = "状態フラグ")
+            ' The history row is the household as the change left it.
+            Assert.Equal("8", CStr(grid.Rows(0).Cells(state.Index).Value))
+            Assert.True(form.btnExcel.Enabled)
+            form.Close()
+        End Using
+        Assert.Equal({"支給完了を登録します。" & vbCrLf & "完了を登録すると、状態の変更や修正を行うことはできません。" & vbCrLf & vbCrLf & "処理を実行しますか？",
+                      "支給完了を登録しました。"}, mMessages.ToArray())
+    End Sub
+
+End Class
