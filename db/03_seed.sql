@@ -347,3 +347,49 @@ WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.振込情報 WHERE 種別コード = 0 
 INSERT INTO kyuufu_m.メモ情報 (種別コード, 国籍区分, 世帯コード, メモ)
 SELECT 0, 0, 1002, '電話で問い合わせあり。'
 WHERE NOT EXISTS (SELECT 1 FROM kyuufu_m.メモ情報 WHERE 種別コード = 0 AND 世帯コード = 1002);
+
+-- 振込データ出力: two more households whose accounts are ready to pay (状態フラグ 6, mode 0), one
+-- at a bank (見本銀行 南支店, the bank that 自治体 16 names; 支給方法区分 1, 金融機関区分 0,
+-- 口座種類 0 普通) and one at Japan Post (支給方法区分 2, 金融機関区分 1, 金融機関コード 9900,
+-- 支店コード = 5-digit 記号, 口座番号 = 8-digit 番号), as the account screens and the account
+-- import store them; names in half-width kana, as GetBankText stores them. Their dates are in
+-- March 2026, after the period that the seed's households fill. The branch's kana names are
+-- half-width, as in the Zengin bank file, so that each record of the transfer file is 120 bytes
+-- in Shift_JIS.
+INSERT INTO kyuufu_u.銀行マスタ (銀行コード, 支店コード, 銀行名カナ, 支店名カナ, 銀行名, 支店名)
+SELECT '0001', '003', 'ﾐﾎﾝｷﾞﾝｺｳ', 'ﾐﾅﾐ', '見本銀行', '南支店'
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.銀行マスタ WHERE 銀行コード = '0001' AND 支店コード = '003');
+
+DO $$
+DECLARE
+  s text;
+BEGIN
+  FOREACH s IN ARRAY ARRAY['kyuufu_j', 'kyuufu_jk'] LOOP
+    EXECUTE format($q$
+INSERT INTO %I.個人情報 (個人番号, 国籍区分, 世帯コード, 本世帯コード, バーコード, 漢字氏名, カナ氏名, 性別,
+    生年月日, 続柄コード, 続柄名, 住民区分, 現住所自治体コード, 現住所郵便番号, 現住所1, 定額給付額区分)
+VALUES
+  (100006, 0, 1004, 1004, '000000100401', '定額　一郎', 'テイガク　イチロウ', '1', '1960-05-05', '1', '世帯主',
+   '0', '999999', '1000001', '見本市本町一丁目4番4号', '1'),
+  (100007, 0, 1005, 1005, '000000100501', '郵貯　花子', 'ユウチョ　ハナコ', '2', '1965-07-07', '1', '世帯主',
+   '0', '999999', '1000002', '見本市本町二丁目5番5号', '1')
+ON CONFLICT DO NOTHING$q$, s);
+  END LOOP;
+END $$;
+
+INSERT INTO kyuufu_u.定額給付情報 (種別コード, 国籍区分, 世帯コード, 支給番号, 世帯人数, 代表者番号,
+    バーコード, 申請者番号, 状態フラグ, 発送日, 受付日, 受付場所コード, 受付端末, 審査日, 審査日時,
+    審査結果, 口座情報登録日, 給付方法, 給付額計, 申請勧奨不達)
+VALUES
+  (0, 0, 1004, 1004, 1, 100006, '000000100401', 100006, 6, '2026-03-02', '2026-03-09', '1', 'PC01', '2026-03-10',
+   '2026-03-10 10:00:00', 0, '2026-03-10', '1', 15000, '0'),
+  (0, 0, 1005, 1005, 1, 100007, '000000100501', 100007, 6, '2026-03-02', '2026-03-09', '1', 'PC01', '2026-03-10',
+   '2026-03-10 11:00:00', 0, '2026-03-11', '1', 15000, '0')
+ON CONFLICT DO NOTHING;
+
+INSERT INTO kyuufu_u.振込情報 (種別コード, 国籍区分, 世帯コード, 支給方法区分, 金融機関区分, 金融機関コード,
+    支店コード, 口座種類コード, 口座番号, 口座名義人カナ, 削除フラグ, 口座情報登録日)
+SELECT v.* FROM (VALUES
+  (0, 0, 1004::bigint, '1', '0', 1, 3, '0', 7654321::bigint, 'ﾃｲｶﾞｸ ｲﾁﾛｳ', '0', '2026-03-10'::timestamp),
+  (0, 0, 1005::bigint, '2', '1', 9900, 11520, NULL, 12345671::bigint, 'ﾕｳﾁﾖ ﾊﾅｺ', '0', '2026-03-11'::timestamp)) AS v
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.振込情報 w WHERE w.種別コード = 0 AND w.世帯コード = v.column3);
