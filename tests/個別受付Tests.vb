@@ -13,13 +13,9 @@ Public Class 個別受付Tests
     Private Class Screen
         Inherits frm個別受付
 
+        ' As the main menu opens it for a person number: the person's household is searched on Shown.
         Public Sub New()
-            MyBase.New(Long.MinValue)
-        End Sub
-
-        Public Sub SearchBarcode(ByVal strBarcode As String)
-            mバーコードS = strBarcode
-            btnF05.PerformClick()
+            MyBase.New(FAMILY)
         End Sub
 
         Public Sub Accept()
@@ -47,23 +43,7 @@ Public Class 個別受付Tests
     End Sub
 
     Public Sub New()
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        gobjDB = New CDB()
-        gobjDB.ConServer = gobjIni情報.DB_Server
-        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-        gobjDB.ConUserID = gobjIni情報.DB_User
-        gobjDB.ConPassword = gobjIni情報.DB_Password
-        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "1"}
-        gSystemMode = 0
-        g受付場所コード = "01"
-        g受付場所名 = "本庁"
+        TestProgram.Start()
 
         removeHousehold()
         execute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") &
@@ -78,7 +58,6 @@ Public Class 個別受付Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         mCloser.Stop()
         removeHousehold()
-        gobjDB.CloseDataBase()
     End Sub
 
     Private Sub execute(ByVal strSQL As String)
@@ -107,7 +86,6 @@ Public Class 個別受付Tests
         Dim form As New Screen()
         form.Show()
         Application.DoEvents()
-        form.SearchBarcode(BARCODE)
         Assert.Equal(ProgressCode.発送P, form.Progress)
         Return form
     End Function
