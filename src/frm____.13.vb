@@ -476,6 +476,7 @@ Partial Public Class frm個別受付
 
             Dim row As Integer = i
             dgvFamilyInfo.Rows(row).Tag = True
+            AddHandler dgvFamilyInfo.Rows(row).Cells.CollectionChanged, AddressOf familyInfoCells_CollectionChanged
 
             '★印
             Dim label As String = String.Empty
@@ -581,6 +582,17 @@ Partial Public Class frm個別受付
 
         dgvFamilyInfo.Refresh()
 
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid inserts a cell set by dgvFamilyInfo.Item(column, row) before the one it replaces,
+    ''' so the replaced cell that now follows it is dropped: each value stays in its column.
+    ''' </summary>
+    Private Sub familyInfoCells_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        Dim cells As DataGridViewCellCollection = DirectCast(sender, DataGridViewCellCollection)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > dgvFamilyInfo.ColumnCount Then
+            cells.RemoveAt(cells.IndexOf(DirectCast(e.Element, DataGridViewCell)) + 1)
+        End If
     End Sub
 
     Private Sub doSearch_ShowDataProgressDateView()
