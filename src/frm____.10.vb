@@ -535,6 +535,8 @@ Partial Public Class frm個別受付
         ' Only one progress tab is kept, depending on whether this is the repayment form.
         If Me.IsFormRepayment Then
             tabProgressInfo.TabPages.Remove(tbpProgressShow)
+            ' Mono's tab control leaves the page that takes the removed selected page's place hidden.
+            tabProgressInfo.SelectedTab.Show()
         Else
             tabProgressInfo.TabPages.Remove(tbpProgressShowRepayment)
         End If
