@@ -114,4 +114,35 @@ Public Class 個別受付Tests
         Assert.Null(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & " HAVING COUNT(*)>0;"))
     End Sub
 
+    <Fact>
+    Public Sub A_person_searched_by_name_is_shown_with_each_value_in_its_column()
+        Using form As New frm個別受付(Long.MinValue)
+            form.Show()
+            Application.DoEvents()
+            form.txtPersonNameKana.Text = "ｳｹﾂｹ"
+            form.btnSearch.PerformClick()
+            Assert.Equal(BARCODE, form.txtBarcode.Text)
+            Assert.Equal("受付　太郎", form.txtPersonName.Text)
+            Assert.Equal(form.dgvFamilyInfo.ColumnCount, form.dgvFamilyInfo.Rows(0).Cells.Count)
+            Assert.Equal("受付　太郎", form.dgvFamilyInfo.Item(1, 0).Value)
+            Assert.Equal((Date.Today.Year - 1980).ToString(), form.dgvFamilyInfo.Item(4, 0).Value)
+            Assert.Equal("ｳｹﾂｹ ﾀﾛｳ", form.dgvFamilyInfo.Item(9, 0).Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Inspect_OK_saves_the_inspection_and_its_history()
+        Using form As New frm審査OK()
+            form.Show()
+            Application.DoEvents()
+            form.txtPersonNo.Text = FAMILY.ToString()
+            form.btnSearch.PerformClick()
+            form.txtAcceptDate.Text = "2024/04/01"
+            form.btnAccept.PerformClick()
+        End Using
+        Assert.Equal("5", CStr(readValue("SELECT [状態フラグ] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
+        Assert.Equal("0", CStr(readValue("SELECT [審査結果] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
+        Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")) > 0)
+    End Sub
+
 End Class
