@@ -6,7 +6,7 @@ dotnet build tests/EturanKanri.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 if [ -x db/setup.sh ]; then db/setup.sh; fi
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 out=tests/bin/Debug/net48
-run() { MONO_IOMAP=all mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
+run() { MONO_IOMAP=all timeout 1500 mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
 rm -f "$out/results.xml"
 set +e
 if [ -z "${DISPLAY:-}" ] && command -v xvfb-run >/dev/null; then xvfb-run -a bash -c "$(declare -f run); runner='$runner' out='$out' run"; else run; fi

@@ -1,29 +1,28 @@
 ' What Sub Main of mdlメイン (src/mdl___.vb) sets up before the main menu, for the tests that run
 ' the program's screens and classes in this process: kyuufu.ini beside the tests, the database
 ' it names (db/setup.sh builds it), the maintenance of Cデータベース関連定義, the history tables
-' of C受付履歴管理 and the seeded user admin at place 1 in mode 0.
+' of C受付履歴管理 and the seeded user admin at place 1 in mode 0. The connection is opened anew
+' each time, since another test may have closed the one it left behind.
 Friend Module TestProgram
 
     Friend Sub Start(Optional ByVal intSystemMode As Integer = 0)
-        If gobjDB Is Nothing Then
-            gobjErrorLog = New Cエラーログ出力()
-            gobjIni情報 = New CIni情報()
-            Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-            gobjDB = New CDB()
-            gobjDB.ConServer = gobjIni情報.DB_Server
-            gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-            gobjDB.ConUserID = gobjIni情報.DB_User
-            gobjDB.ConPassword = gobjIni情報.DB_Password
-            Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-            gobjDBRelate = New Cデータベース関連定義
-            gobjDBRelate.MaintenanceDatabase()
-            gobjHistory = New C受付履歴管理
-            Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-            gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "admin", .パスワード = "admin", .ユーザー区分 = "1"}
-            g受付場所コード = "1"
-            g受付場所名 = "本庁舎"
-            System.Windows.Forms.Application.CurrentCulture = New System.Globalization.CultureInfo("ja-JP")
-        End If
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        gobjDB = New CDB()
+        gobjDB.ConServer = gobjIni情報.DB_Server
+        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
+        gobjDB.ConUserID = gobjIni情報.DB_User
+        gobjDB.ConPassword = gobjIni情報.DB_Password
+        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
+        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "admin", .パスワード = "admin", .ユーザー区分 = "1"}
+        g受付場所コード = "1"
+        g受付場所名 = "本庁舎"
+        System.Windows.Forms.Application.CurrentCulture = New System.Globalization.CultureInfo("ja-JP")
         gSystemMode = intSystemMode
         SetgDateDatum()
     End Sub
