@@ -209,29 +209,53 @@ Public Class DataLinkTests
         End Try
     End Sub
 
-    ' 銀行マスタ's rows as a bank master file: one 種別 1 line per bank, one 種別 2 line per branch.
-    Private Shared Function BankLines() As List(Of String)
+    ' 銀行マスタ's rows, each as 銀行コード, 支店コード, 銀行名カナ, 支店名カナ, 銀行名, 支店名.
+    Private Shared ReadOnly BankColumns As String() = {"銀行コード", "支店コード", "銀行名カナ", "支店名カナ", "銀行名", "支店名"}
+    Private Shared Function BankRows() As List(Of String())
         Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect("SELECT * FROM " & gobjDBRelate.TableAccept("銀行マスタ") & ";", rs), gobjDB.エラー内容)
-        Dim banks As New List(Of String), branches As New List(Of String)
+        Assert.True(gobjDB.RsSelect("SELECT " & String.Join(",", BankColumns) & " FROM " & gobjDBRelate.TableAccept("銀行マスタ") &
+                                    " ORDER BY 銀行コード, 支店コード;", rs), gobjDB.エラー内容)
+        Dim rows As New List(Of String())
         Do While Not rs.EOF
-            Dim f = Function(name As String) CStr(CDB.NullToSpace(rs.Fields(name).Value))
-            Dim bank = String.Join(",", f("銀行コード"), "", f("銀行名カナ"), f("銀行名"), "1")
-            If Not banks.Contains(bank) Then banks.Add(bank)
-            branches.Add(String.Join(",", f("銀行コード"), f("支店コード"), f("支店名カナ"), f("支店名"), "2"))
+            rows.Add(BankColumns.Select(Function(name) CStr(CDB.NullToSpace(rs.Fields(name).Value))).ToArray())
             rs.MoveNext()
         Loop
         rs.Close()
-        Return banks.Concat(branches).ToList()
+        Return rows
     End Function
+
+    ' Puts 銀行マスタ back to the rows it had (a bank file holds one name per bank, so not through the
+    ' import): a connection of the test's own, as CDB opens it, values as parameters.
+    Private Shared Sub PutBack(ByVal rows As List(Of String()))
+        Dim table As String = gobjDBRelate.TableAccept("銀行マスタ")
+        Dim cn As New ADODB.Connection
+        cn.ConnectionString = "Provider=SQLOLEDB;Server=" & gobjIni情報.DB_Server & ";Database=" & gobjIni情報.DB_DatabaseU &
+                              ";User ID=" & gobjIni情報.DB_User & ";Password=" & gobjIni情報.DB_Password & ";"
+        cn.Open()
+        cn.BeginTrans()
+        cn.Execute("DELETE FROM " & table & ";")
+        For Each branch In rows
+            Dim insert As New ADODB.Command With {.ActiveConnection = cn,
+                .CommandText = "INSERT INTO " & table & " (" & String.Join(",", BankColumns) & ") VALUES (?,?,?,?,?,?);"}
+            For Each value In branch
+                insert.Parameters.Append(insert.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 200, value))
+            Next
+            insert.Execute()
+        Next
+        cn.CommitTrans()
+        cn.Close()
+    End Sub
 
     <Fact>
     Public Sub 銀行マスタ_reads_a_bank_file_into_the_table_and_銀行検索_finds_the_new_bank()
         TestProgram.Start()
-        Dim before = BankLines()
+        Dim before = BankRows()
+        ' A bank file: one 種別 1 line per bank (its first name), one 種別 2 line per branch.
+        Dim lines = before.GroupBy(Function(branch) branch(0)).Select(Function(bank) String.Join(",", bank.Key, "", bank.First()(2), bank.First()(4), "1")).
+                    Concat(before.Select(Function(branch) String.Join(",", branch(0), branch(1), branch(3), branch(5), "2"))).
+                    Concat({"0098,,ﾃｽﾄｼﾝｷﾝ,試験信用金庫,1", "0098,001,ﾎﾝﾃﾝ,本店,2"})
         Dim file As String = Path.Combine(Path.GetTempPath(), "bank_" & Guid.NewGuid().ToString("N") & ".txt")
-        Dim sjis = Text.Encoding.GetEncoding("shift_jis")
-        IO.File.WriteAllLines(file, before.Concat({"0098,,ﾃｽﾄｼﾝｷﾝ,試験信用金庫,1", "0098,001,ﾎﾝﾃﾝ,本店,2"}), sjis)
+        IO.File.WriteAllLines(file, lines, Text.Encoding.GetEncoding("shift_jis"))
         Try
             Dim shown As Integer
             Use(New frm銀行マスタ(), Sub(screen)
@@ -240,7 +264,8 @@ Public Class DataLinkTests
                                      shown = screen.dgvShowData.Rows.Count
                                      screen.btnUpdateDB.PerformClick()
                                  End Sub)
-            Assert.Equal(before.Where(Function(line) line.EndsWith(",2")).Count() + 1, shown)
+            Assert.Equal(before.Count + 1, shown)
+            Assert.Equal(before.Count + 1, BankRows().Count)
             Dim found As String() = Nothing
             Use(New frm銀行検索(), Sub(screen)
                                    screen.txtNameKana.Text = "ﾃｽﾄ"
@@ -250,14 +275,9 @@ Public Class DataLinkTests
                                End Sub)
             Assert.Equal({"0098", "試験信用金庫"}, found)
         Finally
-            ' Back to the rows it had, through the same import.
-            IO.File.WriteAllLines(file, before, sjis)
-            Dim master As New C銀行マスタ取込(gobjDBRelate.TableAccept("銀行マスタ"))
-            master.ReadTextData(file)
-            master.SaveDatabase(gobjDB)
             IO.File.Delete(file)
+            PutBack(before)
         End Try
-        Assert.Equal(before.OrderBy(Function(line) line), BankLines().OrderBy(Function(line) line))
     End Sub
 
     <Fact>
