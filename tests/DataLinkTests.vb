@@ -65,7 +65,7 @@ Public Class DataLinkTests
 
     ' Shows the screen (Load and Shown run), then does the steps, while a timer answers each box
     ' the screens open with its first button; a save dialog is given the file name in saveAs.
-    Private Shared Sub Use(Of T As Form)(ByVal screen As T, ByVal steps As Action(Of T), Optional ByVal saveAs As String = Nothing)
+    Friend Shared Sub Use(Of T As Form)(ByVal screen As T, ByVal steps As Action(Of T), Optional ByVal saveAs As String = Nothing)
         Dim timer As New Timer() With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()

@@ -1,27 +1,11 @@
 ' The print path of mdlACPrin: 申請書印刷 (frm申請書印刷) writes one household's rows into the print
 ' database, and 交付通知書印刷 (frm交付決定書印刷) selects the households of one option. Both run on
-' the seeded database (db/setup.sh) through the screens' own steps, without showing the screens.
+' the seeded database (db/setup.sh) through the screens' own steps.
 Imports System.Reflection
 
 Public Class PrintTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
-    ' What Sub Main sets up before any screen: kyuufu.ini, the database, its definitions.
-    Private Shared Sub OpenProgramDatabase()
-        mdlメイン.gobjErrorLog = New Cエラーログ出力()
-        mdlメイン.gobjIni情報 = New CIni情報()
-        Assert.True(mdlメイン.gobjIni情報.取得(), mdlメイン.gobjIni情報.エラー内容)
-        mdlメイン.gobjDB = New CDB()
-        mdlメイン.gobjDB.ConServer = mdlメイン.gobjIni情報.DB_Server
-        mdlメイン.gobjDB.ConDatabase = mdlメイン.gobjIni情報.DB_DatabaseU
-        mdlメイン.gobjDB.ConUserID = mdlメイン.gobjIni情報.DB_User
-        mdlメイン.gobjDB.ConPassword = mdlメイン.gobjIni情報.DB_Password
-        Assert.True(mdlメイン.gobjDB.OpenDataBase(), mdlメイン.gobjDB.エラー内容)
-        mdlメイン.gobjDBRelate = New Cデータベース関連定義
-        mdlメイン.gSystemMode = 0
-        mdlメイン.gDATE_DATUM = New Date(2026, 4, 1)
-    End Sub
 
     Private Shared Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
         form.GetType().GetField(name, Flags).SetValue(form, value)
@@ -31,13 +15,17 @@ Public Class PrintTests
         Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
     End Function
 
+    ' The print database in the program's folder, where CIni情報 reads kyuufu.ini and the screens
+    ' copy 給付金印刷.org.
+    Private Shared Function PrintDatabase() As String
+        Dim ini As String = CStr(GetType(CIni情報).GetField("mstrIni", Flags).GetValue(New CIni情報()))
+        Return ini.Substring(0, ini.LastIndexOf("\"c) + 1) & "給付金印刷.mdb"
+    End Function
+
     ' The rows of a table of the print database that the last run filled.
     Private Shared Function PrintRows(ByVal sql As String) As List(Of Dictionary(Of String, String))
-        ' The program's folder, where CIni情報 reads kyuufu.ini and the screens copy 給付金印刷.org.
-        Dim ini As String = CStr(GetType(CIni情報).GetField("mstrIni", Flags).GetValue(New CIni情報()))
-        Dim mdb As String = ini.Substring(0, ini.LastIndexOf("\"c) + 1) & "給付金印刷.mdb"
         Dim con As New ADODB.Connection
-        con.Open(mdlACPrin.cProvMdb & mdb & ";")
+        con.Open(mdlACPrin.cProvMdb & PrintDatabase() & ";")
         Dim rows As New List(Of Dictionary(Of String, String))
         Dim rs As ADODB.Recordset = con.Execute(sql)
         Do Until rs.EOF
@@ -54,7 +42,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub 申請書印刷_writes_the_rows_of_one_household_into_the_print_database()
-        OpenProgramDatabase()
+        TestProgram.Start()
         Using form As New frm申請書印刷()
             ' 再発行 of household 1001: its barcode, the settings Load would read.
             form.pバーコード = "000000100101"
@@ -79,9 +67,29 @@ Public Class PrintTests
         Assert.Equal("給付　太郎", row("送付氏名1"))
     End Sub
 
+    ' 印刷 with no reception state chosen is refused (出力対象（受付状況）が選択されていません) before
+    ' anything is written; with 未申請者分 chosen the same screen prints the households sent an
+    ' application (1001). 発行履歴を残さない keeps the households' rows as they are; every box (the
+    ' refusal, Access not reached) is answered with OK.
+    <Fact>
+    Public Sub 申請書印刷_prints_only_once_a_reception_state_is_chosen()
+        TestProgram.Start()
+        File.Delete(PrintDatabase())
+        DataLinkTests.Use(New frm申請書印刷(),
+                          Sub(screen)
+                              screen.cmdPrint.PerformClick()
+                              Assert.False(File.Exists(PrintDatabase()))
+                              screen.chk1_4.Checked = True
+                              screen.chkSupplessHist.Checked = True
+                              screen.cmdPrint.PerformClick()
+                          End Sub)
+
+        Assert.Contains(PrintRows("SELECT * FROM 申請書"), Function(row) row("照会番号") = "000000100101")
+    End Sub
+
     <Fact>
     Public Sub 交付通知書印刷_selects_the_households_with_account_data_examined_in_the_period()
-        OpenProgramDatabase()
+        TestProgram.Start()
         Using form As New frm交付決定書印刷()
             ' 口座情報入力済み, 審査済み日 from 2026-02-01 to 2026-02-28, 振込支給, 交付決定通知.
             form.chk1_1.Checked = True
