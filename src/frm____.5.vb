@@ -263,8 +263,8 @@ Public Class frm画像受付
                     ' deletes the target first in both the source and output folders.
                     If chkOVWrite.Checked = True Then
                         '出力先に同名ファイルが存在したら削除
-                        If My.Computer.FileSystem.FileExists(inpath + "\" + renamedName) Then
-                            My.Computer.FileSystem.DeleteFile(inpath + "\" + renamedName)
+                        If My.Computer.FileSystem.FileExists(inpath + Path.DirectorySeparatorChar + renamedName) Then
+                            My.Computer.FileSystem.DeleteFile(inpath + Path.DirectorySeparatorChar + renamedName)
                         End If
                         '名前変更
                         My.Computer.FileSystem.RenameFile(files(i), renamedName)
@@ -272,16 +272,16 @@ Public Class frm画像受付
                         msgBuf(msgBuf.GetUpperBound(0)) = "バーコード読取成功：" + files(i) + "→" + renamedName
 
                         '出力先に同名ファイルが存在したら削除
-                        If My.Computer.FileSystem.FileExists(outpath + "\" + renamedName) Then
-                            My.Computer.FileSystem.DeleteFile(outpath + "\" + renamedName)
+                        If My.Computer.FileSystem.FileExists(outpath + Path.DirectorySeparatorChar + renamedName) Then
+                            My.Computer.FileSystem.DeleteFile(outpath + Path.DirectorySeparatorChar + renamedName)
                         End If
                         'ファイルを出力先へ移動
-                        My.Computer.FileSystem.MoveFile(inpath + "\" + renamedName, outpath + "\" + renamedName)
+                        My.Computer.FileSystem.MoveFile(inpath + Path.DirectorySeparatorChar + renamedName, outpath + Path.DirectorySeparatorChar + renamedName)
                     Else
                         ' Without overwrite, a clash before renaming leaves the original
                         ' untouched. A clash after renaming leaves the renamed file in the source
                         ' folder.
-                        If My.Computer.FileSystem.FileExists(inpath + "\" + renamedName) Then
+                        If My.Computer.FileSystem.FileExists(inpath + Path.DirectorySeparatorChar + renamedName) Then
                             ReDim Preserve msgBuf(msgBuf.GetUpperBound(0) + 1)
                             msgBuf(msgBuf.GetUpperBound(0)) = "同名ファイルあり(リネーム前)：" + files(i) + "→" + renamedName
                         Else
@@ -291,12 +291,12 @@ Public Class frm画像受付
                             ReDim Preserve msgBuf(msgBuf.GetUpperBound(0) + 1)
                             msgBuf(msgBuf.GetUpperBound(0)) = "バーコード読取成功：" + files(i) + "→" + renamedName
 
-                            If My.Computer.FileSystem.FileExists(outpath + "\" + renamedName) Then
+                            If My.Computer.FileSystem.FileExists(outpath + Path.DirectorySeparatorChar + renamedName) Then
                                 ReDim Preserve msgBuf(msgBuf.GetUpperBound(0) + 1)
                                 msgBuf(msgBuf.GetUpperBound(0)) = "同名ファイルあり(リネーム後)：" + files(i) + "→" + renamedName
                             Else
                                 'ファイルを出力先へ移動
-                                My.Computer.FileSystem.MoveFile(inpath + "\" + renamedName, outpath + "\" + renamedName)
+                                My.Computer.FileSystem.MoveFile(inpath + Path.DirectorySeparatorChar + renamedName, outpath + Path.DirectorySeparatorChar + renamedName)
                             End If
                         End If
                     End If
@@ -325,7 +325,7 @@ Public Class frm画像受付
             EXLog = Nothing
             Dim y As Integer
             Dim enc As Cテキストベース.EncodingEnum
-            outdir = My.Application.Info.DirectoryPath + "\Log\"
+            outdir = Path.Combine(My.Application.Info.DirectoryPath, "Log") + Path.DirectorySeparatorChar
 
             Dim filename As String = "申請書イメージ読取エラー" + (C日付.西暦変換(Now, "yyyyMMdd_HHmmss")) + ".log"
             Dim bResult As Boolean = True

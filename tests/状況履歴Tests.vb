@@ -1,3 +1,5 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -39,6 +41,9 @@ Public Class 状況履歴Tests
     ' other modal form is closed. The texts of the message boxes are kept.
     Private ReadOnly mMessages As New List(Of String)
     Private WithEvents mCloser As New Timer() With {.Interval = 100}
+    Private mBatchAccepted As Boolean
+    Private mBatchRows As Integer
+    Private mBatchTicks As Integer
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -47,7 +52,27 @@ Public Class 状況履歴Tests
                     Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
                     mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = DialogResult.Yes
-                Else
+                ElseIf TypeOf f Is MessageDialog Then
+                    mMessages.Add(DirectCast(f, MessageDialog).MessageText)
+                    ' Its OK button, as a mouse click (or F1) gives it.
+                    GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(f, {GetType(MessageDialog).GetField("ButtonOK", Flags).GetValue(f)})
+                ElseIf TypeOf f Is frm受付一括更新 AndAlso Not mBatchAccepted Then
+                    ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
+                    Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
+                    ' Under Xvfb no window manager activates a new window, as a user's click would.
+                    If CBool(GetPrivate(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
+                        batch.BeginInvoke(New MethodInvoker(Sub() GetType(Form).GetMethod("OnActivated", Flags).Invoke(batch, {EventArgs.Empty})))
+                    End If
+                    mBatchRows = batch.dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+                    mBatchTicks += 1
+                    If mBatchRows = 0 AndAlso mBatchTicks < 20 Then Continue For
+                    mBatchAccepted = True
+                    ' After this tick: Mono's timer does not tick again while its handler runs.
+                    batch.BeginInvoke(New MethodInvoker(Sub()
+                                                            batch.btn登録.PerformClick()
+                                                            batch.Close()
+                                                        End Sub))
+                ElseIf Not TypeOf f Is frm受付一括更新 Then
                     f.Close()
                 End If
             End If
@@ -171,6 +196,47 @@ Public Class 状況履歴Tests
         End Using
         Assert.Equal({"支給完了を登録します。" & vbCrLf & "完了を登録すると、状態の変更や修正を行うことはできません。" & vbCrLf & vbCrLf & "処理を実行しますか？",
                       "支給完了を登録しました。"}, mMessages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub 画像受付_names_a_scanned_image_by_its_barcode_and_accepts_its_household()
+        addHousehold(FAMILY + 2, 1, "[発送日]='2032-03-01'")
+        Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
+        Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
+        For Each folder As String In folders
+            Directory.CreateDirectory(folder)
+        Next
+        Try
+            ' A scanned page with the barcode in the area that 項目名 63 names (400 x 120 at 0,0).
+            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
+                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
+            Using page As New Bitmap(800, 1100), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.DrawImage(code, 10, 10)
+                page.Save(Path.Combine(folders(0), "scan0001.tif"), ImageFormat.Tiff)
+            End Using
+            With gobjIni情報
+                .画像受付.元画像 = folders(0)
+                .画像受付.名前変更済 = folders(1)
+                .画像受付.受付済 = folders(2)
+                .画像受付.単一ページ = folders(3)
+            End With
+
+            Using form As New frm画像受付
+                form.Show()
+                Application.DoEvents()
+                form.optType1.Checked = True
+                form.optSyori2.Checked = True
+                form.btnStrat.PerformClick()
+                form.Close()
+            End Using
+            Assert.Contains("1/1のファイル名を変更しました", mMessages)
+            Assert.True(1 = mBatchRows, String.Join(" / ", mMessages))
+            Assert.True(File.Exists(Path.Combine(folders(2), barcodeOf(FAMILY + 2) & ".TIF")))
+            Assert.Equal("4", household(FAMILY + 2, "状態フラグ"))
+        Finally
+            Directory.Delete(root, True)
+        End Try
     End Sub
 
 End Class
