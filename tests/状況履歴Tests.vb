@@ -56,6 +56,10 @@ Public Class 状況履歴Tests
                     mMessages.Add(DirectCast(f, MessageDialog).MessageText)
                     ' Its OK button, as a mouse click (or F1) gives it.
                     GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(f, {GetType(MessageDialog).GetField("ButtonOK", Flags).GetValue(f)})
+                ElseIf TypeOf f Is frmカレンダー Then
+                    ' The day the user picks, then 選択.
+                    DirectCast(f, frmカレンダー).Calendar.SelectionStart = New Date(2032, 3, 5)
+                    DirectCast(f, frmカレンダー).cmd選択.PerformClick()
                 ElseIf TypeOf f Is frm受付一括更新 AndAlso Not mBatchAccepted Then
                     ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
                     Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
@@ -123,6 +127,7 @@ Public Class 状況履歴Tests
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
         Next
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
+        execute("DELETE FROM " & gobjDBRelate.TableMemo("メモ情報") & strWhere)
     End Sub
 
     ' A household of intPersons people of the fixed benefit (15000 each); strSet sets columns of
@@ -237,6 +242,45 @@ Public Class 状況履歴Tests
         Finally
             Directory.Delete(root, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub カレンダー_gives_the_chosen_day_to_the_date_box_of_振込OK()
+        Using form As New frm振込OK
+            form.Show()
+            Application.DoEvents()
+            form.btnC_PeriodStartDate.PerformClick()
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 5), "gy年M月d日"), form.txtPeriodStartDate.Text)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub メモ機能_saves_the_memo_and_処理履歴参照_lists_its_history()
+        addHousehold(FAMILY + 3, 1, "")
+        Using memo As New frmメモ機能(0, FAMILY + 3, "")
+            memo.Show()
+            Application.DoEvents()
+            memo.txtMemo.Text = "電話あり"
+            memo.btnUpdate.PerformClick()
+            ' The memo goes back to the screen that opened the dialog.
+            Assert.Equal("電話あり", CStr(memo.Tag))
+        End Using
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT [メモ] FROM " & gobjDBRelate.TableMemo("メモ情報") & " WHERE [世帯コード]=" & (FAMILY + 3) & ";", rs), gobjDB.エラー内容)
+        Assert.Equal("電話あり", CStr(rs.Fields(0).Value))
+        rs.Close()
+
+        Using form As New frm履歴情報
+            form.Show()
+            Application.DoEvents()
+            form.rdoKind4.Checked = True
+            form.txtBarcode.Text = barcodeOf(FAMILY + 3)
+            CallPrivate(form, "doSearch", True)
+            Assert.Equal(1, form.dgvHistory.RowCount)
+            form.Close()
+        End Using
+        Assert.Empty(mMessages)
     End Sub
 
 End Class
