@@ -7,30 +7,6 @@ Imports System.Windows.Forms
 
 Public Class MeiboKyuufuTests
 
-    ' The program's globals as Sub Main and the login leave them, for a fixed-benefit staff user
-    ' at the seed's first place of acceptance.
-    Private Shared Sub Ready()
-        gSystemMode = cモード.c定額
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "2"}
-        g受付場所コード = "1"
-        g受付場所名 = "本庁舎"
-        If gobjDB IsNot Nothing Then Return
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        Dim db As New CDB()
-        db.ConServer = gobjIni情報.DB_Server
-        db.ConDatabase = gobjIni情報.DB_DatabaseU
-        db.ConUserID = gobjIni情報.DB_User
-        db.ConPassword = gobjIni情報.DB_Password
-        Assert.True(db.OpenDataBase, db.エラー内容)
-        gobjDB = db
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-    End Sub
-
     ' A household code no earlier run used; its members are code + 1, code + 2, ...
     Private Shared Function NewHousehold() As Long
         Return 900000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 20L
@@ -122,7 +98,7 @@ Public Class MeiboKyuufuTests
 
     <Fact>
     Public Sub 名簿データ個別更新_saves_a_changed_field_with_its_history_row()
-        Ready()
+        TestProgram.Start()
         Dim no As Long = NewHousehold() + 1
         AddPerson(no, no - 1, "ｼｹﾝ ｲﾁﾛｳ", "1", "01")
         Dim screen = OpenPerson(no)
@@ -144,7 +120,7 @@ Public Class MeiboKyuufuTests
 
     <Fact>
     Public Sub 名簿データ個別更新_refuses_a_person_without_kana_and_saves_nothing()
-        Ready()
+        TestProgram.Start()
         Dim no As Long = NewHousehold() + 2
         AddPerson(no, no - 2, "ｼｹﾝ ｼﾞﾛｳ", "1", "01")
         Dim screen = OpenPerson(no)
@@ -194,7 +170,7 @@ Public Class MeiboKyuufuTests
 
     <Fact>
     Public Sub 給付情報個別更新_saves_a_new_representative_and_amount_with_its_history_row()
-        Ready()
+        TestProgram.Start()
         Dim household As Long = NewHousehold() + 10
         Dim screen = OpenHousehold(household)
         Try
@@ -216,7 +192,7 @@ Public Class MeiboKyuufuTests
 
     <Fact>
     Public Sub 給付情報個別更新_refuses_a_household_without_representative()
-        Ready()
+        TestProgram.Start()
         Dim household As Long = NewHousehold() + 15
         Dim screen = OpenHousehold(household)
         Try
@@ -232,7 +208,7 @@ Public Class MeiboKyuufuTests
 
     <Fact>
     Public Sub 給付情報作成_makes_one_payment_row_for_a_household_of_two()
-        Ready()
+        TestProgram.Start()
         Dim household As Long = NewHousehold() + 5
         AddPerson(household + 1, household, "ｼｹﾝ ﾀﾛｳ", "1", "01")
         AddPerson(household + 2, household, "ｼｹﾝ ﾊﾅｺ", "2", "02")
