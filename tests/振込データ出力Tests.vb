@@ -79,14 +79,19 @@ Public Class 振込データ出力Tests
         End Try
     End Function
 
-    <Fact>
-    Public Sub データ出力_writes_the_transfer_file_of_two_households_and_marks_them()
+    ' A bank account (当座) and a Japan Post account, both registered on 2032-01-13; the two steps
+    ' of cmdSave_Click that read them and write the transfer file.
+    Private Sub writeFileOfTwoHouseholds()
         addHousehold(FAMILY, 15000, "'1','0',1,3,'1',12345,'ﾃｽﾄ ｲﾁ'")
         addHousehold(FAMILY + 1, 30000, "'2','1',9900,10130,NULL,87654321,'ﾃｽﾄ ﾆ'")
         setInputs(New Date(2032, 1, 13), New Date(2032, 1, 13))
-
         Assert.True(CBool(callStep("GetFileDataNew")), CStr(getField("ErrorMSG")))
         Assert.True(CBool(callStep("PutFileDataNew")), CStr(getField("ErrorMSG")) & getField("mstrエラー内容"))
+    End Sub
+
+    <Fact>
+    Public Sub データ出力_writes_the_transfer_file_of_two_households_and_marks_them()
+        writeFileOfTwoHouseholds()
 
         ' Header (委託者, 振込依頼人名, transfer date MMdd, the paying bank and account), the Japan Post
         ' account (pass 0) before the bank account (pass 1), trailer (count, total) and end record.
@@ -111,13 +116,9 @@ Public Class 振込データ出力Tests
 
     <Fact>
     Public Sub 振込依頼書_lists_the_transfers_of_the_file_with_their_totals()
-        addHousehold(FAMILY, 15000, "'1','0',1,3,'1',12345,'ﾃｽﾄ ｲﾁ'")
-        addHousehold(FAMILY + 1, 30000, "'2','1',9900,10130,NULL,87654321,'ﾃｽﾄ ﾆ'")
-        setInputs(New Date(2032, 1, 13), New Date(2032, 1, 13))
+        writeFileOfTwoHouseholds()
         ' The program's folder holds PRTTEMP, where the template is copied and filled.
         Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "PRTTEMP"))
-        Assert.True(CBool(callStep("GetFileDataNew")), CStr(getField("ErrorMSG")))
-        Assert.True(CBool(callStep("PutFileDataNew")), CStr(getField("ErrorMSG")))
 
         Assert.True(CBool(callStep("PutExcelData2")), CStr(getField("ErrorMSG")))
 
