@@ -1,11 +1,12 @@
 ' What Sub Main of mdlメイン (src/mdl___.vb) sets up before the main menu, for the tests that run
 ' the program's screens and classes in this process: kyuufu.ini beside the tests, the database
 ' it names (db/setup.sh builds it), the maintenance of Cデータベース関連定義, the history tables
-' of C受付履歴管理 and the seeded user admin at place 1 in mode 0.
+' of C受付履歴管理 and the seeded user admin at place 1 in mode 0 (again where a test opened the
+' database without the history tables).
 Friend Module TestProgram
 
     Friend Sub Start(Optional ByVal intSystemMode As Integer = 0)
-        If gobjDB Is Nothing Then
+        If gobjDB Is Nothing OrElse gobjHistory Is Nothing Then
             gobjErrorLog = New Cエラーログ出力()
             gobjIni情報 = New CIni情報()
             Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
