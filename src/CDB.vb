@@ -109,6 +109,30 @@ Public Class CDB
 
     End Function
 
+    '============================================================================
+    '機能：レコードセットの取得（値はパラメータで渡す）
+    '引数：SQL文（値の位置は ?）
+    '　　：レコードセット(ByRef)
+    '　　：タイムアウト
+    '　　：? の順の値
+    '戻値：True - 成功、False - 失敗
+    '============================================================================
+    Public Function RsSelect(ByVal strSql As String, ByRef objRecordSet As ADODB.Recordset, ByVal intCommandTimeout As Integer, ByVal ParamArray values() As Object) As Boolean
+
+        RsSelect = True
+        Try
+            objRecordSet = NewCommand(strSql, intCommandTimeout, values).Execute()
+
+        Catch ex As Exception
+            mstrエラー内容 = ex.Message
+            mstrエラー内容 = mstrエラー内容 & vbCrLf & strSql
+            objRecordSet = Nothing
+            RsSelect = False
+
+        End Try
+
+    End Function
+
     ''' <summary>
     ''' Begin, Commit and Rollback act on the same connection, so every DbExecute call between them
     ''' belongs to one transaction. ADO raises an error if Commit or Rollback is called with no open
@@ -170,6 +194,58 @@ Public Class CDB
             mstrエラー内容 = mstrエラー内容 & vbCrLf & strSql
             DbExecute = False
         End Try
+
+    End Function
+
+    '============================================================================
+    '機能：SQL文の実行（値はパラメータで渡す）
+    '引数：SQL文（値の位置は ?）
+    '　　：タイムアウト
+    '　　：? の順の値
+    '戻値：True - 成功、False - 失敗
+    '============================================================================
+    Public Function DbExecute(ByVal strSql As String, ByVal intCommandTimeout As Integer, ByVal ParamArray values() As Object) As Boolean
+
+        DbExecute = True
+        Try
+            NewCommand(strSql, intCommandTimeout, values).Execute()
+        Catch ex As Exception
+            mstrエラー内容 = ex.Message
+            mstrエラー内容 = mstrエラー内容 & vbCrLf & strSql
+            DbExecute = False
+        End Try
+
+    End Function
+
+    '============================================================================
+    '機能：? の値をパラメータにしたコマンドの作成
+    '引数：SQL文、タイムアウト、値
+    '戻値：コマンド
+    '============================================================================
+    Private Function NewCommand(ByVal strSql As String, ByVal intCommandTimeout As Integer, ByVal values() As Object) As ADODB.Command
+
+        Dim objCommand As New ADODB.Command
+        Dim objType As ADODB.DataTypeEnum
+        objCommand.ActiveConnection = mConnection
+        objCommand.CommandText = strSql
+        objCommand.CommandTimeout = intCommandTimeout
+        For Each value As Object In values
+            Select Case Convert.GetTypeCode(value)
+                Case TypeCode.Int32
+                    objType = ADODB.DataTypeEnum.adInteger
+                Case TypeCode.Int64
+                    objType = ADODB.DataTypeEnum.adBigInt
+                Case TypeCode.DateTime
+                    objType = ADODB.DataTypeEnum.adDate
+                Case TypeCode.Decimal
+                    objType = ADODB.DataTypeEnum.adNumeric
+                Case Else
+                    ' String; Nothing and DBNull are NULL
+                    objType = ADODB.DataTypeEnum.adVarWChar
+            End Select
+            objCommand.Parameters.Append(objCommand.CreateParameter("", objType, ADODB.ParameterDirectionEnum.adParamInput, 0, value))
+        Next
+        Return objCommand
 
     End Function
 
