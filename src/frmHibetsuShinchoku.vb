@@ -196,17 +196,19 @@ Public Class frm日別進捗一覧
         dDataNow = DateTime.Now
         ReDim dDailyData(CInt((d終了日.Date - d開始日.Date).TotalDays), [Enum].GetNames(GetType(ProgressColumn)).Length - 1)
 
-        Dim strWhere As String = " FROM " & TableAccept("定額給付情報") & " WHERE [種別コード]=" & gSystemMode.ToString
-        Dim strSQL As String = "SELECT " & CInt(ProgressColumn.受付).ToString & " AS[列],[受付日]AS[日付],Count(*)AS[件数]" _
+        Dim strWhere As String = " FROM " & TableAccept("定額給付情報") & " WHERE [種別コード]=?"
+        Dim strSQL As String = "SELECT ? AS[列],[受付日]AS[日付],Count(*)AS[件数]" _
                              & strWhere & " AND [受付日] IS NOT NULL GROUP BY [受付日]" _
-                             & " UNION SELECT " & CInt(ProgressColumn.審査).ToString & " AS[列],[審査日]AS[日付],Count(*)AS[件数]" _
+                             & " UNION SELECT ? AS[列],[審査日]AS[日付],Count(*)AS[件数]" _
                              & strWhere & " AND [審査日] IS NOT NULL GROUP BY [審査日]" _
-                             & " UNION SELECT " & CInt(ProgressColumn.振込).ToString & " AS[列],[振込み日]AS[日付],Count(*)AS[件数]" _
-                             & strWhere & " AND [振込み日] IS NOT NULL AND [振込み結果]='" & CInt(TransferResultCode.振込OK).ToString & "'" _
+                             & " UNION SELECT ? AS[列],[振込み日]AS[日付],Count(*)AS[件数]" _
+                             & strWhere & " AND [振込み日] IS NOT NULL AND [振込み結果]=?" _
                              & " GROUP BY [振込み日];"
 
         Dim rsAny As Recordset = Nothing
-        Dim blnOK As Boolean = gobjDB.RsSelect(strSQL, rsAny, cSelectTimeOut)
+        Dim blnOK As Boolean = gobjDB.RsSelect(strSQL, rsAny, cSelectTimeOut,
+                                               CInt(ProgressColumn.受付), gSystemMode, CInt(ProgressColumn.審査), gSystemMode,
+                                               CInt(ProgressColumn.振込), gSystemMode, CInt(TransferResultCode.振込OK))
         If blnOK Then
             Try
                 Do Until (rsAny.EOF)

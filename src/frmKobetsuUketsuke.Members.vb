@@ -620,14 +620,16 @@ Partial Public Class frm個別受付
         End If
 
         Dim strSQL As String = "SELECT TOP 1 [銀行名],[支店名] FROM " & TableAccept("銀行マスタ") & _
-                               " WHERE CAST([銀行コード] AS int)=" & intBankNo.ToString()
+                               " WHERE CAST([銀行コード] AS int)=?"
+        Dim values() As Object = {intBankNo}
         If hasBranch Then
-            strSQL &= " AND CAST([支店コード] AS int)=" & intBranchNo.ToString()
+            strSQL &= " AND CAST([支店コード] AS int)=?"
+            values = {intBankNo, intBranchNo}
         End If
         strSQL &= ";"
 
         Dim rs As ADODB.Recordset = Nothing
-        If Not gobjDB.RsSelect(strSQL, rs, 60) Then
+        If Not gobjDB.RsSelect(strSQL, rs, 60, values) Then
             ShowErrorMessageDB("銀行マスタの検索中にエラーが発生しました。", gobjDB.エラー内容)
             Return False
         End If
@@ -659,10 +661,9 @@ Partial Public Class frm個別受付
     ''' </summary>
     Private Function getBankInfoDataCount(ByRef strMessage As String) As Integer
         Dim strSQL As String = "SELECT COUNT(*)AS[件数] FROM " & TableAccept(bankInfoTableName) & _
-                               " WHERE [種別コード]=" & gSystemMode.ToString() & _
-                               " AND [世帯コード]=" & m世帯コードL.ToString() & ";"
+                               " WHERE [種別コード]=? AND [世帯コード]=?;"
         Dim rs As ADODB.Recordset = Nothing
-        If Not gobjDB.RsSelect(strSQL, rs, 60) Then
+        If Not gobjDB.RsSelect(strSQL, rs, 60, gSystemMode, m世帯コードL) Then
             strMessage = gobjDB.エラー内容
             Return -1
         End If

@@ -143,29 +143,34 @@ Public Class frmオンライン給付一括
 
         Dim isSuccess As Boolean
         Dim strSql As String
+        Dim values As New List(Of Object)
         strSql = "UPDATE " & TableAccept("定額給付情報")
         Dim ProgressStatus As ProgressCode = Me.GetValueProgress(ProgressCode.振込P, infTarget)
         If ProgressStatus = ProgressCode.None Then
-            strSql = strSql & " SET [状態フラグ]=" & CInt(infTarget.進捗状況I).ToString
+            strSql = strSql & " SET [状態フラグ]=?"
+            values.Add(CInt(infTarget.進捗状況I))
         ElseIf ProgressStatus = ProgressCode.ResultRescission Then
-            strSql = strSql & " SET [状態フラグ]=" & (5).ToString & ",[審査結果]='" & (4).ToString & "'"
+            strSql = strSql & " SET [状態フラグ]=?,[審査結果]=?"
+            values.AddRange({5, 4})
         Else
-            strSql = strSql & " SET [状態フラグ]=" & CInt(ProgressStatus).ToString
+            strSql = strSql & " SET [状態フラグ]=?"
+            values.Add(CInt(ProgressStatus))
             If ProgressStatus = ProgressCode.振込P Then
-                strSql = strSql & ",[振込み日]=" & CDB.To日付型(mServerNow)
+                strSql = strSql & ",[振込み日]=?"
+                values.Add(mServerNow.Date)
             End If
         End If
-        strSql = strSql & ",[給付方法]='3',[振込み結果]='" & CInt(TransferResultCode.振込OK).ToString & "'"
+        strSql = strSql & ",[給付方法]='3',[振込み結果]=?"
+        values.Add(CInt(TransferResultCode.振込OK))
         If infTarget.給付額I IsNot Nothing Then
-            strSql = strSql & ",[給付額計]=" & GetValuePaySum(infTarget.世帯人数I, infTarget.給付額I, infTarget.給付辞退B, infTarget.個人不支給B).ToString
-            strSql = strSql & ",[世帯人数]=" & GetValueTargetCount(infTarget.世帯人数I, infTarget.給付額I, infTarget.個人不支給B).ToString
+            strSql = strSql & ",[給付額計]=?,[世帯人数]=?"
+            values.Add(GetValuePaySum(infTarget.世帯人数I, infTarget.給付額I, infTarget.給付辞退B, infTarget.個人不支給B))
+            values.Add(GetValueTargetCount(infTarget.世帯人数I, infTarget.給付額I, infTarget.個人不支給B))
         End If
-        strSql = strSql & " WHERE [種別コード]=" & gSystemMode.ToString
-        strSql = strSql & " AND [国籍区分]=" & infTarget.国籍区分I.ToString
-        strSql = strSql & " AND [世帯コード]=" & infTarget.世帯コードL.ToString
-        strSql = strSql & ";"
+        strSql = strSql & " WHERE [種別コード]=? AND [国籍区分]=? AND [世帯コード]=?;"
+        values.AddRange({gSystemMode, infTarget.国籍区分I, infTarget.世帯コードL})
 
-        isSuccess = gobjDB.DbExecute(strSql, 60)
+        isSuccess = gobjDB.DbExecute(strSql, 60, values.ToArray())
         If Not isSuccess Then
             Me.MessageError("登録中にエラーが発生しました。" & gobjDB.エラー内容)
         End If
@@ -189,11 +194,11 @@ Public Class frmオンライン給付一括
     ''' 振込情報を支給方法区分 4、口座項目なしで登録（なければ追加）し、履歴を残します。
     ''' </summary>
     Private Function updateBankInfo(ByRef infTarget As DataInfo) As Boolean
-        Dim strWhere As String = " WHERE [種別コード]=" & gSystemMode.ToString & " AND [世帯コード]=" & infTarget.世帯コードL.ToString
+        Dim strWhere As String = " WHERE [種別コード]=? AND [世帯コード]=?"
         Dim rs As ADODB.Recordset = Nothing
         Dim intCount As Integer = -1
 
-        If gobjDB.RsSelect("SELECT COUNT(*)AS[件数] FROM " & TableAccept("振込情報") & strWhere & ";", rs, 60) Then
+        If gobjDB.RsSelect("SELECT COUNT(*)AS[件数] FROM " & TableAccept("振込情報") & strWhere & ";", rs, 60, gSystemMode, infTarget.世帯コードL) Then
             intCount = GetDBInteger(rs.Fields("件数").Value)
             rs.Close()
         Else
@@ -207,16 +212,17 @@ Public Class frmオンライン給付一括
 
         Dim intAction As HistoryAction
         Dim strSql As String
+        Dim values() As Object = {gSystemMode, infTarget.世帯コードL}
         If intCount = 1 Then
             intAction = HistoryAction.UPDATE
             strSql = "UPDATE " & TableAccept("振込情報") & " SET [支給方法区分]='4',[金融機関区分]=NULL,[金融機関コード]=NULL" & _
                      ",[支店コード]=NULL,[口座種類コード]=NULL,[口座番号]=NULL,[口座名義人カナ]=NULL,[削除フラグ]='0'" & strWhere & ";"
         Else
             intAction = HistoryAction.INSERT
-            strSql = "INSERT INTO " & TableAccept("振込情報") & "([種別コード],[国籍区分],[世帯コード],[支給方法区分],[削除フラグ])VALUES(" & _
-                     gSystemMode.ToString & "," & infTarget.国籍区分I.ToString & "," & infTarget.世帯コードL.ToString & ",'4','0');"
+            strSql = "INSERT INTO " & TableAccept("振込情報") & "([種別コード],[国籍区分],[世帯コード],[支給方法区分],[削除フラグ])VALUES(?,?,?,'4','0');"
+            values = {gSystemMode, infTarget.国籍区分I, infTarget.世帯コードL}
         End If
-        If Not gobjDB.DbExecute(strSql, 60) Then
+        If Not gobjDB.DbExecute(strSql, 60, values) Then
             Me.MessageError("登録中にエラーが発生しました。" & gobjDB.エラー内容)
             Return False
         End If

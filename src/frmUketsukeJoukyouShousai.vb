@@ -227,6 +227,7 @@ Public Class frm受付状況詳細印刷
         Dim wStatus As List(Of st受付状況) = getStatusList()
         Dim w取得情報 As String = ""
         Dim wRs As Recordset = Nothing
+        Dim wValues As New List(Of Object)
 
         ErrorMSG = ""
         mstrエラー内容 = String.Empty
@@ -234,7 +235,7 @@ Public Class frm受付状況詳細印刷
 
         For i As Integer = 0 To wStatus.Count - 1
             If w取得情報 <> "" Then w取得情報 = w取得情報 & " UNION ALL "
-            w取得情報 = w取得情報 & "SELECT " & i.ToString & " AS[状態],d." & wStatus(i).日付項目 & "AS[日付]" _
+            w取得情報 = w取得情報 & "SELECT ? AS[状態],d." & wStatus(i).日付項目 & "AS[日付]" _
                       & ",d.[支給番号],d.[世帯コード],d.[国籍区分],d.[世帯人数],d.[受付場所コード],b.[支給方法区分],p.[個人番号],p.[漢字氏名]" _
                       & " FROM " & TableAccept("定額給付情報") & " d" _
                       & " LEFT OUTER JOIN (SELECT * FROM " & TableAccept("振込情報") & " WHERE [削除フラグ]='0' OR [削除フラグ] IS NULL) b" _
@@ -247,7 +248,8 @@ Public Class frm受付状況詳細印刷
                 w取得情報 = w取得情報 & " INNER JOIN " & TableRecipient("個人情報") & " p ON p.[世帯コード]=d.[世帯コード] AND p.[国籍区分]=d.[国籍区分]"
             End If
             w取得情報 = w取得情報 & " WHERE d." & wStatus(i).日付項目 & " IS NOT NULL" & wStatus(i).条件 _
-                      & " AND d.[種別コード]=" & gSystemMode.ToString
+                      & " AND d.[種別コード]=?"
+            wValues.AddRange({i, gSystemMode})
             ' 個人の返金は、返金対象の人だけ（frm受付状況印刷と同じ）
             If dDMode <> 0 AndAlso wStatus(i).返金 Then
                 If gSystemMode = 0 Then
@@ -259,7 +261,7 @@ Public Class frm受付状況詳細印刷
         Next
         w取得情報 = w取得情報 & " ORDER BY [日付],[状態],[支給番号],[個人番号]"
 
-        If gobjDB.RsSelect(w取得情報, wRs, 180) = False Then
+        If gobjDB.RsSelect(w取得情報, wRs, 180, wValues.ToArray()) = False Then
             ErrorMSG = "受付状況情報取得時にエラーが発生しました。"
             mstrエラー内容 = gobjDB.エラー内容
             Return False
