@@ -7,19 +7,9 @@ Public Class PrintTests
 
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
-    ' What Sub Main sets up before any screen: kyuufu.ini, the database, its definitions.
+    ' What Sub Main sets up before any screen, with the base date the expected rows are reckoned from.
     Private Shared Sub OpenProgramDatabase()
-        mdlメイン.gobjErrorLog = New Cエラーログ出力()
-        mdlメイン.gobjIni情報 = New CIni情報()
-        Assert.True(mdlメイン.gobjIni情報.取得(), mdlメイン.gobjIni情報.エラー内容)
-        mdlメイン.gobjDB = New CDB()
-        mdlメイン.gobjDB.ConServer = mdlメイン.gobjIni情報.DB_Server
-        mdlメイン.gobjDB.ConDatabase = mdlメイン.gobjIni情報.DB_DatabaseU
-        mdlメイン.gobjDB.ConUserID = mdlメイン.gobjIni情報.DB_User
-        mdlメイン.gobjDB.ConPassword = mdlメイン.gobjIni情報.DB_Password
-        Assert.True(mdlメイン.gobjDB.OpenDataBase(), mdlメイン.gobjDB.エラー内容)
-        mdlメイン.gobjDBRelate = New Cデータベース関連定義
-        mdlメイン.gSystemMode = 0
+        TestProgram.Start()
         mdlメイン.gDATE_DATUM = New Date(2026, 4, 1)
     End Sub
 

@@ -1,31 +1,6 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' What Sub Main of mdlメイン sets up before the menu opens (settings, database, its maintenance and
-' the history tables), with the login's globals of a 管理者 at place 1 in mode 0. Other tests may
-' call it too.
-Friend Module ProgramStart
-    Friend Sub Open()
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        gobjDB = New CDB()
-        gobjDB.ConServer = gobjIni情報.DB_Server
-        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-        gobjDB.ConUserID = gobjIni情報.DB_User
-        gobjDB.ConPassword = gobjIni情報.DB_Password
-        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "admin", .ユーザー区分 = "1"}
-        gSystemMode = 0
-        g受付場所コード = "1"
-        g受付場所名 = "本庁舎"
-    End Sub
-End Module
-
 ' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs (issue 19), against the PostgreSQL
 ' database that kyuufu.ini names. The tests add their own households (世帯コード 999190001 to
 ' 999190004, 振込み日 in March 2032) and remove them afterwards.
@@ -55,7 +30,7 @@ Public Class 状況履歴Tests
     End Sub
 
     Public Sub New()
-        ProgramStart.Open()
+        TestProgram.Start()
         removeHouseholds()
         mCloser.Start()
     End Sub
