@@ -10,8 +10,25 @@ Public Class MeiboKyuufuTests
     ' The program's globals as Sub Main and the login leave them, for a fixed-benefit staff user
     ' at the seed's first place of acceptance.
     Private Shared Sub Ready()
-        TestProgram.Start(cモード.c定額)
+        gSystemMode = cモード.c定額
         gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "2"}
+        g受付場所コード = "1"
+        g受付場所名 = "本庁舎"
+        If gobjDB IsNot Nothing Then Return
+        gobjErrorLog = New Cエラーログ出力()
+        gobjIni情報 = New CIni情報()
+        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        Dim db As New CDB()
+        db.ConServer = gobjIni情報.DB_Server
+        db.ConDatabase = gobjIni情報.DB_DatabaseU
+        db.ConUserID = gobjIni情報.DB_User
+        db.ConPassword = gobjIni情報.DB_Password
+        Assert.True(db.OpenDataBase, db.エラー内容)
+        gobjDB = db
+        gobjDBRelate = New Cデータベース関連定義
+        gobjDBRelate.MaintenanceDatabase()
+        gobjHistory = New C受付履歴管理
+        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
     End Sub
 
     ' A household code no earlier run used; its members are code + 1, code + 2, ...
