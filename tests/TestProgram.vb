@@ -27,4 +27,20 @@ Friend Module TestProgram
         SetgDateDatum()
     End Sub
 
+    ' A statement of a test's own set-up or clean-up.
+    Friend Sub Execute(ByVal strSQL As String)
+        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
+    End Sub
+
+    ' The first column of the first row, Nothing where there is no row.
+    Friend Function ReadValue(ByVal strSQL As String) As Object
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect(strSQL, rs), gobjDB.エラー内容)
+        Try
+            Return If(rs.EOF, Nothing, rs.Fields(0).Value)
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
 End Module

@@ -92,20 +92,6 @@ Public Class 一括画面Tests
         removeHouseholds()
     End Sub
 
-    Private Sub execute(ByVal strSQL As String)
-        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
-    End Sub
-
-    Private Function readValue(ByVal strSQL As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSQL, rs), gobjDB.エラー内容)
-        Try
-            Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-        Finally
-            rs.Close()
-        End Try
-    End Function
-
     Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
         Return CStr(readValue("SELECT [" & strColumn & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & lngFamily & ";")).Trim()
     End Function

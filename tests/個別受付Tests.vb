@@ -60,10 +60,6 @@ Public Class 個別受付Tests
         removeHousehold()
     End Sub
 
-    Private Sub execute(ByVal strSQL As String)
-        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
-    End Sub
-
     Private Sub removeHousehold()
         For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "振込情報", "検索表示履歴_個別受付"}
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード]=" & FAMILY & ";")
@@ -71,16 +67,6 @@ Public Class 個別受付Tests
         execute("DELETE FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")
     End Sub
-
-    Private Function readValue(ByVal strSQL As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        Assert.True(gobjDB.RsSelect(strSQL, rs), gobjDB.エラー内容)
-        Try
-            Return If(rs.EOF, Nothing, rs.Fields(0).Value)
-        Finally
-            rs.Close()
-        End Try
-    End Function
 
     Private Function searchHousehold() As Screen
         Dim form As New Screen()

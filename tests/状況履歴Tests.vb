@@ -49,10 +49,6 @@ Public Class 状況履歴Tests
         Return target.GetType().GetField(name, Flags).GetValue(target)
     End Function
 
-    Private Sub execute(ByVal strSQL As String)
-        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
-    End Sub
-
     Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
         Dim rs As ADODB.Recordset = Nothing
         Assert.True(gobjDB.RsSelect("SELECT [" & strColumn & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & lngFamily & ";", rs), gobjDB.エラー内容)
