@@ -170,6 +170,15 @@ Public Class 状況履歴Tests
             Assert.True(form.btnExcel.Enabled)
             form.Close()
         End Using
+
+        ' 日付履歴 lists the transfer day that the history holds.
+        Using dates As New frm日付履歴表示(0, 0, FAMILY + 1)
+            dates.Show()
+            Application.DoEvents()
+            dates.cmbDateSelect.SelectedValue = "振込み日"
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 3), "gy年M月d日"), CStr(dates.dgvHistory.Rows(0).Cells(0).Value))
+            dates.Close()
+        End Using
         Assert.Equal({"支給完了を登録します。" & vbCrLf & "完了を登録すると、状態の変更や修正を行うことはできません。" & vbCrLf & vbCrLf & "処理を実行しますか？",
                       "支給完了を登録しました。"}, mMessages.ToArray())
     End Sub
