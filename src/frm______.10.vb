@@ -31,6 +31,9 @@ Partial Public Class frm検索履歴表示
         logTable = BuildLogCacheSchema()
         Dim defaultView As DataView = logTable.DefaultView
         sourcePage.DataSource = defaultView
+        ' The designer's sort ("[処理日時] DESC"), set once the view is there: Mono's BindingSource refuses a
+        ' sort while its list can't sort, and takes a property name without brackets.
+        sourcePage.Sort = "処理日時 DESC"
         ' The first view shows only this user's rows. Later, setFilter rebuilds the filter from
         ' all three combo boxes.
         sourcePage.Filter = "[ユーザーID] = '" & userName & "'"

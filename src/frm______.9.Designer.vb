@@ -177,7 +177,6 @@ Partial Class frm検索履歴表示
         'sourcePage
         '
         Me.sourcePage.AllowNew = False
-        Me.sourcePage.Sort = "[処理日時] DESC"
         '
         'btnCancel
         '
