@@ -263,4 +263,29 @@ Public Class 状況履歴Tests
         Assert.Empty(mMessages)
     End Sub
 
+    <Fact>
+    Public Sub 詳細検索_finds_the_people_of_a_kana_name_and_氏名検索結果表示_returns_the_chosen_one()
+        addHousehold(FAMILY, 2, "")
+        Using search As New frm詳細検索(False)
+            search.Show()
+            Application.DoEvents()
+            search.txtPersonNameKana.Text = "じょうきょう"
+            search.btnSearch.PerformClick()
+            Assert.Equal(DialogResult.OK, search.DialogResult)
+            Assert.Equal(2, search.ResultData.Length)
+            ' Two people: the screen lets the user choose one (frm氏名検索結果表示).
+            Using list As New frm氏名検索結果表示(search.ResultData)
+                list.Show()
+                Application.DoEvents()
+                list.dgvSearchInfo.CurrentCell = list.dgvSearchInfo.Rows(1).Cells(1)
+                Dim chosen As Object = list.dgvSearchInfo.Rows(1).Tag
+                list.btnSelect.PerformClick()
+                Assert.Equal(DialogResult.OK, list.DialogResult)
+                Assert.Same(chosen, list.Tag)
+                Assert.Equal(barcodeOf(FAMILY), DirectCast(list.Tag, SearchListData).バーコードS)
+            End Using
+        End Using
+        Assert.Empty(mMessages)
+    End Sub
+
 End Class
