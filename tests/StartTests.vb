@@ -19,6 +19,8 @@ Public Class StartTests
             Loop
             Threading.Thread.Sleep(500)
             If Not p.HasExited Then p.Kill()
+            ' Gone before the next start, whose check against a second running copy would stop it.
+            p.WaitForExit()
         End Using
         Return File.ReadAllText(strIni)
     End Function
