@@ -109,9 +109,45 @@ Public Class ReadonlyText
         Focus()
     End Sub
 
+    ''' <summary>
+    ''' Draws the border that BorderStyle asks for and the text at TextAlign inside it; a focused control
+    ''' shows its text selected, as the text it copies with Ctrl+C.
+    ''' </summary>
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        MyBase.OnPaint(e)
+        Dim rect As Rectangle = ClientRectangle
+        Select Case mBorderStyle
+            Case BorderStyle.FixedSingle
+                ControlPaint.DrawBorder(e.Graphics, rect, ForeColor, ButtonBorderStyle.Solid)
+            Case BorderStyle.Fixed3D
+                ControlPaint.DrawBorder3D(e.Graphics, rect, Border3DStyle.Sunken)
+        End Select
+        rect.Inflate(-BORDER_WIDTH, -BORDER_WIDTH)
+        Dim colFore As Color = ForeColor
+        If Focused AndAlso Not String.IsNullOrEmpty(Text) Then
+            e.Graphics.FillRectangle(SystemBrushes.Highlight, rect)
+            colFore = SystemColors.HighlightText
+        End If
+        Dim flags As TextFormatFlags = TextFormatFlags.SingleLine Or TextFormatFlags.NoPrefix
+        Select Case mTextAlign
+            Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter
+                flags = flags Or TextFormatFlags.HorizontalCenter
+            Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight
+                flags = flags Or TextFormatFlags.Right
+        End Select
+        Select Case mTextAlign
+            Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight
+                flags = flags Or TextFormatFlags.VerticalCenter
+            Case ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight
+                flags = flags Or TextFormatFlags.Bottom
+        End Select
+        TextRenderer.DrawText(e.Graphics, Text, Font, rect, colFore, flags)
+    End Sub
+
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         MyBase.OnTextChanged(e)
         MyBase.Enabled = (Not String.IsNullOrEmpty(MyBase.Text) AndAlso mEnabled)
+        Invalidate()
     End Sub
 
 End Class
