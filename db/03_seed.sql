@@ -349,16 +349,15 @@ SELECT 0, 0, 1002, '電話で問い合わせあり。'
 WHERE NOT EXISTS (SELECT 1 FROM kyuufu_m.メモ情報 WHERE 種別コード = 0 AND 世帯コード = 1002);
 
 -- 振込データ出力: two more households whose accounts are ready to pay (状態フラグ 6, mode 0), one
--- at a bank (見本銀行 南支店, the bank that 自治体 16 names; 支給方法区分 1, 金融機関区分 0,
--- 口座種類 0 普通) and one at Japan Post (支給方法区分 2, 金融機関区分 1, 金融機関コード 9900,
--- 支店コード = 5-digit 記号, 口座番号 = 8-digit 番号), as the account screens and the account
--- import store them; names in half-width kana, as GetBankText stores them. Their dates are in
--- March 2026, after the period that the seed's households fill. The branch's kana names are
--- half-width, as in the Zengin bank file, so that each record of the transfer file is 120 bytes
--- in Shift_JIS.
+-- at a bank (見本信用金庫 本店; 支給方法区分 1, 金融機関区分 0, 口座種類 0 普通) and one at Japan
+-- Post (支給方法区分 2, 金融機関区分 1, 金融機関コード 9900, 支店コード = 5-digit 記号, 口座番号 =
+-- 8-digit 番号), as the account screens and the account import store them; names in half-width
+-- kana, as GetBankText stores them. Their dates are in March 2026, after the period that the
+-- seed's households fill. The bank's kana names are half-width, as in the Zengin bank file, so
+-- that each record of the transfer file is 120 bytes in Shift_JIS.
 INSERT INTO kyuufu_u.銀行マスタ (銀行コード, 支店コード, 銀行名カナ, 支店名カナ, 銀行名, 支店名)
-SELECT '0001', '003', 'ﾐﾎﾝｷﾞﾝｺｳ', 'ﾐﾅﾐ', '見本銀行', '南支店'
-WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.銀行マスタ WHERE 銀行コード = '0001' AND 支店コード = '003');
+SELECT '0003', '001', 'ﾐﾎﾝｼﾝｷﾝ', 'ﾎﾝﾃﾝ', '見本信用金庫', '本店'
+WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.銀行マスタ WHERE 銀行コード = '0003');
 
 DO $$
 DECLARE
@@ -390,6 +389,6 @@ ON CONFLICT DO NOTHING;
 INSERT INTO kyuufu_u.振込情報 (種別コード, 国籍区分, 世帯コード, 支給方法区分, 金融機関区分, 金融機関コード,
     支店コード, 口座種類コード, 口座番号, 口座名義人カナ, 削除フラグ, 口座情報登録日)
 SELECT v.* FROM (VALUES
-  (0, 0, 1004::bigint, '1', '0', 1, 3, '0', 7654321::bigint, 'ﾃｲｶﾞｸ ｲﾁﾛｳ', '0', '2026-03-10'::timestamp),
+  (0, 0, 1004::bigint, '1', '0', 3, 1, '0', 7654321::bigint, 'ﾃｲｶﾞｸ ｲﾁﾛｳ', '0', '2026-03-10'::timestamp),
   (0, 0, 1005::bigint, '2', '1', 9900, 11520, NULL, 12345671::bigint, 'ﾕｳﾁﾖ ﾊﾅｺ', '0', '2026-03-11'::timestamp)) AS v
 WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.振込情報 w WHERE w.種別コード = 0 AND w.世帯コード = v.column3);

@@ -15,7 +15,7 @@ Public Class 振込データ出力Tests
     Private ReadOnly mForm As frm振込データ出力
 
     Public Sub New()
-        ProgramSetup.Open()
+        TestProgram.Start()
         removeHouseholds()
         mForm = New frm振込データ出力()
     End Sub
@@ -23,7 +23,6 @@ Public Class 振込データ出力Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         mForm.Dispose()
         removeHouseholds()
-        gobjDB.CloseDataBase()
     End Sub
 
     Private Sub execute(ByVal strSQL As String)
@@ -82,7 +81,7 @@ Public Class 振込データ出力Tests
     ' A bank account (当座) and a Japan Post account, both registered on 2032-01-13; the two steps
     ' of cmdSave_Click that read them and write the transfer file.
     Private Sub writeFileOfTwoHouseholds()
-        addHousehold(FAMILY, 15000, "'1','0',1,3,'1',12345,'ﾃｽﾄ ｲﾁ'")
+        addHousehold(FAMILY, 15000, "'1','0',3,1,'1',12345,'ﾃｽﾄ ｲﾁ'")
         addHousehold(FAMILY + 1, 30000, "'2','1',9900,10130,NULL,87654321,'ﾃｽﾄ ﾆ'")
         setInputs(New Date(2032, 1, 13), New Date(2032, 1, 13))
         Assert.True(CBool(callStep("GetFileDataNew")), CStr(getField("ErrorMSG")))
@@ -100,7 +99,7 @@ Public Class 振込データ出力Tests
                 "001" & "ﾎﾝﾃﾝ".PadRight(15) & "1" & "1234567" & Space(17),
             "2" & "9900" & "ﾕｳﾁﾖｷﾞﾝｺｳ" & Space(6) & "013" & Space(20) & "8765432" & "ﾃｽﾄ ﾆ".PadRight(30) &
                 "0000030000" & Space(30),
-            "2" & "0001" & "ﾐﾎﾝｷﾞﾝｺｳ".PadRight(15) & "003" & "ﾐﾅﾐ".PadRight(15) & Space(4) & "2" & "0012345" &
+            "2" & "0003" & "ﾐﾎﾝｼﾝｷﾝ".PadRight(15) & "001" & "ﾎﾝﾃﾝ".PadRight(15) & Space(4) & "2" & "0012345" &
                 "ﾃｽﾄ ｲﾁ".PadRight(30) & "0000015000" & Space(30),
             "8" & "000002" & "000000045000" & Space(101),
             "9" & Space(119)}
@@ -129,7 +128,7 @@ Public Class 振込データ出力Tests
             ' Row 8 the Japan Post account (no bank names in pass 0), row 10 the bank account; the
             ' names as the file holds them (30 characters).
             Assert.Equal("1|9900|10130|||貯蓄|87654321|" & "ﾃｽﾄ ﾆ".PadRight(30) & "|30000|1", cells("A8 B8 C8 D8 E8 F8 G8 H8 I8 J8"))
-            Assert.Equal("2|0001|003|見本銀行|南支店|当座|0012345|" & "ﾃｽﾄ ｲﾁ".PadRight(30) & "|15000|2", cells("A10 B10 C10 D10 E10 F10 G10 H10 I10 J10"))
+            Assert.Equal("2|0003|001|見本信用金庫|本店|当座|0012345|" & "ﾃｽﾄ ｲﾁ".PadRight(30) & "|15000|2", cells("A10 B10 C10 D10 E10 F10 G10 H10 I10 J10"))
             Assert.Equal("2件|45000|2件|45000", cells("H38 I38 H39 I39"))
             book.CloseBook(False)
         End Using
@@ -137,7 +136,7 @@ Public Class 振込データ出力Tests
 
     <Fact>
     Public Sub データ出力_with_nothing_to_pay_gives_the_screens_message()
-        addHousehold(FAMILY, 15000, "'1','0',1,3,'1',12345,'ﾃｽﾄ ｲﾁ'")
+        addHousehold(FAMILY, 15000, "'1','0',3,1,'1',12345,'ﾃｽﾄ ｲﾁ'")
         setInputs(New Date(2032, 1, 12), New Date(2032, 1, 12))
 
         Assert.False(CBool(callStep("GetFileDataNew")))
@@ -146,29 +145,3 @@ Public Class 振込データ出力Tests
     End Sub
 
 End Class
-
-' What Sub Main of mdlメイン sets up before it opens a screen: kyuufu.ini, the database and its
-' definitions, the history tables, the logged-in user, place and mode.
-Friend Module ProgramSetup
-
-    Friend Sub Open(Optional ByVal intMode As Integer = 0)
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        gobjDB = New CDB()
-        gobjDB.ConServer = gobjIni情報.DB_Server
-        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-        gobjDB.ConUserID = gobjIni情報.DB_User
-        gobjDB.ConPassword = gobjIni情報.DB_Password
-        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "test", .ユーザー区分 = "1"}
-        gSystemMode = intMode
-        g受付場所コード = "1"
-        g受付場所名 = "本庁舎"
-    End Sub
-
-End Module
