@@ -271,7 +271,7 @@ Public Class 状況履歴Tests
             Application.DoEvents()
             search.txtPersonNameKana.Text = "じょうきょう"
             search.btnSearch.PerformClick()
-            Assert.Equal(DialogResult.OK, search.DialogResult)
+            Assert.True(search.DialogResult = DialogResult.OK, String.Join(" / ", mMessages))
             Assert.Equal(2, search.ResultData.Length)
             ' Two people: the screen lets the user choose one (frm氏名検索結果表示).
             Using list As New frm氏名検索結果表示(search.ResultData)
