@@ -288,4 +288,23 @@ Public Class 状況履歴Tests
         Assert.Empty(mMessages)
     End Sub
 
+    <Fact>
+    Public Sub 申請情報修正_saves_a_changed_date_and_reports_the_update()
+        addHousehold(FAMILY, 1, "[発送日]='2032-03-01'")
+        Using audit As New frm申請情報修正
+            audit.種別コードI = 0
+            audit.国籍区分I = 0
+            audit.世帯コードL = FAMILY
+            audit.進捗状況I = 1
+            audit.発送日D = New Date(2032, 3, 1)
+            audit.Show()
+            Application.DoEvents()
+            audit.txtDateUrgePost.Text = C日付.和暦変換(New Date(2032, 3, 10), "gy年M月d日")
+            audit.btnUpdate.PerformClick()
+            Assert.True(audit.IsUpdated, String.Join(" / ", mMessages))
+            audit.Close()
+        End Using
+        Assert.Equal("2032-03-10", CDate(TestProgram.ReadValue("SELECT [勧奨通知送付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).ToString("yyyy-MM-dd"))
+    End Sub
+
 End Class
