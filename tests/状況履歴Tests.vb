@@ -124,7 +124,7 @@ Public Class 状況履歴Tests
     End Function
 
     <Fact>
-    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible()
+    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible_and_writes_the_workbook()
         Using form As New frm状況監視
             form.Show()
             Application.DoEvents()
@@ -137,6 +137,20 @@ Public Class 状況履歴Tests
             Assert.Equal(1L, after(15, 0) - before(15, 0))
             Assert.Equal(2L, after(15, 1) - before(15, 1))
             Assert.Equal(0L, after(4, 0) - before(4, 0))
+
+            ' The workbook: the grid's rows below **dgvState (A4), 口座情報入力済み on row 15.
+            CallPrivate(form, "showAggregateeData")
+            Dim book As String = CStr(CallPrivate(form, "createExcel"))
+            Try
+                Using stream As New FileStream(book, FileMode.Open, FileAccess.Read)
+                    Dim sheet As NPOI.SS.UserModel.ISheet = New NPOI.HSSF.UserModel.HSSFWorkbook(stream).GetSheetAt(0)
+                    Assert.Equal("口座情報入力済み", sheet.GetRow(14).GetCell(0).StringCellValue)
+                    Assert.Equal(after(10, 0).ToString("#,0"), sheet.GetRow(14).GetCell(1).StringCellValue)
+                    Assert.Equal(form.lblPayment1.Text, sheet.GetRow(4).GetCell(5).StringCellValue)
+                End Using
+            Finally
+                File.Delete(book)
+            End Try
             form.Close()
         End Using
         Assert.Empty(mMessages)
