@@ -99,6 +99,7 @@ Public Class 状況履歴Tests
         Next
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
         execute("DELETE FROM " & gobjDBRelate.TableMemo("メモ情報") & strWhere)
+        execute("DELETE FROM " & gobjDBRelate.TableAccept("検索表示履歴_個別受付") & strWhere)
     End Sub
 
     ' A household of intPersons people of the fixed benefit (15000 each); strSet sets columns of
@@ -319,6 +320,24 @@ Public Class 状況履歴Tests
             audit.Close()
         End Using
         Assert.Equal("2032-03-10", CDate(TestProgram.ReadValue("SELECT [勧奨通知送付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).ToString("yyyy-MM-dd"))
+    End Sub
+
+    <Fact>
+    Public Sub 検索履歴表示_returns_the_household_chosen_from_todays_searches()
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("検索表示履歴_個別受付") &
+                "([処理日時],[ユーザーID],[画面名],[種別コード],[国籍区分],[世帯コード],[代表者番号],[代表者氏名])" &
+                "VALUES(GETDATE(),'admin','受付',0,0," & FAMILY & "," & FAMILY * 10 & ",'状況　0');")
+        Using log As New frm検索履歴表示("admin")
+            log.Show()
+            Application.DoEvents()
+            Dim row As DataGridViewRow = log.dgvSearchInfo.Rows.Cast(Of DataGridViewRow).First(
+                Function(r) CLng(DirectCast(r.DataBoundItem, DataRowView).Item("世帯コード")) = FAMILY)
+            log.dgvSearchInfo.CurrentCell = row.Cells(1)
+            log.btnSelect.PerformClick()
+            Assert.Equal(DialogResult.OK, log.DialogResult)
+            Assert.Equal(FAMILY, CLng(log.Tag))
+        End Using
+        Assert.Empty(mMessages)
     End Sub
 
 End Class
