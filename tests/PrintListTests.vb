@@ -7,20 +7,6 @@ Imports System.Reflection
 
 Public Class PrintListTests
 
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
-    Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Flags).GetValue(target)
-    End Function
-
-    Private Shared Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        target.GetType().GetField(name, Flags).SetValue(target, value)
-    End Sub
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
-    End Function
-
     ' 受付状況一覧 of the households (世帯, 全庁分) from 2026-01-15 to 2026-02-03, with the states
     ' the boxes select; returns the screen after GetPrintData (and SetPrintData when it succeeded).
     Private Shared Function Select受付状況(ByVal form As frm受付状況印刷, ByVal personMode As Integer, ByVal ParamArray boxes() As System.Windows.Forms.CheckBox) As Boolean

@@ -5,21 +5,11 @@ Imports System.Reflection
 
 Public Class PrintTests
 
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
     ' What Sub Main sets up before any screen, with the base date the expected rows are reckoned from.
     Private Shared Sub OpenProgramDatabase()
         TestProgram.Start()
         mdlメイン.gDATE_DATUM = New Date(2026, 4, 1)
     End Sub
-
-    Private Shared Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
-        form.GetType().GetField(name, Flags).SetValue(form, value)
-    End Sub
-
-    Private Shared Function CallPrivate(ByVal form As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
-    End Function
 
     ' The rows of a table of the print database that the last run filled.
     Private Shared Function PrintRows(ByVal sql As String) As List(Of Dictionary(Of String, String))

@@ -5,6 +5,9 @@
 ' each time, since another test may have closed the one it left behind.
 Friend Module TestProgram
 
+    ' The screens' private members, as the tests reach them.
+    Friend Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+
     Friend Sub Start(Optional ByVal intSystemMode As Integer = 0)
         gobjErrorLog = New Cエラーログ出力()
         gobjIni情報 = New CIni情報()
@@ -26,6 +29,18 @@ Friend Module TestProgram
         gSystemMode = intSystemMode
         SetgDateDatum()
     End Sub
+
+    Friend Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Flags).GetValue(target)
+    End Function
+
+    Friend Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType().GetField(name, Flags).SetValue(target, value)
+    End Sub
+
+    Friend Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
+    End Function
 
     ' A statement of a test's own set-up or clean-up.
     Friend Sub Execute(ByVal strSQL As String)

@@ -8,8 +8,6 @@ Public Class 状況履歴Tests
     Implements IDisposable
 
     Private Const FAMILY As Long = 999190001
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
     ' Modal forms are answered as they open: a message box with Yes (the confirmations), any
     ' other modal form is closed. The texts of the message boxes are kept.
     Private ReadOnly mMessages As New List(Of String)
@@ -40,14 +38,6 @@ Public Class 状況履歴Tests
         removeHouseholds()
         gobjDB.CloseDataBase()
     End Sub
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
-    End Function
-
-    Private Shared Function GetPrivate(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Flags).GetValue(target)
-    End Function
 
     Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
         Dim rs As ADODB.Recordset = Nothing
@@ -90,7 +80,7 @@ Public Class 状況履歴Tests
     ' The counts of 状況監視 (申請件数, 対象人数 per row) as the screen computes them.
     Private Shared Function counts(ByVal form As frm状況監視) As Long(,)
         Assert.True(CBool(CallPrivate(form, "getAggregateData")))
-        Return CType(CType(GetPrivate(form, "dAggregateData"), Long(,)).Clone(), Long(,))
+        Return CType(CType(Field(form, "dAggregateData"), Long(,)).Clone(), Long(,))
     End Function
 
     <Fact>
