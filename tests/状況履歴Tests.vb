@@ -1,3 +1,5 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -12,6 +14,9 @@ Public Class 状況履歴Tests
     ' other modal form is closed. The texts of the message boxes are kept.
     Private ReadOnly mMessages As New List(Of String)
     Private WithEvents mCloser As New Timer() With {.Interval = 100}
+    Private mBatchAccepted As Boolean
+    Private mBatchRows As Integer
+    Private mBatchTicks As Integer
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -20,7 +25,31 @@ Public Class 状況履歴Tests
                     Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
                     mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = DialogResult.Yes
-                Else
+                ElseIf TypeOf f Is MessageDialog Then
+                    mMessages.Add(DirectCast(f, MessageDialog).MessageText)
+                    ' Its OK button, as a mouse click (or F1) gives it.
+                    GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(f, {GetType(MessageDialog).GetField("ButtonOK", Flags).GetValue(f)})
+                ElseIf TypeOf f Is frmカレンダー Then
+                    ' The day the user picks, then 選択.
+                    DirectCast(f, frmカレンダー).Calendar.SelectionStart = New Date(2032, 3, 5)
+                    DirectCast(f, frmカレンダー).cmd選択.PerformClick()
+                ElseIf TypeOf f Is frm受付一括更新 AndAlso Not mBatchAccepted Then
+                    ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
+                    Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
+                    ' Under Xvfb no window manager activates a new window, as a user's click would.
+                    If CBool(GetPrivate(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
+                        batch.BeginInvoke(New MethodInvoker(Sub() GetType(Form).GetMethod("OnActivated", Flags).Invoke(batch, {EventArgs.Empty})))
+                    End If
+                    mBatchRows = batch.dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+                    mBatchTicks += 1
+                    If mBatchRows = 0 AndAlso mBatchTicks < 20 Then Continue For
+                    mBatchAccepted = True
+                    ' After this tick: Mono's timer does not tick again while its handler runs.
+                    batch.BeginInvoke(New MethodInvoker(Sub()
+                                                            batch.btn登録.PerformClick()
+                                                            batch.Close()
+                                                        End Sub))
+                ElseIf Not TypeOf f Is frm受付一括更新 Then
                     f.Close()
                 End If
             End If
@@ -59,6 +88,7 @@ Public Class 状況履歴Tests
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
         Next
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
+        execute("DELETE FROM " & gobjDBRelate.TableMemo("メモ情報") & strWhere)
     End Sub
 
     ' A household of intPersons people of the fixed benefit (15000 each); strSet sets columns of
@@ -130,8 +160,97 @@ Public Class 状況履歴Tests
             Assert.True(form.btnExcel.Enabled)
             form.Close()
         End Using
+
+        ' 日付履歴 lists the transfer day that the history holds.
+        Using dates As New frm日付履歴表示(0, 0, FAMILY + 1)
+            dates.Show()
+            Application.DoEvents()
+            dates.cmbDateSelect.SelectedValue = "振込み日"
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 3), "gy年M月d日"), CStr(dates.dgvHistory.Rows(0).Cells(0).Value))
+            dates.Close()
+        End Using
         Assert.Equal({"支給完了を登録します。" & vbCrLf & "完了を登録すると、状態の変更や修正を行うことはできません。" & vbCrLf & vbCrLf & "処理を実行しますか？",
                       "支給完了を登録しました。"}, mMessages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub 画像受付_names_a_scanned_image_by_its_barcode_and_accepts_its_household()
+        addHousehold(FAMILY + 2, 1, "[発送日]='2032-03-01'")
+        Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
+        Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
+        For Each folder As String In folders
+            Directory.CreateDirectory(folder)
+        Next
+        Try
+            ' A scanned page with the barcode in the area that 項目名 63 names (400 x 120 at 0,0).
+            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
+                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
+            Using page As New Bitmap(800, 1100), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.DrawImage(code, 10, 10)
+                page.Save(Path.Combine(folders(0), "scan0001.tif"), ImageFormat.Tiff)
+            End Using
+            With gobjIni情報
+                .画像受付.元画像 = folders(0)
+                .画像受付.名前変更済 = folders(1)
+                .画像受付.受付済 = folders(2)
+                .画像受付.単一ページ = folders(3)
+            End With
+
+            Using form As New frm画像受付
+                form.Show()
+                Application.DoEvents()
+                form.optType1.Checked = True
+                form.optSyori2.Checked = True
+                form.btnStrat.PerformClick()
+                form.Close()
+            End Using
+            Assert.Contains("1/1のファイル名を変更しました", mMessages)
+            Assert.True(1 = mBatchRows, String.Join(" / ", mMessages))
+            Assert.True(File.Exists(Path.Combine(folders(2), barcodeOf(FAMILY + 2) & ".TIF")))
+            Assert.Equal("4", household(FAMILY + 2, "状態フラグ"))
+        Finally
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub カレンダー_gives_the_chosen_day_to_the_date_box_of_振込OK()
+        Using form As New frm振込OK
+            form.Show()
+            Application.DoEvents()
+            form.btnC_PeriodStartDate.PerformClick()
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 5), "gy年M月d日"), form.txtPeriodStartDate.Text)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub メモ機能_saves_the_memo_and_処理履歴参照_lists_its_history()
+        addHousehold(FAMILY + 3, 1, "")
+        Using memo As New frmメモ機能(0, FAMILY + 3, "")
+            memo.Show()
+            Application.DoEvents()
+            memo.txtMemo.Text = "電話あり"
+            memo.btnUpdate.PerformClick()
+            ' The memo goes back to the screen that opened the dialog.
+            Assert.Equal("電話あり", CStr(memo.Tag))
+        End Using
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT [メモ] FROM " & gobjDBRelate.TableMemo("メモ情報") & " WHERE [世帯コード]=" & (FAMILY + 3) & ";", rs), gobjDB.エラー内容)
+        Assert.Equal("電話あり", CStr(rs.Fields(0).Value))
+        rs.Close()
+
+        Using form As New frm履歴情報
+            form.Show()
+            Application.DoEvents()
+            form.rdoKind4.Checked = True
+            form.txtBarcode.Text = barcodeOf(FAMILY + 3)
+            CallPrivate(form, "doSearch", True)
+            Assert.Equal(1, form.dgvHistory.RowCount)
+            form.Close()
+        End Using
+        Assert.Empty(mMessages)
     End Sub
 
 End Class
