@@ -10,8 +10,6 @@ Public Class 状況履歴Tests
     Implements IDisposable
 
     Private Const FAMILY As Long = 999190001
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
     ' Modal forms are answered as they open: a message box with Yes (the confirmations), any
     ' other modal form is closed. The texts of the message boxes are kept.
     Private ReadOnly mMessages As New List(Of String)
@@ -39,7 +37,7 @@ Public Class 状況履歴Tests
                     ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
                     Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
                     ' Under Xvfb no window manager activates a new window, as a user's click would.
-                    If CBool(GetPrivate(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
+                    If CBool(Field(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
                         batch.BeginInvoke(New MethodInvoker(Sub() GetType(Form).GetMethod("OnActivated", Flags).Invoke(batch, {EventArgs.Empty})))
                     End If
                     mBatchRows = batch.dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
@@ -69,14 +67,6 @@ Public Class 状況履歴Tests
         removeHouseholds()
         gobjDB.CloseDataBase()
     End Sub
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
-    End Function
-
-    Private Shared Function GetPrivate(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Flags).GetValue(target)
-    End Function
 
     Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
         Dim rs As ADODB.Recordset = Nothing
@@ -121,7 +111,7 @@ Public Class 状況履歴Tests
     ' The counts of 状況監視 (申請件数, 対象人数 per row) as the screen computes them.
     Private Shared Function counts(ByVal form As frm状況監視) As Long(,)
         Assert.True(CBool(CallPrivate(form, "getAggregateData")))
-        Return CType(CType(GetPrivate(form, "dAggregateData"), Long(,)).Clone(), Long(,))
+        Return CType(CType(Field(form, "dAggregateData"), Long(,)).Clone(), Long(,))
     End Function
 
     <Fact>
