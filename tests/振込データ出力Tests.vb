@@ -25,10 +25,6 @@ Public Class 振込データ出力Tests
         removeHouseholds()
     End Sub
 
-    Private Sub execute(ByVal strSQL As String)
-        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
-    End Sub
-
     Private Sub removeHouseholds()
         Dim strWhere As String = " WHERE [世帯コード] BETWEEN " & FAMILY & " AND " & (FAMILY + 1) & ";"
         For Each table As String In New String() {"受付処理履歴_給付情報", "振込情報", "定額給付情報"}

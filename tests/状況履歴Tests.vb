@@ -37,7 +37,7 @@ Public Class 状況履歴Tests
                     ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
                     Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
                     ' Under Xvfb no window manager activates a new window, as a user's click would.
-                    If CBool(GetPrivate(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
+                    If CBool(Field(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
                         batch.BeginInvoke(New MethodInvoker(Sub() GetType(Form).GetMethod("OnActivated", Flags).Invoke(batch, {EventArgs.Empty})))
                     End If
                     mBatchRows = batch.dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
