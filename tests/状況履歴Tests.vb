@@ -114,7 +114,7 @@ Public Class 状況履歴Tests
     End Function
 
     <Fact>
-    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible()
+    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible_and_writes_the_workbook()
         Using form As New frm状況監視
             form.Show()
             Application.DoEvents()
@@ -127,6 +127,20 @@ Public Class 状況履歴Tests
             Assert.Equal(1L, after(15, 0) - before(15, 0))
             Assert.Equal(2L, after(15, 1) - before(15, 1))
             Assert.Equal(0L, after(4, 0) - before(4, 0))
+
+            ' The workbook: the grid's rows below **dgvState (A4), 口座情報入力済み on row 15.
+            CallPrivate(form, "showAggregateeData")
+            Dim book As String = CStr(CallPrivate(form, "createExcel"))
+            Try
+                Using stream As New FileStream(book, FileMode.Open, FileAccess.Read)
+                    Dim sheet As NPOI.SS.UserModel.ISheet = New NPOI.HSSF.UserModel.HSSFWorkbook(stream).GetSheetAt(0)
+                    Assert.Equal("口座情報入力済み", sheet.GetRow(14).GetCell(0).StringCellValue)
+                    Assert.Equal(after(10, 0).ToString("#,0"), sheet.GetRow(14).GetCell(1).StringCellValue)
+                    Assert.Equal(form.lblPayment1.Text, sheet.GetRow(4).GetCell(5).StringCellValue)
+                End Using
+            Finally
+                File.Delete(book)
+            End Try
             form.Close()
         End Using
         Assert.Empty(mMessages)
@@ -251,6 +265,50 @@ Public Class 状況履歴Tests
             form.Close()
         End Using
         Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub 詳細検索_finds_the_people_of_a_kana_name_and_氏名検索結果表示_returns_the_chosen_one()
+        addHousehold(FAMILY, 2, "")
+        Using search As New frm詳細検索(False)
+            search.Show()
+            Application.DoEvents()
+            search.txtPersonNameKana.Text = "じょうきょう"
+            search.btnSearch.PerformClick()
+            Assert.True(search.DialogResult = DialogResult.OK, String.Join(" / ", mMessages))
+            Assert.Equal(2, search.ResultData.Length)
+            ' Two people: the screen lets the user choose one (frm氏名検索結果表示).
+            Using list As New frm氏名検索結果表示(search.ResultData)
+                list.Show()
+                Application.DoEvents()
+                list.dgvSearchInfo.CurrentCell = list.dgvSearchInfo.Rows(1).Cells(1)
+                Dim chosen As Object = list.dgvSearchInfo.Rows(1).Tag
+                list.btnSelect.PerformClick()
+                Assert.Equal(DialogResult.OK, list.DialogResult)
+                Assert.Same(chosen, list.Tag)
+                Assert.Equal(barcodeOf(FAMILY), DirectCast(list.Tag, SearchListData).バーコードS)
+            End Using
+        End Using
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub 申請情報修正_saves_a_changed_date_and_reports_the_update()
+        addHousehold(FAMILY, 1, "[発送日]='2032-03-01'")
+        Using audit As New frm申請情報修正
+            audit.種別コードI = 0
+            audit.国籍区分I = 0
+            audit.世帯コードL = FAMILY
+            audit.進捗状況I = 1
+            audit.発送日D = New Date(2032, 3, 1)
+            audit.Show()
+            Application.DoEvents()
+            audit.txtDateUrgePost.Text = C日付.和暦変換(New Date(2032, 3, 10), "gy年M月d日")
+            audit.btnUpdate.PerformClick()
+            Assert.True(audit.IsUpdated, String.Join(" / ", mMessages))
+            audit.Close()
+        End Using
+        Assert.Equal("2032-03-10", CDate(TestProgram.ReadValue("SELECT [勧奨通知送付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).ToString("yyyy-MM-dd"))
     End Sub
 
 End Class
