@@ -5,15 +5,11 @@ Imports System.Reflection
 
 Public Class PrintTests
 
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
-    Private Shared Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
-        form.GetType().GetField(name, Flags).SetValue(form, value)
+    ' What Sub Main sets up before any screen, with the base date the expected rows are reckoned from.
+    Private Shared Sub OpenProgramDatabase()
+        TestProgram.Start()
+        mdlメイン.gDATE_DATUM = New Date(2026, 4, 1)
     End Sub
-
-    Private Shared Function CallPrivate(ByVal form As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
-    End Function
 
     ' The print database in the program's folder, where CIni情報 reads kyuufu.ini and the screens
     ' copy 給付金印刷.org.
@@ -42,7 +38,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub 申請書印刷_writes_the_rows_of_one_household_into_the_print_database()
-        TestProgram.Start()
+        OpenProgramDatabase()
         Using form As New frm申請書印刷()
             ' 再発行 of household 1001: its barcode, the settings Load would read.
             form.pバーコード = "000000100101"
@@ -89,7 +85,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub 交付通知書印刷_selects_the_households_with_account_data_examined_in_the_period()
-        TestProgram.Start()
+        OpenProgramDatabase()
         Using form As New frm交付決定書印刷()
             ' 口座情報入力済み, 審査済み日 from 2026-02-01 to 2026-02-28, 振込支給, 交付決定通知.
             form.chk1_1.Checked = True

@@ -1,30 +1,7 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
 Imports System.Reflection
 Imports System.Windows.Forms
-
-' What Sub Main of mdlメイン sets up before the menu opens (settings, database, its maintenance and
-' the history tables), with the login's globals of a 管理者 at place 1 in mode 0. Other tests may
-' call it too.
-Friend Module ProgramStart
-    Friend Sub Open()
-        gobjErrorLog = New Cエラーログ出力()
-        gobjIni情報 = New CIni情報()
-        Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        gobjDB = New CDB()
-        gobjDB.ConServer = gobjIni情報.DB_Server
-        gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
-        gobjDB.ConUserID = gobjIni情報.DB_User
-        gobjDB.ConPassword = gobjIni情報.DB_Password
-        Assert.True(gobjDB.OpenDataBase(), gobjDB.エラー内容)
-        gobjDBRelate = New Cデータベース関連定義
-        gobjDBRelate.MaintenanceDatabase()
-        gobjHistory = New C受付履歴管理
-        Assert.True(gobjHistory.InitializeHistoryTableInfo(), gobjHistory.ErrorMessage)
-        gobjユーザー = New Cユーザー管理.stユーザー With {.ユーザーID = "admin", .ユーザー区分 = "1"}
-        gSystemMode = 0
-        g受付場所コード = "1"
-        g受付場所名 = "本庁舎"
-    End Sub
-End Module
 
 ' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs (issue 19), against the PostgreSQL
 ' database that kyuufu.ini names. The tests add their own households (世帯コード 999190001 to
@@ -33,12 +10,13 @@ Public Class 状況履歴Tests
     Implements IDisposable
 
     Private Const FAMILY As Long = 999190001
-    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
-
     ' Modal forms are answered as they open: a message box with Yes (the confirmations), any
     ' other modal form is closed. The texts of the message boxes are kept.
     Private ReadOnly mMessages As New List(Of String)
     Private WithEvents mCloser As New Timer() With {.Interval = 100}
+    Private mBatchAccepted As Boolean
+    Private mBatchRows As Integer
+    Private mBatchTicks As Integer
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -47,7 +25,31 @@ Public Class 状況履歴Tests
                     Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
                     mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = DialogResult.Yes
-                Else
+                ElseIf TypeOf f Is MessageDialog Then
+                    mMessages.Add(DirectCast(f, MessageDialog).MessageText)
+                    ' Its OK button, as a mouse click (or F1) gives it.
+                    GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(f, {GetType(MessageDialog).GetField("ButtonOK", Flags).GetValue(f)})
+                ElseIf TypeOf f Is frmカレンダー Then
+                    ' The day the user picks, then 選択.
+                    DirectCast(f, frmカレンダー).Calendar.SelectionStart = New Date(2032, 3, 5)
+                    DirectCast(f, frmカレンダー).cmd選択.PerformClick()
+                ElseIf TypeOf f Is frm受付一括更新 AndAlso Not mBatchAccepted Then
+                    ' 画像受付 lists the households of the images here (once it is activated): 受付 registers them.
+                    Dim batch As frm受付一括更新 = DirectCast(f, frm受付一括更新)
+                    ' Under Xvfb no window manager activates a new window, as a user's click would.
+                    If CBool(Field(batch, "LoadFlg")) AndAlso mBatchTicks = 0 Then
+                        batch.BeginInvoke(New MethodInvoker(Sub() GetType(Form).GetMethod("OnActivated", Flags).Invoke(batch, {EventArgs.Empty})))
+                    End If
+                    mBatchRows = batch.dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+                    mBatchTicks += 1
+                    If mBatchRows = 0 AndAlso mBatchTicks < 20 Then Continue For
+                    mBatchAccepted = True
+                    ' After this tick: Mono's timer does not tick again while its handler runs.
+                    batch.BeginInvoke(New MethodInvoker(Sub()
+                                                            batch.btn登録.PerformClick()
+                                                            batch.Close()
+                                                        End Sub))
+                ElseIf Not TypeOf f Is frm受付一括更新 Then
                     f.Close()
                 End If
             End If
@@ -55,7 +57,7 @@ Public Class 状況履歴Tests
     End Sub
 
     Public Sub New()
-        ProgramStart.Open()
+        TestProgram.Start()
         removeHouseholds()
         mCloser.Start()
     End Sub
@@ -64,18 +66,6 @@ Public Class 状況履歴Tests
         mCloser.Stop()
         removeHouseholds()
         gobjDB.CloseDataBase()
-    End Sub
-
-    Private Shared Function CallPrivate(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
-    End Function
-
-    Private Shared Function GetPrivate(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Flags).GetValue(target)
-    End Function
-
-    Private Sub execute(ByVal strSQL As String)
-        Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)
     End Sub
 
     Private Function household(ByVal lngFamily As Long, ByVal strColumn As String) As String
@@ -98,6 +88,8 @@ Public Class 状況履歴Tests
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
         Next
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
+        execute("DELETE FROM " & gobjDBRelate.TableMemo("メモ情報") & strWhere)
+        execute("DELETE FROM " & gobjDBRelate.TableAccept("検索表示履歴_個別受付") & strWhere)
     End Sub
 
     ' A household of intPersons people of the fixed benefit (15000 each); strSet sets columns of
@@ -119,11 +111,11 @@ Public Class 状況履歴Tests
     ' The counts of 状況監視 (申請件数, 対象人数 per row) as the screen computes them.
     Private Shared Function counts(ByVal form As frm状況監視) As Long(,)
         Assert.True(CBool(CallPrivate(form, "getAggregateData")))
-        Return CType(CType(GetPrivate(form, "dAggregateData"), Long(,)).Clone(), Long(,))
+        Return CType(CType(Field(form, "dAggregateData"), Long(,)).Clone(), Long(,))
     End Function
 
     <Fact>
-    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible()
+    Public Sub 状況監視_counts_a_household_with_its_account_entered_and_as_eligible_and_writes_the_workbook()
         Using form As New frm状況監視
             form.Show()
             Application.DoEvents()
@@ -136,6 +128,20 @@ Public Class 状況履歴Tests
             Assert.Equal(1L, after(15, 0) - before(15, 0))
             Assert.Equal(2L, after(15, 1) - before(15, 1))
             Assert.Equal(0L, after(4, 0) - before(4, 0))
+
+            ' The workbook: the grid's rows below **dgvState (A4), 口座情報入力済み on row 15.
+            CallPrivate(form, "showAggregateeData")
+            Dim book As String = CStr(CallPrivate(form, "createExcel"))
+            Try
+                Using stream As New FileStream(book, FileMode.Open, FileAccess.Read)
+                    Dim sheet As NPOI.SS.UserModel.ISheet = New NPOI.HSSF.UserModel.HSSFWorkbook(stream).GetSheetAt(0)
+                    Assert.Equal("口座情報入力済み", sheet.GetRow(14).GetCell(0).StringCellValue)
+                    Assert.Equal(after(10, 0).ToString("#,0"), sheet.GetRow(14).GetCell(1).StringCellValue)
+                    Assert.Equal(form.lblPayment1.Text, sheet.GetRow(4).GetCell(5).StringCellValue)
+                End Using
+            Finally
+                File.Delete(book)
+            End Try
             form.Close()
         End Using
         Assert.Empty(mMessages)
@@ -169,8 +175,159 @@ Public Class 状況履歴Tests
             Assert.True(form.btnExcel.Enabled)
             form.Close()
         End Using
+
+        ' 日付履歴 lists the transfer day that the history holds.
+        Using dates As New frm日付履歴表示(0, 0, FAMILY + 1)
+            dates.Show()
+            Application.DoEvents()
+            dates.cmbDateSelect.SelectedValue = "振込み日"
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 3), "gy年M月d日"), CStr(dates.dgvHistory.Rows(0).Cells(0).Value))
+            dates.Close()
+        End Using
         Assert.Equal({"支給完了を登録します。" & vbCrLf & "完了を登録すると、状態の変更や修正を行うことはできません。" & vbCrLf & vbCrLf & "処理を実行しますか？",
                       "支給完了を登録しました。"}, mMessages.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub 画像受付_names_a_scanned_image_by_its_barcode_and_accepts_its_household()
+        addHousehold(FAMILY + 2, 1, "[発送日]='2032-03-01'")
+        Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
+        Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
+        For Each folder As String In folders
+            Directory.CreateDirectory(folder)
+        Next
+        Try
+            ' A scanned page with the barcode in the area that 項目名 63 names (400 x 120 at 0,0).
+            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
+                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
+            Using page As New Bitmap(800, 1100), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.DrawImage(code, 10, 10)
+                page.Save(Path.Combine(folders(0), "scan0001.tif"), ImageFormat.Tiff)
+            End Using
+            With gobjIni情報
+                .画像受付.元画像 = folders(0)
+                .画像受付.名前変更済 = folders(1)
+                .画像受付.受付済 = folders(2)
+                .画像受付.単一ページ = folders(3)
+            End With
+
+            Using form As New frm画像受付
+                form.Show()
+                Application.DoEvents()
+                form.optType1.Checked = True
+                form.optSyori2.Checked = True
+                form.btnStrat.PerformClick()
+                form.Close()
+            End Using
+            Assert.Contains("1/1のファイル名を変更しました", mMessages)
+            Assert.True(1 = mBatchRows, String.Join(" / ", mMessages))
+            Assert.True(File.Exists(Path.Combine(folders(2), barcodeOf(FAMILY + 2) & ".TIF")))
+            Assert.Equal("4", household(FAMILY + 2, "状態フラグ"))
+        Finally
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub カレンダー_gives_the_chosen_day_to_the_date_box_of_振込OK()
+        Using form As New frm振込OK
+            form.Show()
+            Application.DoEvents()
+            form.btnC_PeriodStartDate.PerformClick()
+            Assert.Equal(C日付.和暦変換(New Date(2032, 3, 5), "gy年M月d日"), form.txtPeriodStartDate.Text)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub メモ機能_saves_the_memo_and_処理履歴参照_lists_its_history()
+        addHousehold(FAMILY + 3, 1, "")
+        Using memo As New frmメモ機能(0, FAMILY + 3, "")
+            memo.Show()
+            Application.DoEvents()
+            memo.txtMemo.Text = "電話あり"
+            memo.btnUpdate.PerformClick()
+            ' The memo goes back to the screen that opened the dialog.
+            Assert.Equal("電話あり", CStr(memo.Tag))
+        End Using
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT [メモ] FROM " & gobjDBRelate.TableMemo("メモ情報") & " WHERE [世帯コード]=" & (FAMILY + 3) & ";", rs), gobjDB.エラー内容)
+        Assert.Equal("電話あり", CStr(rs.Fields(0).Value))
+        rs.Close()
+
+        Using form As New frm履歴情報
+            form.Show()
+            Application.DoEvents()
+            form.rdoKind4.Checked = True
+            form.txtBarcode.Text = barcodeOf(FAMILY + 3)
+            CallPrivate(form, "doSearch", True)
+            Assert.Equal(1, form.dgvHistory.RowCount)
+            form.Close()
+        End Using
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub 詳細検索_finds_the_people_of_a_kana_name_and_氏名検索結果表示_returns_the_chosen_one()
+        addHousehold(FAMILY, 2, "")
+        Using search As New frm詳細検索(False)
+            search.Show()
+            Application.DoEvents()
+            search.txtPersonNameKana.Text = "じょうきょう"
+            search.btnSearch.PerformClick()
+            Assert.True(search.DialogResult = DialogResult.OK, String.Join(" / ", mMessages))
+            Assert.Equal(2, search.ResultData.Length)
+            ' Two people: the screen lets the user choose one (frm氏名検索結果表示).
+            Using list As New frm氏名検索結果表示(search.ResultData)
+                list.Show()
+                Application.DoEvents()
+                list.dgvSearchInfo.CurrentCell = list.dgvSearchInfo.Rows(1).Cells(1)
+                Dim chosen As Object = list.dgvSearchInfo.Rows(1).Tag
+                list.btnSelect.PerformClick()
+                Assert.Equal(DialogResult.OK, list.DialogResult)
+                Assert.Same(chosen, list.Tag)
+                Assert.Equal(barcodeOf(FAMILY), DirectCast(list.Tag, SearchListData).バーコードS)
+            End Using
+        End Using
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub 申請情報修正_saves_a_changed_date_and_reports_the_update()
+        addHousehold(FAMILY, 1, "[発送日]='2032-03-01'")
+        Using audit As New frm申請情報修正
+            audit.種別コードI = 0
+            audit.国籍区分I = 0
+            audit.世帯コードL = FAMILY
+            audit.進捗状況I = 1
+            audit.発送日D = New Date(2032, 3, 1)
+            audit.Show()
+            Application.DoEvents()
+            audit.txtDateUrgePost.Text = C日付.和暦変換(New Date(2032, 3, 10), "gy年M月d日")
+            audit.btnUpdate.PerformClick()
+            Assert.True(audit.IsUpdated, String.Join(" / ", mMessages))
+            audit.Close()
+        End Using
+        Assert.Equal("2032-03-10", CDate(TestProgram.ReadValue("SELECT [勧奨通知送付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).ToString("yyyy-MM-dd"))
+    End Sub
+
+    <Fact>
+    Public Sub 検索履歴表示_returns_the_household_chosen_from_todays_searches()
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("検索表示履歴_個別受付") &
+                "([処理日時],[ユーザーID],[画面名],[種別コード],[国籍区分],[世帯コード],[代表者番号],[代表者氏名])" &
+                "VALUES(GETDATE(),'admin','受付',0,0," & FAMILY & "," & FAMILY * 10 & ",'状況　0');")
+        Using log As New frm検索履歴表示("admin")
+            log.Show()
+            Application.DoEvents()
+            Dim row As DataGridViewRow = log.dgvSearchInfo.Rows.Cast(Of DataGridViewRow).First(
+                Function(r) CLng(DirectCast(r.DataBoundItem, DataRowView).Item("世帯コード")) = FAMILY)
+            log.dgvSearchInfo.CurrentCell = row.Cells(1)
+            log.btnSelect.PerformClick()
+            Assert.Equal(DialogResult.OK, log.DialogResult)
+            Assert.Equal(FAMILY, CLng(log.Tag))
+        End Using
+        Assert.Empty(mMessages)
     End Sub
 
 End Class
