@@ -88,8 +88,8 @@ INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1
   -- 36 支給方法, 37 金融機関区分, 38 口座種類 (38/4 貯蓄 is added by MaintenanceDatabase)
   ('36', '1', '0', '口座振込', NULL, NULL, NULL, NULL),
   ('36', '2', '0', '現金', NULL, NULL, NULL, NULL),
-  ('37', '1', '0', '銀行', NULL, NULL, NULL, NULL),
-  ('37', '2', '0', 'ゆうちょ銀行', NULL, NULL, NULL, NULL),
+  ('37', '0', '0', '銀行', NULL, NULL, NULL, NULL),
+  ('37', '1', '0', 'ゆうちょ銀行', NULL, NULL, NULL, NULL),
   ('38', '1', '0', '普通', '1', NULL, NULL, NULL),
   ('38', '2', '0', '当座', '2', NULL, NULL, NULL),
   -- 39 定額給付額区分: 翻訳2 is the amount (a numeric literal, Cデータベース関連定義.SetSqlPay)
@@ -341,7 +341,7 @@ ON CONFLICT DO NOTHING;
 
 INSERT INTO kyuufu_u.振込情報 (種別コード, 国籍区分, 世帯コード, 支給方法区分, 金融機関区分, 金融機関コード,
     支店コード, 口座種類コード, 口座番号, 口座名義人カナ, 削除フラグ, 口座情報登録日)
-SELECT 0, 0, 1003, '1', '1', 1, 2, '1', 1234567, 'ﾚｲｼﾞ ｻﾌﾞﾛｳ', '0', '2026-02-04'
+SELECT 0, 0, 1003, '1', '0', 1, 2, '1', 1234567, 'ﾚｲｼﾞ ｻﾌﾞﾛｳ', '0', '2026-02-04'
 WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.振込情報 WHERE 種別コード = 0 AND 世帯コード = 1003);
 
 INSERT INTO kyuufu_m.メモ情報 (種別コード, 国籍区分, 世帯コード, メモ)
