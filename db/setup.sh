@@ -5,12 +5,13 @@
 #                         load the scripts; quick when all is there already. A database that
 #                         was loaded from other versions of the scripts is built again.
 #   db/setup.sh --reset   drop the database and create it again from the scripts.
+# PGDATABASE names another database than eturankanri (for a test run of its own).
 # Role and password are the ones src/kyuufu.ini names ([DB] User, Password): eturan / eturan.
 # Runs as root (CI), as postgres, or as a user who may sudo to postgres.
 set -euo pipefail
 cd "$(dirname "$0")"
 
-DB=eturankanri
+DB=${PGDATABASE:-eturankanri}   # the ADODB stand-in reads PGDATABASE too
 ROLE=eturan
 PASSWORD=eturan
 PORT=5432
