@@ -266,3 +266,12 @@ BEGIN
     END IF;
   END LOOP;
 END $$;
+
+-- LIKE on a date column: the program searches 生年月日 with patterns of yyyyMMdd text
+-- (frmPersonEdit.vb, frm________.11.vb), so the date is compared in that form.
+CREATE OR REPLACE FUNCTION public.tsql_like(timestamp, text) RETURNS boolean
+  LANGUAGE sql IMMUTABLE AS $$ SELECT to_char($1, 'YYYYMMDD') LIKE $2 $$;
+DO $$ BEGIN
+  CREATE OPERATOR public.~~ (LEFTARG = timestamp, RIGHTARG = text, FUNCTION = public.tsql_like);
+EXCEPTION WHEN duplicate_function THEN NULL;
+END $$;
