@@ -15,10 +15,6 @@ Public Class 振込データ出力Tests
     Private ReadOnly mForm As frm振込データ出力
 
     Public Sub New()
-        ' TestProgram.Start opens the database only when there is no gobjDB, and a test class
-        ' before this one may have closed it (状況履歴Tests does): start afresh.
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-        gobjDB = Nothing
         TestProgram.Start()
         removeHouseholds()
         mForm = New frm振込データ出力()
