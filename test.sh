@@ -3,7 +3,9 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build tests/EturanKanri.Tests.vbproj -nologo -v q -clp:ErrorsOnly
-if [ -x db/setup.sh ]; then db/setup.sh; fi
+# The tests run on a database of their own, built afresh from db/ for each run.
+export PGDATABASE=${PGDATABASE:-eturankanri_test}
+db/setup.sh --reset
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 out=tests/bin/Debug/net48
 run() { MONO_IOMAP=all timeout 1500 mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
