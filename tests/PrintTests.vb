@@ -41,7 +41,7 @@ Public Class PrintTests
         OpenProgramDatabase()
         Using form As New frm申請書印刷()
             ' 再発行 of household 1001: its barcode, the settings Load would read.
-            form.pバーコード = "000000100101"
+            form.pバーコード = "1001"
             SetField(form, "PMaxCnt", 15)
             SetField(form, "DaihyoCnt", 1)
             SetField(form, "d発送日", New Date(2026, 5, 1))
@@ -53,7 +53,7 @@ Public Class PrintTests
         Dim settings = PrintRows("SELECT Set1, Set2 FROM 設定")
         Assert.Equal("確認書", settings.Single()("Set2"))
         Dim row = PrintRows("SELECT * FROM 申請書").Single()
-        Assert.Equal("000000100101", row("照会番号"))
+        Assert.Equal("1001", row("照会番号"))
         Assert.Equal("100-0001", row("郵便番号"))
         Assert.Equal("10000011-1-1", row("カスタマーバーコード"))
         ' The representative first, then the other members in display order.
@@ -80,7 +80,7 @@ Public Class PrintTests
                               screen.cmdPrint.PerformClick()
                           End Sub)
 
-        Assert.Contains(PrintRows("SELECT * FROM 申請書"), Function(row) row("照会番号") = "000000100101")
+        Assert.Contains(PrintRows("SELECT * FROM 申請書"), Function(row) row("照会番号") = "1001")
     End Sub
 
     <Fact>
@@ -104,7 +104,7 @@ Public Class PrintTests
 
         ' Household 1003 (state 6, examined 2026-02-04); 1001 and 1002 have no account data.
         Dim row = PrintRows("SELECT * FROM 交付通知書").Single()
-        Assert.Equal("000000100301", row("照会番号"))
+        Assert.Equal("1003", row("照会番号"))
         Assert.Equal("例示　三郎", row("送付氏名1"))
     End Sub
 
