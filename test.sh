@@ -11,7 +11,7 @@ out=tests/bin/Debug/net48
 run() { MONO_IOMAP=all timeout 1500 mono "$runner" "$out/EturanKanri.Tests.dll" -noshadow -parallel none -xml "$out/results.xml" "$@"; }
 rm -f "$out/results.xml"
 set +e
-if [ -z "${DISPLAY:-}" ] && command -v xvfb-run >/dev/null; then xvfb-run -a bash -c "$(declare -f run); runner='$runner' out='$out' run"; else run; fi
+if [ -z "${DISPLAY:-}" ] && command -v xvfb-run >/dev/null; then xvfb-run -a bash -c "$(declare -f run); runner='$runner' out='$out' run \"\$@\"" run "$@"; else run "$@"; fi
 rc=$?
 set -e
 [ -f "$out/results.xml" ] || { echo "0 passed, 1 failed (the test run did not finish)"; exit 1; }
