@@ -113,6 +113,13 @@ Public Class frmオンライン給付一括
     End Sub
 
     ''' <summary>
+    ''' 振込OK一括と同じく進捗状況で絞らずに読みます（未発送・発送済み 以外は下の確認で断ります）。
+    ''' </summary>
+    Protected Overrides Function searchdata_GetDataSql_ChooseState() As String
+        Return "d.[状態フラグ]<" & 90.ToString()
+    End Function
+
+    ''' <summary>
     ''' 進捗状況が 未発送・発送済み でない世帯は読み込みません。
     ''' </summary>
     Protected Overrides Function ValidateLoadState_Error(ByRef infData As DataSearchTemp) As String

@@ -168,19 +168,22 @@ Public Class 一括画面Tests
     End Sub
 
     <Fact>
-    Public Sub オンライン給付一括_marks_online_households_paid_and_refuses_one_without()
-        addHousehold(FAMILY, "電子　一", "1", "")
+    Public Sub オンライン給付一括_marks_未発送_and_sent_online_households_paid_and_refuses_the_others()
+        addHousehold(FAMILY, "電子　一", "1", "[状態フラグ]=0")
         addHousehold(FAMILY + 1, "電子　二", "2", "")
         addHousehold(FAMILY + 2, "紙　三", Nothing, "")
+        addHousehold(FAMILY + 3, "電子　受付", "1", "[状態フラグ]=4")
         Using form As New オンライン給付一括()
             form.Show()
             Application.DoEvents()
             form.Read(FAMILY)
             form.Read(FAMILY + 1)
-            Assert.Equal(2, form.Read(FAMILY + 2))
+            form.Read(FAMILY + 2)
+            Assert.Equal(2, form.Read(FAMILY + 3))
             Assert.True(form.Apply())
         End Using
         Assert.Contains("オンライン申請の対象者ではありません。", mMessages)
+        Assert.Contains("オンライン申請（支給済み）を設定できない進捗状況になっています。", mMessages)
         For i As Integer = 0 To 1
             Assert.Equal("8", household(FAMILY + i, "状態フラグ"))
             Assert.Equal("3", household(FAMILY + i, "給付方法"))
