@@ -1,9 +1,10 @@
 Imports System.Windows.Forms
 
 ' The batch screens on frm受付一括系ベース (issue 14: 振込OK一括, one step and one refusal; issue 16:
-' オンライン給付一括) and the selections of 受付状況詳細印刷 and 日別進捗一覧 (issue 16), against the
-' PostgreSQL database that kyuufu.ini names. The tests add their own households (世帯コード
-' 999140001 to 999140004, dates in May 2031) and remove them afterwards.
+' オンライン給付一括, with a 未発送 household since issue 26; issue 28: the other screens of the 一括受付
+' tab, each through its 登録 button) and the selections of 受付状況詳細印刷 and 日別進捗一覧 (issue 16),
+' against the PostgreSQL database that kyuufu.ini names. The tests add their own households
+' (世帯コード 999140001 to 999140004, dates in May 2031) and remove them afterwards.
 Public Class 一括画面Tests
     Implements IDisposable
 
@@ -22,6 +23,9 @@ Public Class 一括画面Tests
     End Class
 
     Private Class 返戻一括 : Inherits frm返戻一括更新
+        Public Sub New(Optional ByVal enmMode As 返戻一括画面モード = 返戻一括画面モード.返戻)
+            MyBase.New(enmMode)
+        End Sub
         Public Function Read(ByVal lngFamily As Long) As Integer
             txtBarcode.Text = barcodeOf(lngFamily)
             DoSearch(txtBarcode)
@@ -48,6 +52,55 @@ Public Class 一括画面Tests
         End Function
     End Class
 
+    ' The other batch screens: Read as the barcode box's Enter does, then their own 登録 button.
+    Private Class 受付一括 : Inherits frm受付一括更新
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 審査OK一括 : Inherits frm審査OK一括更新
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 審査NG一括 : Inherits frm審査NG一括更新
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 口座情報一括 : Inherits frm口座情報一括
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 振込NG一括 : Inherits frm振込NG一括
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 未発送一括 : Inherits frm未発送一括更新
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 不支給一括 : Inherits frm不支給一括更新
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
+    Private Class 受付日等一括 : Inherits frm受付日等一括修正
+        Public Sub Read(ByVal lngFamily As Long)
+            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
+        End Sub
+    End Class
+
     Private Class 受付状況詳細 : Inherits frm受付状況詳細印刷
         Public Function Rows() As List(Of String)
             Assert.True(CheckInput())
@@ -64,15 +117,20 @@ Public Class 一括画面Tests
         End Function
     End Class
 
-    ' Every modal form is closed as it opens; a MessageDialog's text is kept.
+    ' Every modal form is closed as it opens; a MessageDialog is answered OK (はい), its text kept.
     Private ReadOnly mMessages As New List(Of String)
     Private WithEvents mCloser As New Timer() With {.Interval = 100}
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal Then
-                If TypeOf f Is MessageDialog Then mMessages.Add(DirectCast(f, MessageDialog).MessageText)
-                f.Close()
+                If TypeOf f Is MessageDialog Then
+                    mMessages.Add(DirectCast(f, MessageDialog).MessageText)
+                    ' Its OK button, as a mouse click (or F1) gives it.
+                    GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(f, {Field(f, "ButtonOK")})
+                Else
+                    f.Close()
+                End If
             End If
         Next
     End Sub
@@ -96,9 +154,13 @@ Public Class 一括画面Tests
         Return CStr(readValue("SELECT [" & strColumn & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & lngFamily & ";")).Trim()
     End Function
 
+    Private Function histories(ByVal lngFamily As Long) As Integer
+        Return CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & lngFamily & ";"))
+    End Function
+
     Private Sub removeHouseholds()
         Dim strWhere As String = " WHERE [世帯コード] BETWEEN " & FAMILY & " AND " & (FAMILY + 3) & ";"
-        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "振込情報", "定額給付情報"}
+        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "受付処理履歴_個人情報", "振込情報", "定額給付情報"}
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & strWhere)
         Next
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & strWhere)
@@ -191,6 +253,146 @@ Public Class 一括画面Tests
             Assert.Equal("4", CStr(readValue("SELECT [支給方法区分] FROM " & gobjDBRelate.TableAccept("振込情報") & " WHERE [世帯コード]=" & (FAMILY + i) & ";")).Trim())
         Next
         Assert.Equal("1", household(FAMILY + 2, "状態フラグ"))
+    End Sub
+
+    <Fact>
+    Public Sub 受付一括_accepts_a_sent_household_on_the_date_entered()
+        addHousehold(FAMILY, "受付　一", Nothing, "")
+        Using form As New 受付一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.txtAcceptDate.Text = "2031/05/10"
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("4", household(FAMILY, "状態フラグ"))
+        Assert.Equal(#5/10/2031#, CDate(household(FAMILY, "受付日")))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 審査OK一括_passes_a_sent_household_and_accepts_it_on_the_date_entered()
+        addHousehold(FAMILY, "審査　一", Nothing, "")
+        Using form As New 審査OK一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.txtAcceptDate.Text = "2031/05/10"
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("5", household(FAMILY, "状態フラグ"))
+        Assert.Equal("0", household(FAMILY, "審査結果"))
+        Assert.Equal(#5/10/2031#, CDate(household(FAMILY, "受付日")))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 審査NG一括_asks_for_a_reason_then_fails_an_accepted_household_with_it()
+        addHousehold(FAMILY, "不備　一", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
+        Using form As New 審査NG一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.btn登録.PerformClick()
+            Assert.Equal("4", household(FAMILY, "状態フラグ"))
+            form.cmbReason.SelectedIndex = 2
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("5", household(FAMILY, "状態フラグ"))
+        Assert.Equal("1", household(FAMILY, "審査結果"))
+        Assert.Equal("2", household(FAMILY, "不備理由"))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 口座情報一括_registers_the_account_of_an_accepted_household()
+        addHousehold(FAMILY, "口座　一", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
+        execute("INSERT INTO " & gobjDBRelate.TableAccept("振込情報") & "([種別コード],[国籍区分],[世帯コード],[支給方法区分],[金融機関区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号],[口座名義人カナ],[削除フラグ])" &
+                "VALUES(0,0," & FAMILY & ",'1','0',1,1,'1',1234567,'ｲｯｶﾂ','0');")
+        Using form As New 口座情報一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("6", household(FAMILY, "状態フラグ"))
+        Assert.Equal("1", household(FAMILY, "給付方法"))
+        Assert.NotEqual("", household(FAMILY, "口座情報登録日"))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 振込NG一括_marks_a_transfer_failed_with_the_reason_chosen()
+        addHousehold(FAMILY, "障害　一", Nothing, "[状態フラグ]=8,[給付方法]='1',[振込み結果]='0',[振込み日]='2031-05-10'")
+        Using form As New 振込NG一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.cmbReason.SelectedIndex = 2
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("8", household(FAMILY, "状態フラグ"))
+        Assert.Equal("1", household(FAMILY, "振込み結果"))
+        Assert.Equal("2", household(FAMILY, "振込み障害理由"))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 未発送一括_sets_a_sent_household_back_to_未発送()
+        addHousehold(FAMILY, "未発送　一", Nothing, "")
+        Using form As New 未発送一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("0", household(FAMILY, "状態フラグ"))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 不支給一括_closes_an_accepted_household_without_payment_and_marks_its_person()
+        addHousehold(FAMILY, "不支給　一", Nothing, "[状態フラグ]=4,[世帯人数]=0,[受付日]='2031-05-01'")
+        Using form As New 不支給一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("5", household(FAMILY, "状態フラグ"))
+        Assert.Equal("4", household(FAMILY, "審査結果"))
+        Assert.Equal("9", CStr(readValue("SELECT [定額給付辞退フラグ] FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [個人番号]=" & FAMILY & ";")))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 受付日等一括修正_changes_only_the_date_entered()
+        addHousehold(FAMILY, "日付　修正", Nothing, "[状態フラグ]=5,[受付日]='2031-05-01',[審査日]='2031-05-02',[審査結果]=0")
+        Using form As New 受付日等一括()
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.txtAcceptDate.Text = "2031/05/10"
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal(#5/10/2031#, CDate(household(FAMILY, "受付日")))
+        Assert.Equal(#5/2/2031#, CDate(household(FAMILY, "審査日")))
+        Assert.True(histories(FAMILY) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 申請勧奨通知不達一括_records_the_notice_as_returned()
+        addHousehold(FAMILY, "不達　一", Nothing, "")
+        Using form As New 返戻一括(frm返戻一括更新.返戻一括画面モード.申請勧奨不達)
+            form.Show()
+            Application.DoEvents()
+            form.Read(FAMILY)
+            form.cmbReason.SelectedIndex = 1
+            form.btn登録.PerformClick()
+        End Using
+        Assert.Equal("1", household(FAMILY, "申請勧奨不達"))
+        Assert.Equal("1", household(FAMILY, "状態フラグ"))
+        Assert.True(histories(FAMILY) > 0)
     End Sub
 
     ' 受付 on the 1st and 2nd, 審査OK on the 3rd, an NG review and a 受付 outside the period.
