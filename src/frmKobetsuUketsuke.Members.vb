@@ -554,7 +554,7 @@ Partial Public Class frm個別受付
                 End If
             End If
         ElseIf rdoSupplyWayPostOffice.Checked Then
-            result(0) = "2"
+            result(0) = "1"
             result(1) = "2"
             result(2) = "1"
             result(3) = "9900"
@@ -562,7 +562,7 @@ Partial Public Class frm個別受付
             If Not getBankInfoValue(txtBookNo1, lblH_BookNo1, bolNeedBankInfo, True, result(6)) Then Return Nothing
             If Not getBankInfoValue(txtBookAccountName, lblH_BookAccountName, bolNeedBankInfo, False, result(7)) Then Return Nothing
         ElseIf rdoSupplyWayCash.Checked Then
-            result(0) = "3"
+            result(0) = "2"
             result(1) = "3"
         ElseIf bolNeedSupplyWay Then
             ShowErrorMessageInput("給付方法を選択してください。")
