@@ -216,6 +216,8 @@ ON CONFLICT DO NOTHING;
 -- of 項目名 category NN, nNN = number of up to NN digits, zNN = NN full-width characters, NN =
 -- up to NN characters), 属性1 size of a code, 属性2 order, 属性3 1 = required, 属性4 date
 -- format (Z4 code), 属性5 column in the CSV file, 属性6 length, 属性7 the value meaning "yes".
+-- An "H" item is written to the 個人情報 column its 翻訳1 names: H01 臨給表示順, the person's place
+-- in the household ('01' the head, whom 給付情報作成 takes as the household's head).
 -- X1/Y1 住基データ, X2/Y2 住基異動データ (one CSV line per person, UTF-8), XB/YB and XD/YD the
 -- bank accounts of the two benefits.
 INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 属性1)
@@ -251,7 +253,8 @@ CROSS JOIN (VALUES
   ('501', '消除日', 'date', '', '17', '0', '1', ''),
   ('901', '定額給付額区分', 'c39', '1', '18', '0', '', ''),
   ('911', '子育て給付金フラグ', 'c46', '1', '19', '0', '', ''),
-  ('931', 'ＤＶフラグ', 'flag', '', '20', '0', '', '1')) AS i(code, name, chk, size, ord, req, fmt, yes)
+  ('931', 'ＤＶフラグ', 'flag', '', '20', '0', '', '1'),
+  ('H01', '臨給表示順', '10', '', '21', '0', '', '')) AS i(code, name, chk, size, ord, req, fmt, yes)
 ON CONFLICT DO NOTHING;
 
 INSERT INTO kyuufu_u.項目名 (項目種別コード, キー1, キー2, 翻訳1, 翻訳2, 属性1, 属性2, 属性3, 属性4, 属性5, 属性6, 属性7)
@@ -283,7 +286,8 @@ SELECT * FROM (VALUES
 WHERE NOT EXISTS (SELECT 1 FROM kyuufu_u.銀行マスタ);
 
 -- People (個人情報, in both recipient databases) and their households (定額給付情報, mode 0
--- 臨時福祉給付金; one household also in mode 1 子育て). Barcodes are 12 digits.
+-- 臨時福祉給付金; one household also in mode 1 子育て). 子育てバーコード are 12 digits; 臨給表示順 is
+-- each person's place in the household, '01' the head.
 DO $$
 DECLARE
   s text;
@@ -366,12 +370,13 @@ BEGIN
   FOREACH s IN ARRAY ARRAY['kyuufu_j', 'kyuufu_jk'] LOOP
     EXECUTE format($q$
 INSERT INTO %I.個人情報 (個人番号, 国籍区分, 世帯コード, 本世帯コード, バーコード, 漢字氏名, カナ氏名, 性別,
-    生年月日, 続柄コード, 続柄名, 住民区分, 現住所自治体コード, 現住所郵便番号, 現住所1, 定額給付額区分)
+    生年月日, 続柄コード, 続柄名, 住民区分, 現住所自治体コード, 現住所郵便番号, 現住所1, 定額給付額区分,
+    臨給表示順)
 VALUES
   (100006, 0, 1004, 1004, '1004', '定額　一郎', 'ﾃｲｶﾞｸ ｲﾁﾛｳ', '1', '1960-05-05', '1', '世帯主',
-   '0', '999999', '1000001', '見本市本町一丁目4番4号', '1'),
+   '0', '999999', '1000001', '見本市本町一丁目4番4号', '1', '01'),
   (100007, 0, 1005, 1005, '1005', '郵貯　花子', 'ﾕｳﾁｮ ﾊﾅｺ', '2', '1965-07-07', '1', '世帯主',
-   '0', '999999', '1000002', '見本市本町二丁目5番5号', '1')
+   '0', '999999', '1000002', '見本市本町二丁目5番5号', '1', '01')
 ON CONFLICT DO NOTHING$q$, s);
   END LOOP;
 END $$;
@@ -404,14 +409,14 @@ BEGIN
     EXECUTE format($q$
 INSERT INTO %I.個人情報 (個人番号, 国籍区分, 世帯コード, 本世帯コード, バーコード, 漢字氏名, カナ氏名, 性別,
     生年月日, 続柄コード, 続柄名, 住民区分, 現住所自治体コード, 現住所郵便番号, 現住所1, 定額給付額区分,
-    臨時給付返金フラグ)
+    臨時給付返金フラグ, 臨給表示順)
 VALUES
   (100008, 0, 1006, 1006, '1006', '審査　済子', 'ｼﾝｻ ｽﾐｺ', '2', '1970-01-06', '1', '世帯主',
-   '0', '999999', '1000006', '見本市本町六丁目6番6号', '1', NULL),
+   '0', '999999', '1000006', '見本市本町六丁目6番6号', '1', NULL, '01'),
   (100009, 0, 1007, 1007, '1007', '返金　一男', 'ﾍﾝｷﾝ ｶｽﾞｵ', '1', '1955-02-07', '1', '世帯主',
-   '0', '999999', '1000007', '見本市本町七丁目7番7号', '1', '1'),
+   '0', '999999', '1000007', '見本市本町七丁目7番7号', '1', '1', '01'),
   (100010, 0, 1008, 1008, '1008', '返済　二郎', 'ﾍﾝｻｲ ｼﾞﾛｳ', '1', '1958-03-08', '1', '世帯主',
-   '0', '999999', '1000008', '見本市本町八丁目8番8号', '1', '1')
+   '0', '999999', '1000008', '見本市本町八丁目8番8号', '1', '1', '01')
 ON CONFLICT DO NOTHING$q$, s);
   END LOOP;
 END $$;

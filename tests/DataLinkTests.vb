@@ -11,14 +11,14 @@ Public Class DataLinkTests
 
     ' Person numbers no earlier run or test used: base + 1, base + 2, ...
     Private Shared mLastNumbers As Long
-    Private Shared Function NewNumbers() As Long
+    Friend Shared Function NewNumbers() As Long
         mLastNumbers = Math.Max(mLastNumbers + 10L, 800000000L + (Date.UtcNow.Ticks \ TimeSpan.TicksPerSecond Mod 10000000L) * 10L)
         Return mLastNumbers
     End Function
 
     ' One CSV line per person: each value goes to the column that the shipped setting of its item
     ' code names (属性５, 先頭); items the person does not give stay empty.
-    Private Shared Function WriteRegister(ByVal people As List(Of Dictionary(Of String, String))) As String
+    Friend Shared Function WriteRegister(ByVal people As List(Of Dictionary(Of String, String))) As String
         Dim settings As New Cホストデータ管理(Cホストデータ管理.取り込みデータ種別enum.住基データ)
         Assert.True(settings.取込項目検索(), settings.エラー内容)
         Dim columns As New Dictionary(Of String, Integer)
@@ -38,13 +38,14 @@ Public Class DataLinkTests
         Return file
     End Function
 
-    Private Shared Function Person(ByVal no As Long, ByVal name As String, ByVal sex As String,
-                                   ByVal birth As String, ByVal relation As String) As Dictionary(Of String, String)
+    ' Person no belongs to household no \ 10, in the place no Mod 10 (臨給表示順 "01" the head).
+    Friend Shared Function Person(ByVal no As Long, ByVal name As String, ByVal sex As String,
+                                  ByVal birth As String, ByVal relation As String) As Dictionary(Of String, String)
         Return New Dictionary(Of String, String) From {
             {"001", no.ToString}, {"002", "0"}, {"106", (no \ 10L).ToString}, {"801", no.ToString("000000000000")},
             {"011", "取込　" & name}, {"012", "トリコミ　" & name}, {"013", sex}, {"014", birth},
             {"107", relation}, {"104", "見本市本町一丁目1番1号"}, {"201", "20000401"}, {"901", "1"},
-            {"911", "0"}, {"931", "0"}}
+            {"911", "0"}, {"931", "0"}, {"H01", (no Mod 10L).ToString("00")}}
     End Function
 
     ' The imported person, read back through the register's own search (Nothing when absent).
@@ -57,7 +58,7 @@ Public Class DataLinkTests
     End Function
 
     ' What the reference screen showed at the end of an import.
-    Private Structure Result
+    Friend Structure Result
         Dim 正常件数 As String
         Dim エラー件数 As String
         Dim エラーメッセージ As String
@@ -103,11 +104,9 @@ Public Class DataLinkTests
         Return all
     End Function
 
-    ' Opens the import screen (Load and Shown read the shipped settings into the grid), points it
-    ' at the file and presses 取り込み.
-    Private Shared Function Import(ByVal file As String) As Result
-        ' The import's log goes to Log under the program's folder (the runner's, here).
-        Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "Log"))
+    ' Opens the import screen as the main menu does (Load and Shown read the shipped settings into
+    ' the grid), points it at the file and presses 取り込み.
+    Friend Shared Function Import(ByVal file As String) As Result
         Dim shown As New Result
         Use(New frmホストデータ取り込み(Cホストデータ管理.取り込みデータ種別enum.住基データ),
             Sub(screen)

@@ -209,9 +209,12 @@ Public Class MeiboKyuufuTests
     <Fact>
     Public Sub 給付情報作成_makes_one_payment_row_for_a_household_of_two()
         TestProgram.Start()
-        Dim household As Long = NewHousehold() + 5
-        AddPerson(household + 1, household, "ｼｹﾝ ﾀﾛｳ", "1", "01")
-        AddPerson(household + 2, household, "ｼｹﾝ ﾊﾅｺ", "2", "02")
+        ' A household of two imported from a register file in the shipped layout, whose 臨給表示順
+        ' column puts the head ('01') first.
+        Dim no As Long = DataLinkTests.NewNumbers()
+        Dim household As Long = no \ 10L
+        Assert.Equal("2", DataLinkTests.Import(DataLinkTests.WriteRegister(New List(Of Dictionary(Of String, String)) From {
+            DataLinkTests.Person(no + 1, "太郎", "1", "19700401", "1"), DataLinkTests.Person(no + 2, "花子", "2", "19721115", "2")})).正常件数)
 
         Dim screen As New frm給付情報作成()
         Try
@@ -227,7 +230,7 @@ Public Class MeiboKyuufuTests
             Dim row = made.Single()
             Assert.Equal(0, CInt(row("種別コード")))
             Assert.Equal(2, CInt(row("世帯人数")))
-            Assert.Equal(household + 1, CLng(row("代表者番号")))
+            Assert.Equal(no + 1, CLng(row("代表者番号")))
             Assert.Equal(1, CInt(row("状態フラグ")))
             Dim history = Rows(gobjDBRelate.TableAccept("受付処理履歴_給付情報"), "[世帯コード]").
                 Where(Function(r) CLng(r("世帯コード")) = household)
