@@ -2,7 +2,8 @@
 ' with every message box answered by its first button:
 ' - ホストデータ取り込み (住基データ): a small register file, written by the test in the layout the
 '   shipped settings give (項目名 Y1: each item's column is its 先頭), is written into 個人情報; a
-'   line the checks refuse is reported and left out;
+'   line the checks refuse is reported and left out; 異動データ取り込み (住基異動データ, Y2) changes a
+'   registered person;
 ' - 多目的 (項目名登録), 詳細設定, 銀行マスタ (with 銀行検索) and 受付日一覧CSV: a change is saved and
 '   read back through the program's own classes, then put back as it was.
 Imports System.Windows.Forms
@@ -18,8 +19,9 @@ Public Class DataLinkTests
 
     ' One CSV line per person: each value goes to the column that the shipped setting of its item
     ' code names (属性５, 先頭); items the person does not give stay empty.
-    Friend Shared Function WriteRegister(ByVal people As List(Of Dictionary(Of String, String))) As String
-        Dim settings As New Cホストデータ管理(Cホストデータ管理.取り込みデータ種別enum.住基データ)
+    Friend Shared Function WriteRegister(ByVal people As List(Of Dictionary(Of String, String)),
+                                         Optional ByVal kind As Cホストデータ管理.取り込みデータ種別enum = Cホストデータ管理.取り込みデータ種別enum.住基データ) As String
+        Dim settings As New Cホストデータ管理(kind)
         Assert.True(settings.取込項目検索(), settings.エラー内容)
         Dim columns As New Dictionary(Of String, Integer)
         For i As Integer = 0 To settings.取込項目件数 - 1
@@ -106,9 +108,10 @@ Public Class DataLinkTests
 
     ' Opens the import screen as the main menu does (Load and Shown read the shipped settings into
     ' the grid), points it at the file and presses 取り込み.
-    Friend Shared Function Import(ByVal file As String) As Result
+    Friend Shared Function Import(ByVal file As String,
+                                  Optional ByVal kind As Cホストデータ管理.取り込みデータ種別enum = Cホストデータ管理.取り込みデータ種別enum.住基データ) As Result
         Dim shown As New Result
-        Use(New frmホストデータ取り込み(Cホストデータ管理.取り込みデータ種別enum.住基データ),
+        Use(New frmホストデータ取り込み(kind),
             Sub(screen)
                 Assert.True(screen.cmd取り込み.Enabled, "the settings were not shown")
                 screen.txtデータファイル.Text = file
@@ -157,6 +160,23 @@ Public Class DataLinkTests
         Assert.Contains("指定された日付形式と異なる日付データがあります。", shown.エラーメッセージ)
         Assert.False(Row(no + 1).HasValue, "the refused line was written")
         Assert.True(Row(no + 2).HasValue, "the good line was not written")
+    End Sub
+
+    <Fact>
+    Public Sub 異動データ取り込み_changes_the_address_of_a_registered_person()
+        TestProgram.Start()
+        Dim no As Long = NewNumbers()
+        Dim moved = Person(no + 1, "五郎", "1", "19650701", "1")
+        Assert.Equal("1", Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {moved})).正常件数)
+        moved("104") = "見本市緑町9番9号"
+        Dim shown = Import(WriteRegister(New List(Of Dictionary(Of String, String)) From {moved}, Cホストデータ管理.取り込みデータ種別enum.住基異動データ),
+                           Cホストデータ管理.取り込みデータ種別enum.住基異動データ)
+
+        Assert.Equal("1", shown.正常件数)
+        Assert.Equal("", shown.エラーメッセージ)
+        Dim found = Row(no + 1)
+        Assert.Equal("見本市緑町9番9号", found.Value.現住所１)
+        Assert.Equal(Date.Today, CDate(found.Value.修正日))
     End Sub
 
     <Fact>
