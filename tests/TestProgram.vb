@@ -2,7 +2,8 @@
 ' the program's screens and classes in this process: kyuufu.ini beside the tests, the database
 ' it names (db/setup.sh builds it), the maintenance of Cデータベース関連定義, the history tables
 ' of C受付履歴管理 and the seeded user admin at place 1 in mode 0. The connection is opened anew
-' each time, since another test may have closed the one it left behind.
+' each time, since another test may have closed the one it left behind; the one before is closed,
+' so that a run doesn't use up the server's connections.
 Friend Module TestProgram
 
     ' The screens' private members, as the tests reach them.
@@ -12,6 +13,7 @@ Friend Module TestProgram
         gobjErrorLog = New Cエラーログ出力()
         gobjIni情報 = New CIni情報()
         Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
+        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
         gobjDB = New CDB()
         gobjDB.ConServer = gobjIni情報.DB_Server
         gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
