@@ -349,7 +349,7 @@ Public Class C振込情報管理
         Dim bln金融機関区分null As Boolean = False
 
         更新SQL編集(strSQL_FIELDS, "状態フラグ", "6")
-        更新SQL編集(strSQL_FIELDS, "口座情報登録日", "CONVERT(datetime, CONVERT(nvarchar, GETDATE(), 111), 111)", True)
+        strSQL_FIELDS.Append(",口座情報登録日 = CONVERT(datetime, CONVERT(nvarchar, GETDATE(), 111), 111)")
         更新SQL編集(strSQL_FIELDS, "給付方法", "1")                  'ファイル取り込みの場合は"1"固定
 
         strWhere.Append(" 種別コード = " & CInt(種別コード))
