@@ -14,13 +14,14 @@ Public Class MeiboKyuufuTests
 
     ' One person of the fixed benefit (kind 1), put in the register by the import's own code;
     ' order is the person's place in the household (臨給表示順, an extra column of the import).
+    ' The person's barcode is the household's 世帯コード as text, as in the seed.
     Private Shared Sub AddPerson(ByVal no As Long, ByVal household As Long, ByVal kana As String,
                                  ByVal relation As String, ByVal order As String)
         Dim p As New C選挙人台帳管理.st選挙人台帳
         p.個人番号 = no.ToString
         p.国籍区分 = "0"
         p.世帯コード = household.ToString
-        p.バーコード = no.ToString
+        p.バーコード = household.ToString
         p.漢字氏名 = "試験　" & kana
         p.カナ氏名 = kana
         p.性別 = "1"
@@ -234,6 +235,87 @@ Public Class MeiboKyuufuTests
             Assert.NotEmpty(history)
         Finally
             screen.Dispose()
+        End Try
+    End Sub
+
+    ' 給付情報一括更新, 給付情報全更新 and the grid of 給付情報個別更新 use households 999237001 to
+    ' 999237003, removed afterwards.
+    Private Shared Sub RemoveHousehold(ByVal household As Long)
+        For Each table In {gobjDBRelate.TableAccept("定額給付情報"), gobjDBRelate.TableAccept("受付処理履歴_給付情報"),
+                           gobjDBRelate.TableRecipient("個人情報"), gobjDBRelate.TableAccept("受付処理履歴_個人情報")}
+            Assert.True(gobjDB.DbExecute("DELETE FROM " & table & " WHERE [世帯コード]=?;", 60, household), gobjDB.エラー内容)
+        Next
+    End Sub
+
+    ' A household of two of kind 1 (15000 each), checked (状態フラグ 5), whose payment row still
+    ' counts nobody: 給付情報一括更新 and 全更新 find its people by their barcode.
+    Private Shared Sub AddUncountedHousehold(ByVal household As Long)
+        AddPerson(household * 10 + 1, household, "ｼｹﾝ ｲﾁﾛｳ", "1", "01")
+        AddPerson(household * 10 + 2, household, "ｼｹﾝ ﾊﾅｺ", "2", "02")
+        Assert.True(gobjDB.DbExecute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") &
+                                     " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[世帯人数],[給付額計])" &
+                                     " VALUES (0,0,?,?,?,?,5,0,0);", 60, household, household, household.ToString, household * 10 + 1), gobjDB.エラー内容)
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報一括更新_counts_the_people_of_a_listed_household()
+        TestProgram.Start()
+        Const household As Long = 999237001
+        AddUncountedHousehold(household)
+        Dim screen As New frm給付情報一括更新()
+        Try
+            Open(screen)
+            screen.txtBarcode.Text = household.ToString
+            ' Enter in the barcode box lists the household.
+            CallPrivate(screen.txtBarcode, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
+            Assert.Equal(2, Answering(screen, Sub() screen.btnUpdate.PerformClick()).Count)
+
+            Dim row = PaymentRow(household)
+            Assert.Equal(2, CInt(row("世帯人数")))
+            Assert.Equal(30000, CInt(row("給付額計")))
+        Finally
+            screen.Dispose()
+            RemoveHousehold(household)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報全更新_counts_the_people_of_each_household_in_the_chosen_state()
+        TestProgram.Start()
+        Const household As Long = 999237002
+        AddUncountedHousehold(household)
+        Dim screen As New frm給付情報全更新()
+        Try
+            Open(screen)
+            ' Checked households only: this one and the seed's 1006 (one person, counted already).
+            screen.chkUseCondition.Checked = True
+            screen.chkProgress審査P.Checked = True
+            Assert.Equal(2, Answering(screen, Sub() screen.btnUpdate.PerformClick()).Count)
+
+            Dim row = PaymentRow(household)
+            Assert.Equal(2, CInt(row("世帯人数")))
+            Assert.Equal(30000, CInt(row("給付額計")))
+        Finally
+            screen.Dispose()
+            RemoveHousehold(household)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報個別更新_shows_each_member_s_values_under_their_columns()
+        TestProgram.Start()
+        Const household As Long = 999237003
+        Dim screen = OpenHousehold(household)
+        Try
+            Dim grid = screen.dgvFamilyInfo
+            Assert.Equal(grid.ColumnCount, grid.Rows(1).Cells.Count)
+            Assert.Equal("ｼｹﾝ ﾊﾅｺ", grid(screen.colカナ氏名.Index, 1).Value)
+            Assert.Equal("S55.5.1", grid(screen.col生年月日.Index, 1).Value)
+            Assert.InRange(CInt(grid(screen.col年齢.Index, 1).Value), Date.Today.Year - 1981, Date.Today.Year - 1980)
+            Assert.Equal("日本人", grid(screen.col住民区分.Index, 1).Value)
+        Finally
+            screen.Dispose()
+            RemoveHousehold(household)
         End Try
     End Sub
 
