@@ -343,4 +343,45 @@ Public Class DataLinkTests
         Assert.Equal({"frm項目名登録", "frm口座情報取り込み", "frmホストデータ取り込み", "frm詳細設定", "frm銀行マスタ"}, seen)
     End Sub
 
+    ' 口座データ取り込み (normal mode): an account file in the shipped XB/YB layout (照会番号 = the
+    ' household's barcode, bank code, branch, 科目, number, ゆうちょ code, 記号, 番号, 名義人) for a
+    ' household checked OK (999237011, 状態フラグ 5, 審査結果 0) and an accepted one (999237012, 4),
+    ' both removed afterwards.
+    <Fact>
+    Public Sub 口座データ取り込み_gives_a_checked_household_its_account_and_refuses_one_in_another_state()
+        TestProgram.Start()
+        Dim households As Long() = {999237011, 999237012}
+        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
+        For i As Integer = 0 To 1
+            Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
+                                         " VALUES (0,0,?,?,?,?,?,0,1,15000);", 60, households(i), households(i), households(i).ToString, households(i), 5 - i), gobjDB.エラー内容)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllLines(file, {"999237011,0001,001,1,1234567,,,,ﾃｽﾄ ｲﾁ", "999237012,0001,001,1,7654321,,,,ﾃｽﾄ ﾆ"}, Text.Encoding.UTF8)
+        Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "Log"))
+        Dim message As String = Nothing
+        Try
+            Use(New frm口座情報取り込み(C選挙人台帳管理.国籍区分enum.日本人),
+                Sub(screen)
+                    screen.txtデータファイル.Text = file
+                    screen.cmd取り込み.PerformClick()
+                    Dim view = Application.OpenForms.OfType(Of frm取込データ参照)().Single()
+                    message = view.エラーメッセージ()
+                    view.Close()
+                End Sub)
+            Dim where As String = " WHERE [種別コード]=0 AND [世帯コード]="
+            Assert.Equal(6, CInt(ReadValue("SELECT [状態フラグ] FROM " & payments & where & households(0) & ";")))
+            Assert.Equal(Date.Today, CDate(ReadValue("SELECT [口座情報登録日] FROM " & payments & where & households(0) & ";")))
+            Assert.Equal(1234567L, CLng(ReadValue("SELECT [口座番号] FROM " & gobjDBRelate.TableAccept("振込情報") & where & households(0) & ";")))
+            Assert.Equal(4, CInt(ReadValue("SELECT [状態フラグ] FROM " & payments & where & households(1) & ";")))
+            Assert.Null(ReadValue("SELECT [口座番号] FROM " & gobjDBRelate.TableAccept("振込情報") & where & households(1) & ";"))
+            Assert.Contains("給付情報に未登録または審査状態以外のデータがあります。", message)
+        Finally
+            IO.File.Delete(file)
+            For Each table In {"定額給付情報", "振込情報", "受付処理履歴_給付情報", "受付処理履歴_振込情報"}
+                Execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード] IN (" & String.Join(",", households) & ");")
+            Next
+        End Try
+    End Sub
+
 End Class
