@@ -377,7 +377,6 @@ Public Class DataLinkTests
         Next
         Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllLines(file, {"999237011,0001,001,1,1234567,,,,ﾃｽﾄ ｲﾁ", "999237012,0001,001,1,7654321,,,,ﾃｽﾄ ﾆ"}, Text.Encoding.UTF8)
-        Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "Log"))
         Dim message As String = Nothing
         Try
             Use(New frm口座情報取り込み(C選挙人台帳管理.国籍区分enum.日本人),
