@@ -167,6 +167,7 @@ CREATE TABLE IF NOT EXISTS %I.個人情報 (
   国籍区分 integer NOT NULL DEFAULT 0,
   世帯コード bigint,
   本世帯コード bigint,
+  代表者番号 bigint,
   バーコード varchar(30),
   子育てバーコード varchar(30),
   漢字氏名 varchar(200),

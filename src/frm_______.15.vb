@@ -182,7 +182,6 @@ Public Class frm宛名ラベル印刷
             wSQL = wSQL & " FROM"
             wSQL = wSQL & " 定額給付情報 INNER JOIN " & 受給者ＤＢ物理名 & "個人情報"
             wSQL = wSQL & " ON 定額給付情報.世帯コード = " & 受給者ＤＢ物理名 & "個人情報.世帯コード"
-            wSQL = wSQL & " ON 定額給付情報.世帯コード = " & 受給者ＤＢ物理名 & "個人情報.個人番号"
             wSQL = wSQL & " WHERE ("
             wSQL = wSQL & " ([定額給付情報].[種別コード] = " & gSystemMode & ") "
             wSQL = wSQL & " AND ([定額給付情報].[バーコード] ='" & SqlText(pバーコード) & "')"
@@ -216,7 +215,7 @@ Public Class frm宛名ラベル印刷
                 Loop
             End With
         End If
-        If fnRtn = False Or wCount = -1 Then
+        If fnRtn = False Or wCount = 0 Then
             If pラベル種類 <> "2" Then 'Like pラベル種類 = "0"
                 ErrorMSG = "該当する給付情報が取得できませんでした"
             Else

@@ -2,8 +2,11 @@
 ' households of the chosen states per day of the period, and refuses a selection that finds none
 ' with its own message; 宛名ラベル印刷 (frm宛名ラベル印刷) writes the municipality's label into the print
 ' database and makes the label printer the default through WMI. They run on the seeded database
-' (db/setup.sh) through the screens' own steps, without showing the screens.
+' (db/setup.sh) through the screens' own steps. The others are opened as the main menu opens them
+' and driven through their own controls: 宛名ラベル印刷's application label, which names no household
+' there, is refused with the screen's message (issue 27).
 Imports System.Reflection
+Imports System.Windows.Forms
 
 Public Class PrintListTests
 
@@ -28,6 +31,38 @@ Public Class PrintListTests
     Private Shared Function Day(ByVal form As Object, ByVal index As Integer, ByVal name As String) As Long
         Dim row As Object = CType(Field(form, "dPrintData"), Array).GetValue(index)
         Return CLng(row.GetType().GetField(name, Flags).GetValue(row))
+    End Function
+
+    ' Shows the screen as the main menu does and runs the steps, answering each box that opens
+    ' meanwhile (a message box with OK, a MessageDialog question with No); returns their texts.
+    Private Shared Function Answered(Of T As Form)(ByVal screen As T, ByVal steps As Action(Of T)) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim timer As New Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If box Is screen OrElse Not box.Modal OrElse Not box.Visible Then Continue For
+                                       If TypeOf box Is MessageDialog Then
+                                           texts.Add(DirectCast(box, MessageDialog).MessageText)
+                                           Dim button As Button = CType(Field(box, "ButtonCancel"), Button)
+                                           If Not button.Visible Then button = CType(Field(box, "ButtonOK"), Button)
+                                           GetType(MessageDialog).GetMethod("actionButtonClick", Flags).Invoke(box, {button})
+                                       Else
+                                           texts.Add(CStr(Field(box, "msgbox_text")))
+                                           box.DialogResult = DialogResult.OK
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            screen.Show()
+            Application.DoEvents()
+            steps(screen)
+        Finally
+            timer.Stop()
+            timer.Dispose()
+            screen.Close()
+        End Try
+        Return texts
     End Function
 
     <Fact>
@@ -85,6 +120,16 @@ Public Class PrintListTests
             Assert.True(rs.EOF)
             con.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub 宛名ラベル_reports_that_the_application_label_names_no_household()
+        TestProgram.Start()
+        Dim shown = Answered(New frm宛名ラベル印刷(), Sub(screen)
+                                                      screen.chk申請.Checked = True
+                                                      screen.cmdPrint.PerformClick()
+                                                  End Sub)
+        Assert.Equal({"該当する給付情報が取得できませんでした"}, shown.ToArray())
     End Sub
 
     <Fact>
