@@ -4,7 +4,9 @@
 ' database and makes the label printer the default through WMI. They run on the seeded database
 ' (db/setup.sh) through the screens' own steps. The others are opened as the main menu opens them
 ' and driven through their own controls: 宛名ラベル印刷's application label, which names no household
-' there, is refused with the screen's message (issue 27).
+' there, is refused with the screen's message (issue 27); 支給状況印刷 and 審査済一覧印刷 fill a
+' workbook, 申請勧奨通知書, 返金依頼書 and 返金受領書 fill the print database (issue 28). The 返金
+' notices stamp their sent date on the seeded households 1007 and 1008, which the tests put back.
 Imports System.Reflection
 Imports System.Windows.Forms
 
@@ -63,6 +65,56 @@ Public Class PrintListTests
             screen.Close()
         End Try
         Return texts
+    End Function
+
+    ' A date as the screens' date boxes take it.
+    Private Shared Function 和暦(ByVal value As Date) As String
+        Return C日付.和暦変換(value, "gy年M月d日")
+    End Function
+
+    ' The program's folder, where the screens find Xls\ and PRTTEMP\.
+    Private Shared Function ProgramFolder() As String
+        Return New ApplicationServices.ApplicationBase().Info.DirectoryPath
+    End Function
+
+    ' The first sheet of the workbook that the screen filled (its dTempName in PRTTEMP).
+    Private Shared Function Sheet(ByVal screen As Form) As NPOI.SS.UserModel.ISheet
+        Using stream As New FileStream(CStr(Field(screen, "dTempName")), FileMode.Open, FileAccess.Read)
+            Return New NPOI.HSSF.UserModel.HSSFWorkbook(stream).GetSheetAt(0)
+        End Using
+    End Function
+
+    ' The 照会番号 of the rows that the screen wrote into the print database (its wMDB).
+    Private Shared Function PrintDatabase(ByVal screen As Form) As List(Of String)
+        Dim con As New ADODB.Connection
+        con.Open(mdlACPrin.cProvMdb & CStr(Field(screen, "wMDB")) & ".mdb;")
+        Dim rows As New List(Of String)
+        Dim rs As ADODB.Recordset = con.Execute("SELECT 照会番号 FROM 申請書")
+        Do Until rs.EOF
+            rows.Add(CStr(rs.Fields(0).Value))
+            rs.MoveNext()
+        Loop
+        con.Close()
+        Return rows
+    End Function
+
+    ' Runs a 返金 notice for the one seeded household in its state (sent 2026-05-01) and returns the
+    ' households printed and the sent date stamped; the stamp and its history rows are put back.
+    Private Shared Function 返金通知(ByVal screen As Form, ByVal family As Long, ByVal column As String) As Tuple(Of List(Of String), Object)
+        Dim printed As List(Of String) = Nothing
+        Dim where As String = " WHERE [世帯コード]=" & family
+        Try
+            Answered(screen, Sub(s)
+                                 s.Controls.Find("txt発送日", True)(0).Text = 和暦(New Date(2026, 5, 1))
+                                 CType(s.Controls.Find("chk1_4", True)(0), CheckBox).Checked = True
+                                 CType(s.Controls.Find("cmdPrint", True)(0), Button).PerformClick()
+                                 printed = PrintDatabase(s)
+                             End Sub)
+            Return Tuple.Create(printed, ReadValue("SELECT [" & column & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & where))
+        Finally
+            Execute("DELETE FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & where & " AND [" & column & "] IS NOT NULL")
+            Execute("UPDATE " & gobjDBRelate.TableAccept("定額給付情報") & " SET [" & column & "]=NULL" & where)
+        End Try
     End Function
 
     <Fact>
@@ -130,6 +182,92 @@ Public Class PrintListTests
                                                       screen.cmdPrint.PerformClick()
                                                   End Sub)
         Assert.Equal({"該当する給付情報が取得できませんでした"}, shown.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub 支給状況印刷_sums_the_accounts_entered_per_bank_branch()
+        TestProgram.Start()
+        ' The screen takes its template from Xls\ and fills it in PRTTEMP\ under Application.StartupPath,
+        ' which in this process is the test runner's folder: both are made there for the run.
+        Dim runner As String = Application.StartupPath
+        Directory.CreateDirectory(Path.Combine(runner, "PRTTEMP"))
+        Directory.CreateDirectory(Path.Combine(runner, "Xls"))
+        File.Copy(Path.Combine(ProgramFolder(), "Xls", "支給状況総括表.xls"), Path.Combine(runner, "Xls", "支給状況総括表.xls"), True)
+        Dim book As NPOI.SS.UserModel.ISheet = Nothing
+        Dim shown As List(Of String)
+        Try
+            shown = Answered(New frm支給状況印刷(), Sub(screen)
+                                                     ' 総括表 of the bank transfers, accounts entered in February 2026 (1003).
+                                                     screen.txt日付開始.Text = 和暦(New Date(2026, 2, 1))
+                                                     screen.txt日付終了.Text = 和暦(New Date(2026, 2, 28))
+                                                     screen.optType2.Checked = True
+                                                     screen.chk1_1.Checked = True
+                                                     screen.chk1_1_1.Checked = True
+                                                     screen.chk3_2.Checked = True
+                                                     screen.cmdPrint.PerformClick()
+                                                     book = Sheet(screen)
+                                                 End Sub)
+        Finally
+            Directory.Delete(Path.Combine(runner, "PRTTEMP"), True)
+            Directory.Delete(Path.Combine(runner, "Xls"), True)
+        End Try
+        Assert.Empty(shown)
+        Assert.Equal("見本銀行", book.GetRow(6).GetCell(0).StringCellValue)
+        Assert.Equal("駅前支店", book.GetRow(6).GetCell(1).StringCellValue)
+        Assert.Equal(1.0, book.GetRow(6).GetCell(2).NumericCellValue)
+        Assert.Equal(15000.0, book.GetRow(6).GetCell(3).NumericCellValue)
+    End Sub
+
+    <Fact>
+    Public Sub 審査済一覧印刷_lists_the_household_checked_OK_on_the_day()
+        TestProgram.Start()
+        Directory.CreateDirectory(Path.Combine(ProgramFolder(), "PRTTEMP"))
+        Dim book As NPOI.SS.UserModel.ISheet = Nothing
+        Dim shown = Answered(New frm審査済一覧印刷(), Sub(screen)
+                                                      screen.txt日付開始.Text = 和暦(New Date(2026, 4, 7))
+                                                      screen.txt日付終了.Text = 和暦(New Date(2026, 4, 7))
+                                                      screen.chk1_4.Checked = True
+                                                      screen.cmdPrint.PerformClick()
+                                                      book = Sheet(screen)
+                                                  End Sub)
+        Assert.Empty(shown)
+        ' Household 1006 (state 5, 審査結果 0), its representative.
+        Assert.Equal("1006", book.GetRow(5).GetCell(0).StringCellValue)
+        Assert.Equal("審査　済子", book.GetRow(5).GetCell(2).StringCellValue)
+    End Sub
+
+    <Fact>
+    Public Sub 申請勧奨通知書_prints_the_households_sent_an_application_in_the_period()
+        TestProgram.Start()
+        Dim printed As List(Of String) = Nothing
+        ' Access is not reached (its message), and the sent date is not updated (No).
+        Dim shown = Answered(New frm申請勧奨通知書(), Sub(screen)
+                                                      screen.txt発送日.Text = 和暦(New Date(2026, 5, 1))
+                                                      screen.txt日付開始.Text = 和暦(New Date(2026, 1, 15))
+                                                      screen.txt日付終了.Text = 和暦(New Date(2026, 1, 15))
+                                                      screen.chk1_4.Checked = True
+                                                      screen.cmdPrint.PerformClick()
+                                                      printed = PrintDatabase(screen)
+                                                  End Sub)
+        Assert.Equal("勧奨通知送付日を更新しますか？", shown.Last())
+        ' 1001 is the one household still waiting for its application (state 1).
+        Assert.Equal({"1001"}, printed.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub 返金依頼書_prints_the_household_to_repay_and_stamps_its_sent_date()
+        TestProgram.Start()
+        Dim result = 返金通知(New frm返金依頼書(), 1007, "返金依頼書発送日")
+        Assert.Equal({"1007"}, result.Item1.ToArray())
+        Assert.Equal(New Date(2026, 5, 1), CDate(result.Item2))
+    End Sub
+
+    <Fact>
+    Public Sub 返金受領書_prints_the_repaid_household_and_stamps_its_sent_date()
+        TestProgram.Start()
+        Dim result = 返金通知(New frm返金受領書(), 1008, "返金受領書発送日")
+        Assert.Equal({"1008"}, result.Item1.ToArray())
+        Assert.Equal(New Date(2026, 5, 1), CDate(result.Item2))
     End Sub
 
     <Fact>
