@@ -11,6 +11,12 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 Public Class PrintListTests
+    Implements IDisposable
+
+    ' Each test opens the database anew (TestProgram.Start): its connection is closed after it.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
+    End Sub
 
     ' 受付状況一覧 of the households (世帯, 全庁分) from 2026-01-15 to 2026-02-03, with the states
     ' the boxes select; returns the screen after GetPrintData (and SetPrintData when it succeeded).
