@@ -11,12 +11,6 @@ Imports System.Reflection
 Imports System.Windows.Forms
 
 Public Class PrintListTests
-    Implements IDisposable
-
-    ' Each test opens the database anew (TestProgram.Start): its connection is closed after it.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
-    End Sub
 
     ' 受付状況一覧 of the households (世帯, 全庁分) from 2026-01-15 to 2026-02-03, with the states
     ' the boxes select; returns the screen after GetPrintData (and SetPrintData when it succeeded).
@@ -227,7 +221,6 @@ Public Class PrintListTests
     <Fact>
     Public Sub 審査済一覧印刷_lists_the_household_checked_OK_on_the_day()
         TestProgram.Start()
-        Directory.CreateDirectory(Path.Combine(ProgramFolder(), "PRTTEMP"))
         Dim book As NPOI.SS.UserModel.ISheet = Nothing
         Dim shown = Answered(New frm審査済一覧印刷(), Sub(screen)
                                                       screen.txt日付開始.Text = 和暦(New Date(2026, 4, 7))

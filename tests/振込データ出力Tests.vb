@@ -112,8 +112,6 @@ Public Class 振込データ出力Tests
     <Fact>
     Public Sub 振込依頼書_lists_the_transfers_of_the_file_with_their_totals()
         writeFileOfTwoHouseholds()
-        ' The program's folder holds PRTTEMP, where the template is copied and filled.
-        Directory.CreateDirectory(Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "PRTTEMP"))
 
         Assert.True(CBool(callStep("PutExcelData2")), CStr(getField("ErrorMSG")))
 
