@@ -560,6 +560,7 @@ Partial Public Class frm個別受付
         Me.lblRepayment.Visible = False
 
         Me.InitializeControls()
+        btnAcceptDate.SetLink(txtAcceptDate)
 
         ' The handlers are attached after clearControl and InitializeControls, so the initial
         ' population does not reach EditControl_Changed.

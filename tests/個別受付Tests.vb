@@ -35,7 +35,11 @@ Public Class 個別受付Tests
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso Not TypeOf f Is frm個別受付 Then
+            If TypeOf f Is frmカレンダー AndAlso f.Visible Then
+                ' The day the user picks, then 選択.
+                DirectCast(f, frmカレンダー).Calendar.SelectionStart = New Date(2024, 4, 5)
+                DirectCast(f, frmカレンダー).cmd選択.PerformClick()
+            ElseIf f.Modal AndAlso Not TypeOf f Is frm個別受付 Then
                 mCaptions.Add(f.Text)
                 f.Close()
             End If
@@ -98,6 +102,16 @@ Public Class 個別受付Tests
         Assert.Contains("入力確認", mCaptions)
         Assert.Equal("1", CStr(readValue("SELECT [状態フラグ] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
         Assert.Null(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & " HAVING COUNT(*)>0;"))
+    End Sub
+
+    <Fact>
+    Public Sub カレンダー_fills_受付日_and_受付_saves_that_day()
+        Using form As Screen = searchHousehold()
+            form.btnAcceptDate.PerformClick()
+            Assert.Equal(C日付.和暦変換(New Date(2024, 4, 5), "gy年M月d日"), form.txtAcceptDate.Text)
+            form.btnAccept.PerformClick()
+        End Using
+        Assert.Equal(New Date(2024, 4, 5), CDate(readValue("SELECT [受付日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")))
     End Sub
 
     <Fact>
