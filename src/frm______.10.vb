@@ -11,6 +11,8 @@ Partial Public Class frm検索履歴表示
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         InitializeComponent()
+        ' btnSelect_Click sets the result itself once it has read the chosen row.
+        btnSelect.DialogResult = Windows.Forms.DialogResult.None
 
         If Me.DesignMode Then
             Exit Sub

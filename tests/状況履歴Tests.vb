@@ -317,14 +317,16 @@ Public Class 状況履歴Tests
         execute("INSERT INTO " & gobjDBRelate.TableAccept("検索表示履歴_個別受付") &
                 "([処理日時],[ユーザーID],[画面名],[種別コード],[国籍区分],[世帯コード],[代表者番号],[代表者氏名])" &
                 "VALUES(GETDATE(),'admin','受付',0,0," & FAMILY & "," & FAMILY * 10 & ",'状況　0');")
+        mCloser.Stop()
         Using log As New frm検索履歴表示("admin")
-            log.Show()
-            Application.DoEvents()
-            Dim row As DataGridViewRow = log.dgvSearchInfo.Rows.Cast(Of DataGridViewRow).First(
-                Function(r) CLng(DirectCast(r.DataBoundItem, DataRowView).Item("世帯コード")) = FAMILY)
-            log.dgvSearchInfo.CurrentCell = row.Cells(1)
-            log.btnSelect.PerformClick()
-            Assert.Equal(DialogResult.OK, log.DialogResult)
+            ' As Ctrl+F1 opens it: the user chooses the household's row, then 選択.
+            AddHandler log.Shown, Sub()
+                                      log.dgvSearchInfo.CurrentCell = log.dgvSearchInfo.Rows.Cast(Of DataGridViewRow).First(
+                                          Function(r) CLng(DirectCast(r.DataBoundItem, DataRowView).Item("世帯コード")) = FAMILY).Cells(1)
+                                      mCloser.Start()
+                                      log.btnSelect.PerformClick()
+                                  End Sub
+            Assert.Equal(DialogResult.OK, log.ShowDialog())
             Assert.Equal(FAMILY, CLng(log.Tag))
         End Using
         Assert.Empty(mMessages)
