@@ -988,7 +988,7 @@ Partial Public Class frm申請書印刷
                     wSQL = wSQL + "','" & SqlText(dPrintData(c).住所3)
                     wSQL = wSQL + "','" & SqlText(dPrintData(c).住所4)
 
-                    wSQL = wSQL + "','100,000"
+                    wSQL = wSQL + "','" & dPrintData(c).給付額計
                     If dJititaiData.市区町村名 = "braralia" Then
                         wSQL = wSQL + "','" & dPrintData(c).外国人含む
                     Else
@@ -997,7 +997,6 @@ Partial Public Class frm申請書印刷
                     wSQL = wSQL + "','" & dPrintData(c).発送日
                     If gSystemMode = SystemMode.Kihon Then
                         wSQL = wSQL + "','" & dPrintData(c).基準額計
-                        '「給付額計」編集はスキップ
                         Select Case dJititaiData.市区町村名
                             Case "valvirio", "ixbetra", "syritec", "lanrino"
                                 wSQL = wSQL + "','" & dPrintData(c).遺族障害年金受給数

@@ -60,6 +60,8 @@ Public Class PrintTests
         Assert.Equal("給付　太郎", row("氏名1"))
         Assert.Equal("給付　花子", row("氏名2"))
         Assert.Equal("2", row("給付対象数"))
+        ' The household's own total, on a one-page application as on a longer one.
+        Assert.Equal("45,000円", row("給付額計"))
         Assert.Equal("給付　太郎", row("送付氏名1"))
     End Sub
 
