@@ -1,7 +1,8 @@
 Imports System.Windows.Forms
 
 ' 受付 of one household through frm個別受付 (src/____*.vb, frm____.8-15.vb,
-' frmKobetsuUketsuke.Members.vb) against the PostgreSQL database that kyuufu.ini names.
+' frmKobetsuUketsuke.Members.vb) and its review screens (返戻, 審査OK/NG/保留/中, 個人不支給)
+' against the PostgreSQL database that kyuufu.ini names.
 ' The test adds its own household (世帯コード 999000001) and removes it afterwards.
 Public Class 個別受付Tests
     Implements IDisposable
@@ -41,7 +42,8 @@ Public Class 個別受付Tests
                 DirectCast(f, frmカレンダー).cmd選択.PerformClick()
             ElseIf f.Modal AndAlso Not TypeOf f Is frm個別受付 Then
                 mCaptions.Add(f.Text)
-                f.Close()
+                ' Yes to a confirmation (個人不支給's), else as OK.
+                f.DialogResult = DialogResult.Yes
             End If
         Next
     End Sub
@@ -65,12 +67,30 @@ Public Class 個別受付Tests
     End Sub
 
     Private Sub removeHousehold()
-        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "振込情報", "検索表示履歴_個別受付"}
+        For Each table As String In New String() {"受付処理履歴_給付情報", "受付処理履歴_振込情報", "受付処理履歴_個人情報", "振込情報", "検索表示履歴_個別受付"}
             execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード]=" & FAMILY & ";")
         Next
         execute("DELETE FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")
         execute("DELETE FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")
     End Sub
+
+    ' A screen of the 受付 tab, opened as the menu opens it: the household is searched by its
+    ' person number, edit sets what the user chooses, then the screen's own button registers it.
+    Private Sub register(ByVal form As frm個別受付, Optional ByVal edit As Action(Of frm個別受付) = Nothing)
+        Using form
+            form.Show()
+            Application.DoEvents()
+            form.txtPersonNo.Text = FAMILY.ToString()
+            form.btnSearch.PerformClick()
+            If edit IsNot Nothing Then edit(form)
+            form.btnAccept.PerformClick()
+        End Using
+        Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")) > 0)
+    End Sub
+
+    Private Function household(ByVal column As String) As String
+        Return CStr(readValue("SELECT [" & column & "] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim()
+    End Function
 
     Private Function searchHousehold() As Screen
         Dim form As New Screen()
@@ -143,6 +163,49 @@ Public Class 個別受付Tests
         Assert.Equal("5", CStr(readValue("SELECT [状態フラグ] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
         Assert.Equal("0", CStr(readValue("SELECT [審査結果] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
         Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & FAMILY & ";")) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub 返戻_saves_the_return_with_its_reason()
+        ' The first reason of 項目名 33 (宛所不明).
+        register(New frm返戻(), Sub(form) form.cmbReason.SelectedIndex = 1)
+        Assert.Equal("2", household("状態フラグ"))
+        Assert.Equal("1", household("返戻理由"))
+        Assert.NotNull(readValue("SELECT [返戻日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & " AND [返戻日] IS NOT NULL;"))
+    End Sub
+
+    <Fact>
+    Public Sub 審査NG_saves_the_inspection_with_its_reason()
+        ' The first reason of 項目名 35 (口座情報の不備).
+        register(New frm審査NG(), Sub(form) form.cmbReason.SelectedIndex = 1)
+        Assert.Equal("5", household("状態フラグ"))
+        Assert.Equal("1", household("審査結果"))
+        Assert.Equal("1", household("不備理由"))
+    End Sub
+
+    <Fact>
+    Public Sub 審査保留_saves_the_inspection_on_hold()
+        register(New frm審査保留())
+        Assert.Equal("5", household("状態フラグ"))
+        Assert.Equal("3", household("審査結果"))
+    End Sub
+
+    <Fact>
+    Public Sub 審査中_saves_the_inspection_under_way_and_its_day()
+        register(New frm審査中())
+        Assert.Equal("5", household("状態フラグ"))
+        Assert.Equal("2", household("審査結果"))
+        Assert.NotNull(readValue("SELECT [審査中設定日] FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード]=" & FAMILY & " AND [審査中設定日] IS NOT NULL;"))
+    End Sub
+
+    <Fact>
+    Public Sub 個人不支給_of_the_only_member_saves_the_household_as_not_paid()
+        ' The member shown is the only one: confirmed, the household is 不支給.
+        register(New frm個人不支給(), Sub(form) form.chkRescission.Checked = True)
+        Assert.Equal("5", household("状態フラグ"))
+        Assert.Equal("4", household("審査結果"))
+        Assert.Equal("9", CStr(readValue("SELECT [定額給付辞退フラグ] FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")).Trim())
+        Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_個人情報") & " WHERE [世帯コード]=" & FAMILY & ";")) > 0)
     End Sub
 
 End Class
