@@ -64,6 +64,7 @@ Public Class 個別受付Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         mCloser.Stop()
         removeHousehold()
+        gobjDB.CloseDataBase()
     End Sub
 
     Private Sub removeHousehold()
