@@ -23,9 +23,6 @@ Public Class 一括画面Tests
     End Class
 
     Private Class 返戻一括 : Inherits frm返戻一括更新
-        Public Sub New(Optional ByVal enmMode As 返戻一括画面モード = 返戻一括画面モード.返戻)
-            MyBase.New(enmMode)
-        End Sub
         Public Function Read(ByVal lngFamily As Long) As Integer
             txtBarcode.Text = barcodeOf(lngFamily)
             DoSearch(txtBarcode)
@@ -52,54 +49,13 @@ Public Class 一括画面Tests
         End Function
     End Class
 
-    ' The other batch screens: Read as the barcode box's Enter does, then their own 登録 button.
-    Private Class 受付一括 : Inherits frm受付一括更新
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 審査OK一括 : Inherits frm審査OK一括更新
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 審査NG一括 : Inherits frm審査NG一括更新
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 口座情報一括 : Inherits frm口座情報一括
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 振込NG一括 : Inherits frm振込NG一括
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 未発送一括 : Inherits frm未発送一括更新
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 不支給一括 : Inherits frm不支給一括更新
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
-
-    Private Class 受付日等一括 : Inherits frm受付日等一括修正
-        Public Sub Read(ByVal lngFamily As Long)
-            txtBarcode.Text = barcodeOf(lngFamily) : DoSearch(txtBarcode)
-        End Sub
-    End Class
+    ' The other batch screens, opened as the menu opens them: a household read as the barcode box's
+    ' Enter does, then their own 登録 button.
+    Private Shared Sub read(ByVal form As frm受付一括系ベース, ByVal lngFamily As Long)
+        Dim box As Control = form.Controls.Find("txtBarcode", True)(0)
+        box.Text = barcodeOf(lngFamily)
+        CallPrivate(form, "DoSearch", box)
+    End Sub
 
     Private Class 受付状況詳細 : Inherits frm受付状況詳細印刷
         Public Function Rows() As List(Of String)
@@ -258,10 +214,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 受付一括_accepts_a_sent_household_on_the_date_entered()
         addHousehold(FAMILY, "受付　一", Nothing, "")
-        Using form As New 受付一括()
+        Using form As New frm受付一括更新()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.txtAcceptDate.Text = "2031/05/10"
             form.btn登録.PerformClick()
         End Using
@@ -273,10 +229,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 審査OK一括_passes_a_sent_household_and_accepts_it_on_the_date_entered()
         addHousehold(FAMILY, "審査　一", Nothing, "")
-        Using form As New 審査OK一括()
+        Using form As New frm審査OK一括更新()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.txtAcceptDate.Text = "2031/05/10"
             form.btn登録.PerformClick()
         End Using
@@ -289,10 +245,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 審査NG一括_asks_for_a_reason_then_fails_an_accepted_household_with_it()
         addHousehold(FAMILY, "不備　一", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
-        Using form As New 審査NG一括()
+        Using form As New frm審査NG一括更新()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.btn登録.PerformClick()
             Assert.Equal("4", household(FAMILY, "状態フラグ"))
             form.cmbReason.SelectedIndex = 2
@@ -309,10 +265,10 @@ Public Class 一括画面Tests
         addHousehold(FAMILY, "口座　一", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
         execute("INSERT INTO " & gobjDBRelate.TableAccept("振込情報") & "([種別コード],[国籍区分],[世帯コード],[支給方法区分],[金融機関区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号],[口座名義人カナ],[削除フラグ])" &
                 "VALUES(0,0," & FAMILY & ",'1','0',1,1,'1',1234567,'ｲｯｶﾂ','0');")
-        Using form As New 口座情報一括()
+        Using form As New frm口座情報一括()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.btn登録.PerformClick()
         End Using
         Assert.Equal("6", household(FAMILY, "状態フラグ"))
@@ -324,10 +280,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 振込NG一括_marks_a_transfer_failed_with_the_reason_chosen()
         addHousehold(FAMILY, "障害　一", Nothing, "[状態フラグ]=8,[給付方法]='1',[振込み結果]='0',[振込み日]='2031-05-10'")
-        Using form As New 振込NG一括()
+        Using form As New frm振込NG一括()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.cmbReason.SelectedIndex = 2
             form.btn登録.PerformClick()
         End Using
@@ -340,10 +296,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 未発送一括_sets_a_sent_household_back_to_未発送()
         addHousehold(FAMILY, "未発送　一", Nothing, "")
-        Using form As New 未発送一括()
+        Using form As New frm未発送一括更新()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.btn登録.PerformClick()
         End Using
         Assert.Equal("0", household(FAMILY, "状態フラグ"))
@@ -353,10 +309,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 不支給一括_closes_an_accepted_household_without_payment_and_marks_its_person()
         addHousehold(FAMILY, "不支給　一", Nothing, "[状態フラグ]=4,[世帯人数]=0,[受付日]='2031-05-01'")
-        Using form As New 不支給一括()
+        Using form As New frm不支給一括更新()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.btn登録.PerformClick()
         End Using
         Assert.Equal("5", household(FAMILY, "状態フラグ"))
@@ -368,10 +324,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 受付日等一括修正_changes_only_the_date_entered()
         addHousehold(FAMILY, "日付　修正", Nothing, "[状態フラグ]=5,[受付日]='2031-05-01',[審査日]='2031-05-02',[審査結果]=0")
-        Using form As New 受付日等一括()
+        Using form As New frm受付日等一括修正()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.txtAcceptDate.Text = "2031/05/10"
             form.btn登録.PerformClick()
         End Using
@@ -383,10 +339,10 @@ Public Class 一括画面Tests
     <Fact>
     Public Sub 申請勧奨通知不達一括_records_the_notice_as_returned()
         addHousehold(FAMILY, "不達　一", Nothing, "")
-        Using form As New 返戻一括(frm返戻一括更新.返戻一括画面モード.申請勧奨不達)
+        Using form As New frm返戻一括更新(frm返戻一括更新.返戻一括画面モード.申請勧奨不達)
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
+            read(form, FAMILY)
             form.cmbReason.SelectedIndex = 1
             form.btn登録.PerformClick()
         End Using
