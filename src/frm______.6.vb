@@ -122,11 +122,12 @@ Public Class frm受付一括更新
                                         If (tmpFiles.Length > 0) Then
                                             strTargetBC = tmpFiles(tmpFiles.GetUpperBound(0))
                                             ' Drops the last four characters as the extension, so
-                                            ' "123.TIF" gives "123". A file name shorter than four
+                                            ' "123.TIF" gives "123" and ".TIF". A file name shorter than four
                                             ' characters throws here.
+                                            Dim strExt As String = strTargetBC.Substring(strTargetBC.Length - 4)
                                             strTargetBC = strTargetBC.Substring(0, strTargetBC.Length - 4)
                                             If (strBC = strTargetBC) Then
-                                                Dim strDirectory As String = String.Join(IO.Path.DirectorySeparatorChar, tmpFiles, intOrgPathCount - 1, tmpFiles.Length - intOrgPathCount - 1)
+                                                Dim strDirectory As String = String.Join(IO.Path.DirectorySeparatorChar, tmpFiles, intOrgPathCount, tmpFiles.Length - intOrgPathCount - 1)
                                                 Dim strFullPath As String = System.IO.Path.Combine(Me.ORGFolder, strDirectory)
                                                 Dim strNewPath As String = System.IO.Path.Combine(Me.ACCFolder, strDirectory)
                                                 If Not Directory.Exists(strNewPath) Then
@@ -137,16 +138,16 @@ Public Class frm受付一括更新
                                                 ' folder, existing files are renamed instead. "_1"
                                                 ' becomes "_2", otherwise the plain name becomes
                                                 ' "_1". RenameFile throws if the new name is taken.
-                                                If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(strNewPath, strBC & ".TIF")) Then
-                                                    If (My.Computer.FileSystem.FileExists(System.IO.Path.Combine(strNewPath, strBC & "_1.TIF"))) Then
-                                                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(strNewPath, strBC & "_1.TIF"), strBC & "_2.TIF")
+                                                If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(strNewPath, strBC & strExt)) Then
+                                                    If (My.Computer.FileSystem.FileExists(System.IO.Path.Combine(strNewPath, strBC & "_1" & strExt))) Then
+                                                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(strNewPath, strBC & "_1" & strExt), strBC & "_2" & strExt)
                                                     Else
-                                                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(strNewPath, strBC & ".TIF"), strBC & "_1.TIF")
+                                                        My.Computer.FileSystem.RenameFile(System.IO.Path.Combine(strNewPath, strBC & strExt), strBC & "_1" & strExt)
                                                     End If
                                                 Else
                                                     ' The move happens only when no same-named image
                                                     ' exists in the accepted folder.
-                                                    My.Computer.FileSystem.MoveFile(System.IO.Path.Combine(strFullPath, strBC & ".TIF"), System.IO.Path.Combine(strNewPath, strBC & ".TIF"))
+                                                    My.Computer.FileSystem.MoveFile(System.IO.Path.Combine(strFullPath, strBC & strExt), System.IO.Path.Combine(strNewPath, strBC & strExt))
                                                 End If
                                                 ' Only the first image whose name matches the
                                                 ' barcode is handled for each row.
