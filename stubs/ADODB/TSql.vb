@@ -3,8 +3,9 @@
 ' inside string literals: names are brought to their NFKC form (SQL Server's Japanese collation
 ' does not tell full-width from half-width letters), [name] brackets, db.dbo.table, TOP n, N'...',
 ' the type names of CAST/CONVERT, DELETE without FROM, UPDATE alias ... FROM table alias INNER
-' JOIN, and ADO's ? markers. T-SQL functions and operators (GETDATE, LEN, ISNULL, CONVERT's
-' styles, + on text, tsql_convert, ...) are defined by the database script, not here.
+' JOIN (or UPDATE table ... FROM table INNER JOIN), and ADO's ? markers. T-SQL functions and
+' operators (GETDATE, LEN, ISNULL, CONVERT's styles, + on text, tsql_convert, ...) are defined by
+' the database script, not here.
 Imports System.Text
 
 Namespace ADODB
@@ -292,11 +293,16 @@ Namespace ADODB
         End Sub
 
         ' UPDATE a SET ... FROM t [AS] a INNER JOIN s ON c [WHERE w] names its target by the alias
-        ' of the FROM; PostgreSQL reads UPDATE t AS a SET ... FROM s WHERE (c) [AND (w)].
+        ' of the FROM, UPDATE t SET ... FROM t INNER JOIN s ... by the table named again; PostgreSQL
+        ' reads UPDATE t [AS a] SET ... FROM s WHERE (c) [AND (w)].
         Private Sub RewriteUpdateFrom(ByVal tokens As List(Of Token))
             For i As Integer = 0 To tokens.Count - 1
                 Dim aliasIndex As Integer = NextSolid(tokens, i)
-                Dim setIndex As Integer = NextSolid(tokens, aliasIndex)
+                Dim aliasEnd As Integer = aliasIndex
+                While IsMark(tokens, aliasEnd + 1, ".") AndAlso IsName(tokens, aliasEnd + 2)
+                    aliasEnd += 2
+                End While
+                Dim setIndex As Integer = NextSolid(tokens, aliasEnd)
                 If Not IsWord(tokens, i, "UPDATE") OrElse Not IsName(tokens, aliasIndex) OrElse Not IsWord(tokens, setIndex, "SET") Then Continue For
 
                 Dim fromIndex As Integer = -1
@@ -330,13 +336,17 @@ Namespace ADODB
                 Dim joinStart As Integer = PreviousSolid(tokens, joinIndex)
                 If Not IsWord(tokens, joinStart, "INNER") Then Continue For
                 Dim fromAlias As Integer = PreviousSolid(tokens, joinStart)
-                If Not IsName(tokens, fromAlias) OrElse Not tokens(fromAlias).Word.Equals(tokens(aliasIndex).Word, StringComparison.OrdinalIgnoreCase) Then Continue For
-                Dim tableEnd As Integer = PreviousSolid(tokens, fromAlias)
-                If IsWord(tokens, tableEnd, "AS") Then tableEnd = PreviousSolid(tokens, tableEnd)
-                If tableEnd <= fromIndex Then Continue For
+                Dim target As String = Join(tokens, aliasIndex, aliasEnd)
+                If Not Join(tokens, NextSolid(tokens, fromIndex), fromAlias).Equals(target, StringComparison.OrdinalIgnoreCase) Then
+                    If aliasEnd > aliasIndex OrElse Not IsName(tokens, fromAlias) OrElse Not tokens(fromAlias).Word.Equals(tokens(aliasIndex).Word, StringComparison.OrdinalIgnoreCase) Then Continue For
+                    Dim tableEnd As Integer = PreviousSolid(tokens, fromAlias)
+                    If IsWord(tokens, tableEnd, "AS") Then tableEnd = PreviousSolid(tokens, tableEnd)
+                    If tableEnd <= fromIndex Then Continue For
+                    target = Join(tokens, NextSolid(tokens, fromIndex), tableEnd) & " AS " & tokens(aliasIndex).Text
+                End If
 
                 Dim update As New StringBuilder("UPDATE ")
-                update.Append(Join(tokens, NextSolid(tokens, fromIndex), tableEnd)).Append(" AS ").Append(tokens(aliasIndex).Text).Append(" ")
+                update.Append(target).Append(" ")
                 update.Append(Join(tokens, setIndex, fromIndex - 1)).Append("FROM ")
                 update.Append(Join(tokens, joinIndex + 1, onIndex - 1)).Append("WHERE (")
                 If whereIndex < 0 Then
