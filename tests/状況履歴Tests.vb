@@ -44,9 +44,15 @@ Public Class 状況履歴Tests
                     mBatchTicks += 1
                     If mBatchRows = 0 AndAlso mBatchTicks < 20 Then Continue For
                     mBatchAccepted = True
-                    ' After this tick: Mono's timer does not tick again while its handler runs.
+                    ' After this tick: Mono's timer does not tick again while its handler runs. An
+                    ' error of 登録 is kept with the messages, and the screen it leaves locked let go.
                     batch.BeginInvoke(New MethodInvoker(Sub()
-                                                            batch.btn登録.PerformClick()
+                                                            Try
+                                                                batch.btn登録.PerformClick()
+                                                            Catch ex As Exception
+                                                                mMessages.Add(ex.Message)
+                                                                GetType(frm受付一括系ベース).GetField("mIsControlWait", Flags).SetValue(batch, False)
+                                                            End Try
                                                             batch.Close()
                                                         End Sub))
                 ElseIf Not TypeOf f Is frm受付一括更新 Then
@@ -196,14 +202,25 @@ Public Class 状況履歴Tests
         For Each folder As String In folders
             Directory.CreateDirectory(folder)
         Next
+        Directory.CreateDirectory(Path.Combine(folders(0), "第1便"))
+        ' 画像情報設定 names the image of every representative: the seeded people's names are put back.
+        Dim names As New Dictionary(Of Long, Object)
+        Dim rs As ADODB.Recordset = Nothing
+        Assert.True(gobjDB.RsSelect("SELECT [個人番号],[申請書画像ファイル名] FROM " & gobjDBRelate.TableRecipient("個人情報") & ";", rs), gobjDB.エラー内容)
+        Do Until rs.EOF
+            names(CLng(rs.Fields(0).Value)) = rs.Fields(1).Value
+            rs.MoveNext()
+        Loop
+        rs.Close()
         Try
-            ' A scanned page with the barcode in the area that 項目名 63 names (400 x 120 at 0,0).
+            ' A page scanned as JPEG into a subfolder, with the barcode in the area that 項目名 63
+            ' names (400 x 120 at 0,0).
             Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
                 .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
             Using page As New Bitmap(800, 1100), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
                 g.Clear(Color.White)
                 g.DrawImage(code, 10, 10)
-                page.Save(Path.Combine(folders(0), "scan0001.tif"), ImageFormat.Tiff)
+                page.Save(Path.Combine(folders(0), "第1便", "scan0001.jpg"), ImageFormat.Jpeg)
             End Using
             With gobjIni情報
                 .画像受付.元画像 = folders(0)
@@ -215,16 +232,22 @@ Public Class 状況履歴Tests
             Using form As New frm画像受付
                 form.Show()
                 Application.DoEvents()
-                form.optType1.Checked = True
+                form.optType2.Checked = True
                 form.optSyori2.Checked = True
                 form.btnStrat.PerformClick()
+                ' 画像情報設定, answered はい.
+                form.cmdImgSet.PerformClick()
                 form.Close()
             End Using
             Assert.Contains("1/1のファイル名を変更しました", mMessages)
             Assert.True(1 = mBatchRows, String.Join(" / ", mMessages))
-            Assert.True(File.Exists(Path.Combine(folders(2), barcodeOf(FAMILY + 2) & ".TIF")))
+            Assert.True(File.Exists(Path.Combine(folders(2), "第1便", barcodeOf(FAMILY + 2) & ".JPG")), String.Join(" / ", mMessages))
             Assert.Equal("4", household(FAMILY + 2, "状態フラグ"))
+            Assert.True(Equals(barcodeOf(FAMILY + 2) & ".JPG", TestProgram.ReadValue("SELECT [申請書画像ファイル名] FROM " & gobjDBRelate.TableRecipient("個人情報") & " WHERE [個人番号]=" & (FAMILY + 2) * 10 & ";")), String.Join(" / ", mMessages))
         Finally
+            For Each name As KeyValuePair(Of Long, Object) In names
+                Assert.True(gobjDB.DbExecute("UPDATE " & gobjDBRelate.TableRecipient("個人情報") & " SET [申請書画像ファイル名]=? WHERE [個人番号]=?;", 30, name.Value, name.Key), gobjDB.エラー内容)
+            Next
             Directory.Delete(root, True)
         End Try
     End Sub
