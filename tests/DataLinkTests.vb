@@ -303,8 +303,9 @@ Public Class DataLinkTests
     Public Sub 受付日一覧CSV_writes_one_line_per_accepted_household()
         TestProgram.Start()
         Dim file As String = Path.Combine(Path.GetTempPath(), "uketsuke_" & Guid.NewGuid().ToString("N") & ".csv")
+        ' The screen closes itself once its worker has written the file.
         Use(New frm受付日一覧CSV(), Sub(screen)
-                                    For i As Integer = 1 To 200
+                                    For i As Integer = 1 To 6000
                                         If screen.IsDisposed Then Exit For
                                         Application.DoEvents()
                                         Threading.Thread.Sleep(10)

@@ -13,7 +13,11 @@ Friend Module TestProgram
         gobjErrorLog = New Cエラーログ出力()
         gobjIni情報 = New CIni情報()
         Assert.True(gobjIni情報.取得(), gobjIni情報.エラー内容)
-        If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
+        Try
+            If gobjDB IsNot Nothing Then gobjDB.CloseDataBase()
+        Catch ex As Exception
+            ' A test that failed may have left a command running on it: it is left behind then.
+        End Try
         gobjDB = New CDB()
         gobjDB.ConServer = gobjIni情報.DB_Server
         gobjDB.ConDatabase = gobjIni情報.DB_DatabaseU
