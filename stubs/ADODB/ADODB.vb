@@ -68,6 +68,8 @@ Namespace ADODB
                 target.Username = Part(parts, "User ID")
                 target.Password = Part(parts, "Password")
                 target.IncludeErrorDetail = True
+                ' SQLOLEDB does not encrypt unless asked to (Use Encryption for Data), and Mono's TLS stalls.
+                target.SslMode = SslMode.Disable
                 Dim schema As String = Part(parts, "Database")
                 If schema <> "" Then target.SearchPath = schema.ToLowerInvariant() & ", public"
                 mConnection = New NpgsqlConnection(target.ConnectionString)
