@@ -5,6 +5,9 @@ cd "$(dirname "$0")"
 dotnet build tests/EturanKanri.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 # The tests run on a database of their own, built afresh from db/ for each run.
 export PGDATABASE=${PGDATABASE:-eturankanri_test}
+# Without a sound card, Mono plays each message box's sound on a thread that keeps spinning; a
+# null ALSA device lets the sound end at once.
+ls /dev/snd/pcm* >/dev/null 2>&1 || export ALSA_CONFIG_PATH="$PWD/tools/asound-null.conf"
 db/setup.sh --reset
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 out=tests/bin/Debug/net48
