@@ -585,12 +585,13 @@ Partial Public Class frm個別受付
     End Sub
 
     ''' <summary>
-    ''' Mono's grid inserts a cell set by dgvFamilyInfo.Item(column, row) before the one it replaces,
-    ''' so the replaced cell that now follows it is dropped: each value stays in its column.
+    ''' Mono's grid inserts a cell set by grid.Item(column, row) before the one it replaces, so the
+    ''' replaced cell that now follows it is dropped: each value stays in its column. Also serves
+    ''' frm給付情報個別修正's family grid.
     ''' </summary>
-    Private Sub familyInfoCells_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+    Friend Shared Sub familyInfoCells_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
         Dim cells As DataGridViewCellCollection = DirectCast(sender, DataGridViewCellCollection)
-        If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > dgvFamilyInfo.ColumnCount Then
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > DirectCast(e.Element, DataGridViewCell).DataGridView.ColumnCount Then
             cells.RemoveAt(cells.IndexOf(DirectCast(e.Element, DataGridViewCell)) + 1)
         End If
     End Sub

@@ -605,17 +605,6 @@ Partial Public Class frm給付情報個別修正
     End Sub
 #End Region
 
-    ''' <summary>
-    ''' Mono's grid inserts a cell set by dgvFamilyInfo.Item(column, row) before the one it replaces,
-    ''' so the replaced cell that now follows it is dropped: each value stays in its column.
-    ''' </summary>
-    Private Sub familyInfoCells_CollectionChanged(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
-        Dim cells As DataGridViewCellCollection = DirectCast(sender, DataGridViewCellCollection)
-        If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > dgvFamilyInfo.ColumnCount Then
-            cells.RemoveAt(cells.IndexOf(DirectCast(e.Element, DataGridViewCell)) + 1)
-        End If
-    End Sub
-
     Private Sub showData()
         Me.clearControl()
 
@@ -643,7 +632,7 @@ Partial Public Class frm給付情報個別修正
 
             Dim intIdx As Integer = i
             Me.dgvFamilyInfo.Rows(intIdx).Tag = True
-            AddHandler Me.dgvFamilyInfo.Rows(intIdx).Cells.CollectionChanged, AddressOf familyInfoCells_CollectionChanged
+            AddHandler Me.dgvFamilyInfo.Rows(intIdx).Cells.CollectionChanged, AddressOf frm個別受付.familyInfoCells_CollectionChanged
 
             Dim str As String = String.Empty
             If Me.mDV(i) <> DVFlag.None Then
