@@ -12,22 +12,12 @@ Public Class 一括画面Tests
 
     ' Reaches the Protected members that the screens' own buttons use.
     Private Class 振込OK一括 : Inherits frm振込OK一括
-        Public Function Read(ByVal lngFamily As Long) As Integer
-            txtBarcode.Text = barcodeOf(lngFamily)
-            DoSearch(txtBarcode)
-            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
-        End Function
         Public Function Apply() As Boolean
             Return UpdateAction(New DataUpdateSetTemp)
         End Function
     End Class
 
     Private Class 返戻一括 : Inherits frm返戻一括更新
-        Public Function Read(ByVal lngFamily As Long) As Integer
-            txtBarcode.Text = barcodeOf(lngFamily)
-            DoSearch(txtBarcode)
-            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
-        End Function
         Public Function SentBack() As Integer
             Dim intCount As Integer, intSentBack As Integer
             GetUpdateCount(dgv一覧, intCount, intSentBack)
@@ -39,23 +29,21 @@ Public Class 一括画面Tests
     End Class
 
     Private Class オンライン給付一括 : Inherits frmオンライン給付一括
-        Public Function Read(ByVal lngFamily As Long) As Integer
-            txtBarcode.Text = barcodeOf(lngFamily)
-            DoSearch(txtBarcode)
-            Return dgv一覧.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
-        End Function
         Public Function Apply() As Boolean
             Return UpdateAction(New DataUpdateSetTemp)
         End Function
     End Class
 
-    ' The other batch screens, opened as the menu opens them: a household read as the barcode box's
-    ' Enter does, then their own 登録 button.
-    Private Shared Sub read(ByVal form As frm受付一括系ベース, ByVal lngFamily As Long)
+    ' A household read into a batch screen's list as the barcode box's Enter does; gives the number
+    ' of households listed. The other batch screens are opened as the menu opens them and use their
+    ' own 登録 button.
+    Private Shared Function read(ByVal form As frm受付一括系ベース, ByVal lngFamily As Long) As Integer
         Dim box As Control = form.Controls.Find("txtBarcode", True)(0)
         box.Text = barcodeOf(lngFamily)
         CallPrivate(form, "DoSearch", box)
-    End Sub
+        Dim list As DataGridView = DirectCast(form.Controls.Find("dgv一覧", True)(0), DataGridView)
+        Return list.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Tag IsNot Nothing)
+    End Function
 
     Private Class 受付状況詳細 : Inherits frm受付状況詳細印刷
         Public Function Rows() As List(Of String)
@@ -144,8 +132,8 @@ Public Class 一括画面Tests
         Using form As New 振込OK一括()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
-            Assert.Equal(2, form.Read(FAMILY + 1))
+            read(form, FAMILY)
+            Assert.Equal(2, read(form, FAMILY + 1))
             Assert.True(form.Apply())
         End Using
         For i As Integer = 0 To 1
@@ -161,7 +149,7 @@ Public Class 一括画面Tests
         Using form As New 振込OK一括()
             form.Show()
             Application.DoEvents()
-            Assert.Equal(0, form.Read(FAMILY))
+            Assert.Equal(0, read(form, FAMILY))
         End Using
         Assert.Contains("進捗状況が振込データ作成ではありません。", mMessages)
         Assert.Equal("1", household(FAMILY, "状態フラグ"))
@@ -174,8 +162,8 @@ Public Class 一括画面Tests
         Using form As New 返戻一括()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
-            Assert.Equal(2, form.Read(FAMILY + 1))
+            read(form, FAMILY)
+            Assert.Equal(2, read(form, FAMILY + 1))
             Assert.Equal(1, form.SentBack())
             Assert.True(form.Apply("1"))
         End Using
@@ -194,10 +182,10 @@ Public Class 一括画面Tests
         Using form As New オンライン給付一括()
             form.Show()
             Application.DoEvents()
-            form.Read(FAMILY)
-            form.Read(FAMILY + 1)
-            form.Read(FAMILY + 2)
-            Assert.Equal(2, form.Read(FAMILY + 3))
+            read(form, FAMILY)
+            read(form, FAMILY + 1)
+            read(form, FAMILY + 2)
+            Assert.Equal(2, read(form, FAMILY + 3))
             Assert.True(form.Apply())
         End Using
         Assert.Contains("オンライン申請の対象者ではありません。", mMessages)
