@@ -48,6 +48,12 @@ Friend Module TestProgram
         Return target.GetType().GetMethod(name, Flags).Invoke(target, args)
     End Function
 
+    ' The text of Mono's message box (its msgbox_text), or the caption of another modal form.
+    Friend Function MessageText(ByVal box As System.Windows.Forms.Form) As String
+        Dim text As Reflection.FieldInfo = box.GetType().GetField("msgbox_text", Flags)
+        Return If(text Is Nothing, box.Text, CStr(text.GetValue(box)))
+    End Function
+
     ' A statement of a test's own set-up or clean-up.
     Friend Sub Execute(ByVal strSQL As String)
         Assert.True(gobjDB.DbExecute(strSQL), gobjDB.エラー内容)

@@ -139,7 +139,7 @@ Public Class 一括画面Tests
         For i As Integer = 0 To 1
             Assert.Equal("8", household(FAMILY + i, "状態フラグ"))
             Assert.Equal("0", household(FAMILY + i, "振込み結果"))
-            Assert.True(CInt(readValue("SELECT COUNT(*) FROM " & gobjDBRelate.TableAccept("受付処理履歴_給付情報") & " WHERE [世帯コード]=" & (FAMILY + i) & ";")) > 0)
+            Assert.True(histories(FAMILY + i) > 0)
         Next
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' The 受付 tab's account and payment screens, each a subclass of frm個別受付: 口座情報入力
@@ -17,8 +16,7 @@ Public Class 受付口座Tests
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible Then
-                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
-                mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                mMessages.Add(MessageText(f))
                 f.DialogResult = DialogResult.Yes
             End If
         Next

@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.Drawing.Imaging
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs (issue 19), against the PostgreSQL
@@ -22,8 +21,7 @@ Public Class 状況履歴Tests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible Then
                 If f.GetType().Name.StartsWith("MessageBox") Then
-                    Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
-                    mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                    mMessages.Add(MessageText(f))
                     f.DialogResult = DialogResult.Yes
                 ElseIf TypeOf f Is MessageDialog Then
                     mMessages.Add(DirectCast(f, MessageDialog).MessageText)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' The 返金 tab (issue 28): 返金対象 (frm返金対象登録), 返金口座入力 (frm返金口座登録) and 返金完了
@@ -20,8 +19,7 @@ Public Class 返金Tests
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.Modal AndAlso f.Visible Then
-                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", Flags)
-                mMessages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
+                mMessages.Add(MessageText(f))
                 f.Close()
             End If
         Next
