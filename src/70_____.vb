@@ -257,6 +257,9 @@ Public Class C項目名管理
 			' The whole category is replaced: every row of element 0's category is deleted, then
 			' each element is inserted. Any failure rolls back the delete too, so the category is
 			' never left half replaced.
+			If obj項目名.Length = 0 Then
+				Return False
+			End If
 			.DbBeginTrans()
 
 			'   抽出条件処理種別の項目名削除
