@@ -379,7 +379,7 @@ ErrorLabel:
         ' An empty array lets 日付形式データ件数 and 日付形式CDtoIndex run before 初期設定.
         ReDim mobj日付形式(-1)
 
-        ' 成年被後見人外国人登録データ and ＤＶ外国人登録データ have no Case, so both type codes stay Nothing for them.
+        ' Each data type has its own setting type code and item type code.
         Select Case enmデータ種別
             Case 取り込みデータ種別enum.住基データ
                 mstr取り込み設定データ種別 = "X1"
@@ -405,6 +405,12 @@ ErrorLabel:
             Case 取り込みデータ種別enum.子育て給付外国人登録データ
                 mstr取り込み設定データ種別 = "X8"
                 mstr取り込み項目データ種別 = "Y8"
+            Case 取り込みデータ種別enum.成年被後見人外国人登録データ
+                mstr取り込み設定データ種別 = "X9"
+                mstr取り込み項目データ種別 = "Y9"
+            Case 取り込みデータ種別enum.ＤＶ外国人登録データ
+                mstr取り込み設定データ種別 = "XA"
+                mstr取り込み項目データ種別 = "YA"
             Case 取り込みデータ種別enum.振込み口座_定額_住基データ
                 mstr取り込み設定データ種別 = "XB"
                 mstr取り込み項目データ種別 = "YB"
