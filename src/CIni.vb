@@ -193,6 +193,8 @@ Public Class CIni情報
 
             strEntry = Entry受付場所
             受付場所 = GetPrivateIni(mstrIni, strSection, strEntry)
+            strEntry = EntryユーザーID
+            ユーザーID = GetPrivateIni(mstrIni, strSection, strEntry)
 
 
             strEntry = Entry動作モード
@@ -310,6 +312,7 @@ Public Class CIni情報
 
             Case 項目enum.端末名称 : strEntry = Entry端末名称
             Case 項目enum.受付場所 : strEntry = Entry受付場所
+            Case 項目enum.ユーザーID : strEntry = EntryユーザーID
             Case 項目enum.動作モード : strEntry = Entry動作モード
 
             Case 項目enum.市情報 : strEntry = Entry市情報
@@ -349,6 +352,8 @@ Public Class CIni情報
                     端末名称 = str出力値
                 Case 項目enum.受付場所
                     受付場所 = str出力値
+                Case 項目enum.ユーザーID
+                    ユーザーID = str出力値
                 Case 項目enum.動作モード
                     動作モード = str出力値
                 Case 項目enum.市情報
