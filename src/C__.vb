@@ -12,6 +12,7 @@ Public Class C日付
     Friend Shared 辞書_元号 As String(,) = Nothing
     Private Shared mFormatJP As System.Globalization.DateTimeFormatInfo
     Private Shared mFormatGG As System.Globalization.DateTimeFormatInfo
+    Private Shared mFormatNum As System.Globalization.NumberFormatInfo = New System.Globalization.CultureInfo("en-US", False).NumberFormat
 
     ''' <summary>
     ''' The en-US format with a Gregorian calendar gives Western output that does not depend on the
@@ -54,7 +55,11 @@ Public Class C日付
             Dim strDat日付 As String = dat日付
 
             If TryParse(strDat日付, objDat日付) Then
-                Return objDat日付.ToString(strFormat, mFormatJP)
+                Try
+                    Return objDat日付.ToString(strFormat, mFormatJP)
+                Catch ex As Exception
+                    Return dat日付.ToString
+                End Try
             End If
         End If
 
@@ -167,21 +172,21 @@ Public Class C日付
         Dim objType As Type = numValue.GetType
 
         If objType Is GetType(Integer) Then
-            Return CType(numValue, Integer).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Integer).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Long) Then
-            Return CType(numValue, Long).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Long).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Short) Then
-            Return CType(numValue, Short).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Short).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Double) Then
-            Return CType(numValue, Double).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Double).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Decimal) Then
-            Return CType(numValue, Decimal).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Decimal).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Single) Then
-            Return CType(numValue, Single).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Single).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(Byte) Then
-            Return CType(numValue, Byte).ToString(strFormat, mFormatGG)
+            Return CType(numValue, Byte).ToString(strFormat, mFormatNum)
         ElseIf objType Is GetType(SByte) Then
-            Return CType(numValue, SByte).ToString(strFormat, mFormatGG)
+            Return CType(numValue, SByte).ToString(strFormat, mFormatNum)
         Else
             Return numValue.ToString()
         End If
