@@ -535,6 +535,7 @@ Public Class C銀行マスタ取込
             ShowSelectTextDataDialog = String.Empty
         End If
 
+        objDialog.Dispose()
         objDialog = Nothing
 
     End Function
