@@ -678,12 +678,16 @@ Public Class Cホスト項目設定管理
 
         With Me
 
-            ' A record with fewer fields than configured stops the loop; the remaining fields are
-            ' not processed.
+            ' In a record with fewer fields than configured, each missing field is cleared and
+            ' marked -2, so nothing from an earlier record is saved for it.
             For intNidx = 0 To .m項目別設定情報.GetUpperBound(0)
 
-                '取り込んだデータがすべて項目設定で定義した項目数にたりなければ終了
-                If str項目別データ.GetUpperBound(0) < intNidx Then Exit For
+                '取り込んだデータが項目設定で定義した項目数にたりない項目は空にする
+                If str項目別データ.GetUpperBound(0) < intNidx Then
+                    .m項目別設定情報(intNidx).str取込値 = String.Empty
+                    .m項目別設定情報(intNidx).int詳細Index = -2
+                    Continue For
+                End If
 
                 With .m項目別設定情報(intNidx)
 
