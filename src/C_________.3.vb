@@ -891,6 +891,7 @@ Public Class C取り込みデータ確認
 
             Catch ex As Exception
                 isSuccess = False
+                Me.mObjLog.ログ出力(ERRORLOG_HEADER & "リストファイル書き込み中にエラーが発生しました。" & ex.Message, False)
             Finally
                 If writer IsNot Nothing Then
                     writer.Close()
@@ -900,7 +901,7 @@ Public Class C取り込みデータ確認
 
         End If
 
-        ' Returns False on any directory, file or write failure. The exception itself is not
+        ' Returns False on any directory, file or write failure. Only a write failure is
         ' logged.
         Return isSuccess
 
