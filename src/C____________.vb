@@ -171,6 +171,8 @@ Public Class Cホストデータ取り込みログ
                     ' The first line of every log is the host data file, so set ホストデータファイル before
                     ' the first write.
                     blnRet = .テキスト１行出力(ホストデータファイル, True)
+                Else
+                    mobjログ = Nothing
                 End If
                 If blnRet = False Then
                     mstrエラー内容 = .エラー内容
