@@ -529,8 +529,8 @@ Public Class C受付履歴管理
             '全キー項目をループ
             If keysByAct(HistoryAction.DELETE).Any() Then
                 ' Deletes are written as a VALUES list with an explicit column list because the
-                ' base rows may no longer exist to select from. Columns other than the stamp
-                ' columns are written as NULL.
+                ' base rows may no longer exist to select from. Key columns take the key values, and
+                ' columns other than the key and stamp columns are written as NULL.
                 Dim sqlStr As String = "INSERT INTO " & historyTableSql
                 sqlStr &= " ("
                 For intField As Integer = 0 To mHistoryField(CInt(intTable)).Count() - 1
@@ -551,6 +551,13 @@ Public Class C受付履歴管理
                         Dim strField As String = mHistoryField(CInt(intTable))(intHistoryField)
                         Dim keyValue As String = String.Empty
 
+                        For Each k As FieldInfo In _key
+                            If strField = k.FieldName Then
+                                keyValue = k.SqlFieldValue
+                                Exit For
+                            End If
+                        Next
+
                         If String.IsNullOrEmpty(keyValue) Then
                             Select Case strField
                                 Case "履歴番号"
@@ -558,7 +565,7 @@ Public Class C受付履歴管理
                                                historyTableSql &
                                                " WHERE " &
                                                where &
-                                               ")AS[履歴番号]"
+                                               ")"
                                 Case "処理種別"
                                     keyValue = HistoryAction.DELETE.ToString("d")
                                 Case "処理日時"
@@ -663,6 +670,7 @@ Public Class C受付履歴管理
             bolRet = gobjDB.DbBeginTrans()
             If Not bolRet Then
                 mErrorMessage = gobjDB.エラー内容
+                Return False
             End If
         End If
         For intIndex As Integer = 0 To TABLE_DB_HISTORY.Length - 1
