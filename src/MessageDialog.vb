@@ -1155,6 +1155,7 @@ Public Class MessageDialog
             ' The box never takes focus, so the initial focus stays on a button.
             Me.TextDetails.TabStop = False
         End If
+        Me.TextDetails.Font = Me.mFontSource
         Me.TextDetails.Left = rectArea.X
         Me.TextDetails.Top = rectArea.Y
         ' This is a fixed starting size; Show widens it afterwards to the dialog width.
