@@ -20,7 +20,7 @@ Public Class ReadonlyText
         MyBase.TabStop = False
         ' The base Enabled state is true only while Text is non-empty and Enabled is requested. An
         ' empty control therefore cannot receive focus.
-        MyBase.Enabled = mEnabled
+        MyBase.Enabled = (Not String.IsNullOrEmpty(MyBase.Text) AndAlso mEnabled)
     End Sub
 
     Private mBorderStyle As BorderStyle = BorderStyle.None
