@@ -548,6 +548,7 @@ Public Class TabMainMenuPage
     ''' <see cref="TabButton"/>の配置に関する設定を行います。
     ''' </summary>
     Private Sub layoutControlAction()
+        If TabButton Is Nothing Then Exit Sub
         ' TabButtonの主軸位置を設定します。
         Select Case mButtonAlign
             Case TabMainMenu.ButtonAlignment.LeftTop, TabMainMenu.ButtonAlignment.LeftBottom
@@ -591,11 +592,11 @@ Public Class TabMainMenuPage
                 ' gets Top 0. The second gets 0+0+60+10 = 70, and the third 70+60+10 = 140.
                 TabButton.Top = Top + intBeforeOffsetY + intBeforeHeight + intMargin
             Case TabMainMenu.ButtonAlignment.LeftBottom, TabMainMenu.ButtonAlignment.RightBottom
-                TabButton.Top = Top + Height - intBeforeOffsetY - TabButton.Height - intMargin
+                TabButton.Top = If(mBeforeTabPage Is Nothing, Top + Height, Top + intBeforeOffsetY) - TabButton.Height - intMargin
             Case TabMainMenu.ButtonAlignment.TopLeft, TabMainMenu.ButtonAlignment.BottomLeft
                 TabButton.Left = Left + intBeforeOffsetX + intBeforeWidth + intMargin
             Case TabMainMenu.ButtonAlignment.TopRight, TabMainMenu.ButtonAlignment.BottomRight
-                TabButton.Left = Left + Width - intBeforeOffsetX - TabButton.Width - intMargin
+                TabButton.Left = If(mBeforeTabPage Is Nothing, Left + Width, Left + intBeforeOffsetX) - TabButton.Width - intMargin
         End Select
 
         ' The area is the panel bounds widened by one button on the alignment side.
