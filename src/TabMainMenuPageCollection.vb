@@ -34,9 +34,11 @@ Public Class TabMainMenuPageCollection
             Return DirectCast(List(intIndex), TabMainMenuPage)
         End Get
         Set(ByVal value As TabMainMenuPage)
-            ' Replacing an element this way runs the set hooks, not OnInsertComplete, so the new
-            ' page is neither added to the parent's controls nor laid out.
-            List(intIndex) = value
+            ' The new page is inserted and the old page removed, so the insert and remove hooks
+            ' add the new page to the parent, dispose the old one and lay out the pages.
+            If List(intIndex) Is value Then Return
+            Me.Insert(intIndex, value)
+            RemoveAt(intIndex + 1)
         End Set
     End Property
 #End Region
