@@ -52,9 +52,9 @@ Public Class TextBoxDate
 								'' 「yyMMdd」日とする
 								strWork = strWork.Substring(0, 2) & "/" & strWork.Substring(2, 2) & "/" & strWork.Substring(4, 2)
 							Case Else
-								' This and the Exit For below leave only the row loop. The column
-								' loop goes on with strWork as it now stands.
-								Exit For
+								' This and the GoTo below leave both the row and the column loop,
+								' so no later column is checked against strWork as it now stands.
+								GoTo lblSearchEnd
 						End Select
 						datWork = DateTime.MinValue
 
@@ -73,10 +73,11 @@ Public Class TextBoxDate
 							End Select
 						End If
 
-						Exit For
+						GoTo lblSearchEnd
 					End If
 				Next intRow
 			Next intCol
+lblSearchEnd:
 
 			'' 西暦に変換した値を解析して成功した場合、
 			If bolWork Then Me.Text = strWork
