@@ -607,7 +607,9 @@ End Sub
                 kaisou = GetFilesMostDeep(SAVE_IMAGE_DIRECTRY_PATH, mバーコードS & ".jpg")
                 Dim st1 As String = String.Empty
                 For Each st In kaisou
-                    st1 = st1 & st & Environment.NewLine
+                    If st1 = String.Empty Then
+                        st1 = st
+                    End If
                 Next
                 If st1 <> String.Empty Then
                     strFileName = st1
@@ -623,9 +625,12 @@ End Sub
                 kaisou = GetFilesMostDeep(SAVE_IMAGE_DIRECTRY_PATH, mバーコードS & ".tif")
                 Dim st1 As String = String.Empty
                 For Each st In kaisou
-                    st1 = st1 & st & Environment.NewLine
+                    If st1 = String.Empty Then
+                        st1 = st
+                    End If
                 Next
                 If st1 <> String.Empty Then
+                    strPath = String.Empty
                     strFileName = st1
                 End If
             End If
