@@ -79,14 +79,14 @@ Partial Public Class frm個別受付
 
         ElseIf m進捗状況I = ProgressCode.審査P Then
             ' 審査から改めて登録する場合、、、
-            If intProgress <= ProgressCode.審査P Then
+            If intProgress < ProgressCode.審査P Then
                 strMessage = "この申請は既に審査済みとなっています。"
                 strMessage += ControlChars.CrLf & buttonA & "の登録を行うと、未審査の状態に戻ります。"
             End If
 
         ElseIf m進捗状況I = ProgressCode.受付P Then
             ' 受付から改めて登録する場合、、、
-            If intProgress <= ProgressCode.受付P Then
+            If intProgress < ProgressCode.受付P Then
                 strMessage = "この申請は既に受付済みとなっています。"
                 strMessage += ControlChars.CrLf & buttonA & "の登録を行うと、受付前の状態に戻ります。"
             End If
