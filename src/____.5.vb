@@ -716,7 +716,7 @@ Partial Public Class frm名簿データ個別更新
                     Return False
                 ElseIf DirectCast(mInfo(gSystemMode, FI_作業対象者), Boolean) Then
                     '処理中の場合
-                    If showAskMessage("受付済みの申請の給付額が変更されます。", btnActionDelete.Text) = False Then
+                    If showAskMessage("受付済みの申請の給付額が変更されます。", btnActionUpdate.Text) = False Then
                         'ユーザーが中止を選択
                         Return False
                     End If
