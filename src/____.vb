@@ -1986,7 +1986,7 @@ Partial Public Class frm個別受付 : Inherits frm受付系画面ベース
         Me.rdoSupplyWayPostOffice.Appearance = System.Windows.Forms.Appearance.Button
         Me.rdoSupplyWayPostOffice.BackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
         Me.rdoSupplyWayPostOffice.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.rdoSupplyWayPostOffice.CheckedBackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
+        Me.rdoSupplyWayPostOffice.CheckedBackgroundImage = My.Resources.Resources.臨時画面ボタン120_30選択
         Me.rdoSupplyWayPostOffice.CheckedForeColor = System.Drawing.Color.Empty
         Me.rdoSupplyWayPostOffice.Cursor = System.Windows.Forms.Cursors.Hand
         Me.rdoSupplyWayPostOffice.FlatAppearance.CheckedBackColor = System.Drawing.Color.White
