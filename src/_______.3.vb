@@ -133,8 +133,9 @@ Public Class frm審査済一覧印刷
         Me.chk2_2.Text = strMode & "（外国人登録者）"
 
         '画面に使用するデータを取得する
-        受付場所情報取得()
-        Me.cmb受付場所.SelectedIndex = 0
+        If 受付場所情報取得() Then
+            Me.cmb受付場所.SelectedIndex = 0
+        End If
 
         GetFubiriyuu()
         '受付日時（日付）を初期状態で現在日付を表示
@@ -362,6 +363,8 @@ EXP_PRINTDATAOPEN:
 EXP_MAKEPRINTDATA:
         ErrorMSG = "印刷ﾃﾞｰﾀ作成時にエラーが発生しました。"
         mstrエラー内容 = ErrorToString(Err.Number)
+        xls.CloseBook(False)
+        xls.Dispose()
         Exit Function
     End Function
     ''' <summary>
@@ -578,6 +581,8 @@ EXP_MAKEPRINTDATA:
                 If i > 29999 Then
                     ErrorMSG = "一度に出力する対象が多すぎます、期間または条件を絞って再度出力してください。"
                     GetPrintData = False
+                    rs.Close()
+                    rs = Nothing
                     Exit Function
                 End If
                 ReDim Preserve dPrintData(i)
@@ -674,6 +679,8 @@ EXP_MAKEPRINTDATA:
 
         ReDim dKojinData(i)
 
+        rs.Close()
+        rs = Nothing
         GetPrintData = gobjDB.RsSelect(strSQL, rs, 1800)
 
         If GetPrintData = True Then
@@ -704,7 +711,7 @@ EXP_MAKEPRINTDATA:
         End If
 
         '該当する個人情報がなかった場合
-        If i = -1 Then
+        If GetPrintData = True And i = -1 Then
 
             ErrorMSG = "該当する個人情報がありませんでした"
 
@@ -816,6 +823,7 @@ EXP_ORGIN_ERR:
 
         'エクセルアプリケーション起動
         Dim xlsApp As New Excel.Application
+        On Error GoTo exit_sub
         Dim objBooks As Excel.Workbooks = xlsApp.Workbooks
         'ブックオープン
         Dim xlsBook As Excel.Workbook = objBooks.Open(dTempName)
@@ -823,7 +831,7 @@ EXP_ORGIN_ERR:
         Dim objSheets As Excel.Sheets = xlsBook.Worksheets
         Dim xlsSheet As Excel.Worksheet = objSheets(1)
 
-        ' After the book is open, an error quits Excel first and then falls through to the same
+        ' Once Excel has started, an error quits Excel first and then falls through to the same
         ' message as an error while opening.
         On Error GoTo exit_sub
 
@@ -862,6 +870,10 @@ EXP_ORGIN_ERR:
         Exit Sub
 
 exit_sub:
+        MRComObject(xlsSheet)
+        MRComObject(objSheets)
+        MRComObject(xlsBook)
+        MRComObject(objBooks)
         xlsApp.Quit()
         MRComObject(xlsApp)
 
@@ -949,7 +961,7 @@ XLS_PRINTEXP:
         strSQL &= " FROM v項目名_返戻理由"
         i = -1
 
-        ReDim d不備理由(1, i)
+        ReDim d返戻理由(1, i)
 
         GetFubiriyuu = gobjDB.RsSelect(strSQL, rs, 60)
 
@@ -978,6 +990,9 @@ XLS_PRINTEXP:
 
         ReDim d不備理由(1, i)
 
+        rs.Close()
+        rs = Nothing
+
         GetFubiriyuu = gobjDB.RsSelect(strSQL, rs, 60)
 
         If GetFubiriyuu = True Then
@@ -1005,6 +1020,9 @@ XLS_PRINTEXP:
         i = -1
 
         ReDim d障害理由(1, i)
+
+        rs.Close()
+        rs = Nothing
 
         GetFubiriyuu = gobjDB.RsSelect(strSQL, rs, 60)
 

@@ -168,8 +168,9 @@ Public Class frm受付状況印刷
         chk2_2.Text = wModeDocumentText & "（外国人登録者）"
         ' This fills cmb受付場所 and must run before index 0 is selected, since the combo starts
         ' empty.
-        Call 受付場所情報取得()
-        cmb受付場所.SelectedIndex = 0
+        If 受付場所情報取得() Then
+            cmb受付場所.SelectedIndex = 0
+        End If
         cmbTaisyou.Items.Add("世帯")
         cmbTaisyou.Items.Add("個人")
         cmbTaisyou.SelectedIndex = 0
