@@ -403,9 +403,9 @@ Public Class frm返金受領書
             With mobjRecordSet
                 While .EOF = False
                     DoCnt = UBound(dKyuufuData) + 1
-                    ' Reading stops once the next index would pass 1000. Unread households keep
+                    ' Reading stops once the next index would reach 1000. Unread households keep
                     ' their send date untouched, so they are not stamped by SetSentDate.
-                    If DoCnt > 1000 Then
+                    If DoCnt >= 1000 Then
                         ShowInformationMessage("印刷対象世帯数が1000件を越えました。" & vbNewLine &
                                                "該当世帯の最初の1000件分を出力します。", cTitle)
                         Exit While
@@ -870,6 +870,7 @@ Public Class frm返金受領書
 ErrorHandler:
         ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ErrorToString(Err.Number), cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         SetPrintData = False
     End Function
@@ -963,6 +964,9 @@ ErrorHandler:
 
         Else
             ErrorMSG = "給付金区分情報が取得できませんでした"
+            ShowErrorMessageException(ErrorMSG, mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            cmdPreview.Enabled = False
+            cmdPrint.Enabled = False
             Exit Sub
         End If
 
@@ -1036,6 +1040,9 @@ ErrorHandler:
         Else
 
             ErrorMSG = "自治体情報が取得できませんでした"
+            ShowErrorMessageException(ErrorMSG, mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            cmdPreview.Enabled = False
+            cmdPrint.Enabled = False
 
             Exit Sub
         End If
@@ -1064,6 +1071,7 @@ ErrorHandler:
         bRet = gobjDB.DbBeginTrans()
         If bRet = False Then
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "振込み日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         ' Every row that matches the household, type and nationality receives the date, whatever
@@ -1094,6 +1102,7 @@ ErrorHandler:
                     ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "振込み日登録", MessageBoxIcon.Error)
                 End If
             End If
+            If bRet = False Then Exit For
         Next i
 
         If bRet = True Then
