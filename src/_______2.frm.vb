@@ -339,8 +339,7 @@ Partial Public Class frm振込データ出力
 
     ''' <summary>
     ''' Opens the save dialog for the Excel request form. Any error in here jumps to Err_Save and
-    ''' ends the method without a message. Because the label falls through, the normal path also
-    ''' ends there.
+    ''' ends the method with an error message. The normal path leaves before the label.
     ''' </summary>
     Private Sub SaveData()
 
@@ -352,8 +351,10 @@ Partial Public Class frm振込データ出力
         SaveDlg.InitialDirectory = gobjIni情報.ExcelFolder
 
         SaveDlg.ShowDialog()
+        Exit Sub
 
 Err_Save:
+        Me.ShowErrorMessageException("ﾌｧｲﾙの保存に失敗しました", Err.Description, cTitle)
         On Error GoTo 0
 
     End Sub
