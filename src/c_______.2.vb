@@ -811,6 +811,8 @@ Public Class C選挙人台帳管理
         strSQL &= " d.*"
         strSQL &= ",s.翻訳１ as 性別名"
         strSQL &= ",t.翻訳１ as 続柄名_マスタ"
+        strSQL &= ",j1.翻訳１ as 住定事由名"
+        strSQL &= ",j2.翻訳１ as 消除事由名"
         strSQL &= " FROM " & 受給者ＤＢ物理名 & "個人情報 AS d"
         strSQL &= " LEFT JOIN v項目名_性別 as s ON d.性別 = s.キー１"
         strSQL &= " LEFT JOIN v項目名_続柄 as t ON d.続柄コード = t.キー１"
@@ -824,9 +826,9 @@ Public Class C選挙人台帳管理
             strSQL &= " ("
             strSQL &= " SELECT TOP " & (int抽出開始行番号 - 1).ToString
             strSQL &= " *"
+            strSQL &= " FROM " & 受給者ＤＢ物理名 & "個人情報"
             strSQL &= " WHERE"
             strSQL &= "     国籍区分 = " & 国籍区分
-            strSQL &= " FROM " & 受給者ＤＢ物理名 & "個人情報"
             strSQL &= " ORDER BY d_tou,d_bo,d_pj,d_gyo"
             strSQL &= " ) e "
             strSQL &= " WHERE"
@@ -1123,7 +1125,7 @@ Public Class C選挙人台帳管理
                 ' their own proxy. The Hashtable returns Nothing for a missing key.
                 If objData.独自追加項目 IsNot Nothing AndAlso objData.独自追加項目("代理人氏名") IsNot Nothing Then
                     strAgent = (CType(objData.独自追加項目("代理人氏名"), Info独自追加項目).str取込値).Trim
-                    If Not String.IsNullOrEmpty(strAgent) AndAlso strAgent.Equals(objData.漢字氏名.Trim) Then
+                    If Not String.IsNullOrEmpty(strAgent) AndAlso strAgent.Equals(Trim(objData.漢字氏名)) Then
                         strAgent = String.Empty
                     End If
                     CType(objData.独自追加項目("代理人氏名"), Info独自追加項目).str取込値 = strAgent
