@@ -392,9 +392,11 @@ Public Class frm給付情報更新ベース : Inherits frm受付一括系ベー�
                 Catch excp As Exception
                     writeErrorLog("給付情報の確認中にエラーが発生しました。", excp.Message, strTempSql)
                     blnResult = False
+                    blnData = True
                 End Try
             Else
                 writeErrorLog("給付情報の確認中にエラーが発生しました。", gobjDB.エラー内容, strTempSql)
+                blnData = True
             End If
             If (datRecordset Is Nothing = False) Then
                 datRecordset.Close()
@@ -708,9 +710,9 @@ Public Class frm給付情報更新ベース : Inherits frm受付一括系ベー�
             strTempSql &= " AND [世帯コード]<" & (lngMaxCode + 1).ToString
             ' 世帯コードだけで個人を特定できない運用ではバーコードも条件にする
             If Not (GOVERNMENT_NAME = "ixbetra") Then
-                ' バーコード is compared as text here, so the range is lexical and '1050' also falls
-                ' between '105' and '300'. The numeric 世帯コード range still applies.
-                strTempSql &= " AND [バーコード]>='" & lngMinCode.ToString & "' AND [バーコード]<='" & lngMaxCode.ToString & "'"
+                ' バーコード is compared as text here, so it is matched against each household code of
+                ' the batch. The numeric 世帯コード range still applies.
+                strTempSql &= " AND [バーコード] IN ('" & String.Join("','", lngFamilyCodes.Take(intCount).Select(Function(c) c.ToString).ToArray()) & "')"
             End If
         End If
         If (isPersonOnlyTarget = True) Then
