@@ -287,6 +287,7 @@ Partial Public Class frm名簿データ個別更新
         Enabled = True
         Cursor = Cursors.Default
         ResumeLayout()
+        Return blnRet
     End Function
 
 
