@@ -52,7 +52,9 @@ Public Class frmベース
             ' Clearing to 0 first drops the old rows, so the new count starts with empty rows.
             .MaxRows = 0 '一覧クリア
             .MaxRows = int一覧行数
-            If 一覧１行高さ >= 0 Then
+            If int１行の高さ >= 0 Then
+                .Rows.SetAllRowsHeight(int１行の高さ)
+            ElseIf 一覧１行高さ >= 0 Then
                 .Rows.SetAllRowsHeight(一覧１行高さ)
             End If
 
