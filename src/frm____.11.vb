@@ -114,7 +114,7 @@ Partial Public Class frm個別受付
                         End If
                     End If
                 Next
-            ElseIf TypeOf c Is Panel OrElse TypeOf cntParent Is GroupBox Then
+            ElseIf TypeOf c Is Panel OrElse TypeOf c Is GroupBox Then
                 createExcelFormCopyWriteText(objXls, c, isOnlyParentVisibled)
             End If
         Next
@@ -220,8 +220,8 @@ Partial Public Class frm個別受付
                     Return False
                 End If
                 strBirthDay = txtPersonBD.Text.Trim()
-                strNameKana = txtPersonNameKana.Text.Replace(vbTab, vbNullChar).Trim()
-                strName = txtPersonName.Text.Replace(vbTab, vbNullChar).Trim()
+                strNameKana = txtPersonNameKana.Text.Replace(vbTab, String.Empty).Trim()
+                strName = txtPersonName.Text.Replace(vbTab, String.Empty).Trim()
                 If String.IsNullOrEmpty(strNameKana) AndAlso String.IsNullOrEmpty(strName) AndAlso String.IsNullOrEmpty(strBirthDay) Then
                     Me.ShowErrorMessageInput("氏名または生年月日を入力してください。")
                     txtPersonNameKana.Select()

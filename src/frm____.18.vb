@@ -59,8 +59,8 @@ Public Class frm詳細検索
     '検索キー[漢字氏名]
     Public Property Key漢字氏名() As String
         Get
-            ' Tabs are replaced with vbNullChar before trimming.
-            Return txtPersonName.Text.Replace(vbTab, vbNullChar).Trim
+            ' Tabs are removed before trimming.
+            Return txtPersonName.Text.Replace(vbTab, String.Empty).Trim
         End Get
         Set(ByVal value As String)
             'パラメーター
@@ -71,7 +71,7 @@ Public Class frm詳細検索
     '検索キー[カナ氏名]
     Public Property Keyカナ氏名() As String
         Get
-            Dim strKey As String = txtPersonNameKana.Text.Replace(vbTab, vbNullChar).Trim
+            Dim strKey As String = txtPersonNameKana.Text.Replace(vbTab, String.Empty).Trim
             If Not String.IsNullOrEmpty(strKey) Then
                 ' Hiragana or full-width input is narrowed to half-width katakana, e.g. "やまだ"
                 ' becomes "ﾔﾏﾀﾞ".
@@ -146,7 +146,7 @@ Public Class frm詳細検索
     '検索キー[銀行名(カナ)]
     Public Property Key口座銀行名カナ() As String
         Get
-            Return txtBankNameKana.Text.Replace(vbTab, vbNullChar).Trim
+            Return txtBankNameKana.Text.Replace(vbTab, String.Empty).Trim
         End Get
         Set(ByVal value As String)
             'パラメーター
@@ -157,7 +157,7 @@ Public Class frm詳細検索
     '検索キー[口座支店名カナ]
     Public Property Key口座支店名カナ() As String
         Get
-            Return txtBranchNameKana.Text.Replace(vbTab, vbNullChar).Trim
+            Return txtBranchNameKana.Text.Replace(vbTab, String.Empty).Trim
         End Get
         Set(ByVal value As String)
             'パラメーター

@@ -788,7 +788,7 @@ Public Class frm履歴情報
             End If
 
             If bolStatus Then
-                Me.mSearchKeyカナ氏名 = Me.txtPersonNameKana.Text.Replace(vbTab, vbNullChar).Trim
+                Me.mSearchKeyカナ氏名 = Me.txtPersonNameKana.Text.Replace(vbTab, String.Empty).Trim
                 If String.IsNullOrEmpty(Me.mSearchKeyカナ氏名) = False Then
                     bolKey = True
                     intInputStringLength += Me.mSearchKeyカナ氏名.Length
@@ -800,7 +800,7 @@ Public Class frm履歴情報
             End If
 
             If bolStatus Then
-                Me.mSearchKey漢字氏名 = Me.txtPersonName.Text.Replace(vbTab, vbNullChar).Trim
+                Me.mSearchKey漢字氏名 = Me.txtPersonName.Text.Replace(vbTab, String.Empty).Trim
                 If String.IsNullOrEmpty(Me.mSearchKey漢字氏名) = False Then
                     bolKey = True
                     intInputStringLength += Me.mSearchKey漢字氏名.Length
