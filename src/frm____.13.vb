@@ -546,7 +546,7 @@ Partial Public Class frm個別受付
                 liste(j) = New ComboItemString(attributeItem.Display, attributeItem.Code)
             Next
             ' Column 11 holds the add-on item combo.
-            dgvFamilyInfo.Item(cExcelNameFamilyCodeLength, row) = CreateCellComboBox(liste, lblDV.ForeColor)
+            dgvFamilyInfo.Item(11, row) = CreateCellComboBox(liste, lblDV.ForeColor)
 
             '選択不可
             For j As Integer = 0 To dgvFamilyInfo.ColumnCount - 1
