@@ -60,7 +60,7 @@ Partial Public Class frm個別受付
                 ShowErrorMessageCommon(bankInfoTableName + "のデータに問題があります。" & vbCrLf & actionName + "登録できません。")
                 OK = False
         End Select
-        If OK = False Then Exit Sub
+        If OK = False Then setWait(False) : Exit Sub
 
         ' If BeginTrans fails, OK stays False, every later step is skipped and the rollback below
         ' is still called.
@@ -258,6 +258,7 @@ Partial Public Class frm個別受付
                     ' non-empty. Deputy-applicant changes make PersonUpdating true, but only the
                     ' override's text writes anything for them.
                     Dim OptionalSet As String = UpdateDB_Person_OptionalSetting(i)
+                    If String.IsNullOrEmpty(OptionalSet) AndAlso String.IsNullOrEmpty(strSQL) Then Continue For
                     If Not String.IsNullOrEmpty(OptionalSet) And Not String.IsNullOrEmpty(strSQL) Then OptionalSet = "," + OptionalSet
 
                     strSQL = "UPDATE " + TableRecipient("個人情報") + " SET " + strSQL
