@@ -186,7 +186,7 @@ Public Class frm履歴情報
         '行ヘッダーに行番号を表示する------------
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
             ' Row headers show the 1-based row number in place of the default glyph.
-            e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentBackground)
             TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString, e.CellStyle.Font, e.CellBounds, e.CellStyle.ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             e.Handled = True
         End If
@@ -410,6 +410,7 @@ Public Class frm履歴情報
     Private Sub doSearch(ByRef isBarcode As Boolean)
 
         '検索して表示していた内容を初期化する----------------
+        Me.clearShowData()
         Me.mTargetKind = Nothing
         Me.mTargetData = Nothing
 
@@ -455,7 +456,7 @@ Public Class frm履歴情報
                     rcHistory = gobjHistory.SelectHistoryMemo(gSystemMode, Long.Parse(Me.mTargetData(HistorySearchDataIdx.世帯コード)))
             End Select
             ' When a lookup returns Nothing without an error message, no message is shown and the
-            ' grid keeps its earlier contents.
+            ' grid stays empty.
             If rcHistory Is Nothing And String.IsNullOrEmpty(gobjHistory.ErrorMessage) = False Then
                 Me.ShowErrorMessageDB("履歴情報の取得に失敗しました。", gobjHistory.ErrorMessage)
             End If
