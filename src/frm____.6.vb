@@ -60,6 +60,7 @@ Public Class frm画像表示
         Dim dim1 As Imaging.FrameDimension
         Dim pageCount As Integer
         Dim i As Integer
+        Dim g As Graphics = Nothing
 
         Try
             ' The path and file name are joined with no separator, so mPicturePath must end with
@@ -73,7 +74,7 @@ Public Class frm画像表示
             ' give a 1000×4200 bitmap.
             Dim bitmap1 As New Bitmap(img.Width, img.Height * pageCount)
             'イメージの作成先を指定 
-            Dim g As Graphics = Graphics.FromImage(bitmap1)
+            g = Graphics.FromImage(bitmap1)
 
             'すべてのフレームを描画する
             Dim y As Integer = 0
@@ -91,6 +92,8 @@ Public Class frm画像表示
 
             PctAppli.Image = bitmap1
         Catch ex As Exception
+            If g IsNot Nothing Then g.Dispose()
+            If img IsNot Nothing Then img.Dispose()
             ShowErrorMessageDB("申請書画像の表示中にエラーが発生しました。ファイル形式により表示できない場合があります。", ex.Message)
             Exit Sub
         End Try
@@ -156,9 +159,11 @@ Public Class frm画像表示
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        If PctAppli.Image Is Nothing Then Exit Sub
         Dim printPreviewDialog1 As New PrintPreviewDialog
         printPreviewDialog1.Document = PrintDocument1
         printPreviewDialog1.ShowDialog()
+        printPreviewDialog1.Dispose()
 
     End Sub
 
