@@ -201,7 +201,7 @@ Public Class frmメモ機能
         End If
         ' Reached after a failure at any step: begin, execute, history or commit.
         If bolRet = False Then
-            bolRet = gobjDB.DbRollbackTrans()
+            gobjDB.DbRollbackTrans()
         End If
 
         Application.DoEvents()

@@ -178,7 +178,7 @@ Public Class frm受付一括更新
             End If
 
             If blnResult = False Then
-                blnResult = gobjDB.DbRollbackTrans()
+                gobjDB.DbRollbackTrans()
             End If
             Me.SetWait(False, False)
             If (blnResult) Then
