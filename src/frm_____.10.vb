@@ -464,6 +464,7 @@ Partial Public Class frm申請書印刷
                                             Csv_putPersonData(sb, 対象者項目, 区切り文字, 性別コード, 区分値, 氏名分割, 氏名最大長, 外国人カナ出力, 日付数値化, dPrintData(データIndex), 人Index, 開始位置)
                                         End If
                                     Next
+                                    次人Index = 人Index
                                 End If
                             Case 15
                                 sb.Append(区切り文字)
@@ -732,7 +733,7 @@ Partial Public Class frm申請書印刷
         Catch ex As Exception
             ' The message carries the record, page and column indexes so the failing row can be
             ' located.
-            Me.ShowErrorMessageException(ex.Message & "(代表番号:" & dPrintData(CInt(データIndex)).代表者番号 & ",ページ:" & ページIndex & "/" & ページ数 & ",出力項目:" & 項目Index & ",対象者項目:" & 対象者項目Index & ")", String.Empty, "CSV出力", MessageBoxIcon.Hand)
+            Me.ShowErrorMessageException(ex.Message & "(代表番号:" & dPrintData(CInt(Math.Min(データIndex, 最大Index))).代表者番号 & ",ページ:" & ページIndex & "/" & ページ数 & ",出力項目:" & 項目Index & ",対象者項目:" & 対象者項目Index & ")", String.Empty, "CSV出力", MessageBoxIcon.Hand)
             結果 = False
         End Try
 
