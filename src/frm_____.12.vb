@@ -115,15 +115,14 @@ L0:
         Dim objSheets As Excel.Sheets
         Dim objSheet As Excel.Worksheet
 
+        ' Errors raised from this point on, including creating Excel and opening the file, are
+        ' routed to L0.
+        On Error GoTo L0
         objXls = New Excel.Application
         objBooks = objXls.Workbooks
         objBook = objBooks.Open(dTempName)
         objSheets = objBook.Worksheets
         objSheet = objSheets.Item(1)
-
-        ' Errors raised before this point, including creating Excel and opening the file, are not
-        ' routed to L0.
-        On Error GoTo L0
 
         With objSheet
             ' A pView of 1 shows Excel and previews; any other value prints directly. pBook True
@@ -168,10 +167,15 @@ L0:
         On Error GoTo 0
         Return
 
-' On failure only the application is quit and released, and the message text comes from
-' Err.Number.
+' On failure the workbook is closed, every object is released and the application is quit,
+' and the message text comes from Err.Number.
 L0:
-        objXls.Quit()
+        MRComObject(objSheet)
+        MRComObject(objSheets)
+        If objBook IsNot Nothing Then objBook.Close(False)
+        MRComObject(objBook)
+        MRComObject(objBooks)
+        If objXls IsNot Nothing Then objXls.Quit()
         MRComObject(objXls)
         If pView = 1 Then
             ShowErrorMessageException("プレビュー時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
