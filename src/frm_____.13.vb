@@ -402,8 +402,8 @@ Public Class frm返金依頼書
                 Do Until .EOF
                     i = UBound(dKyuufuData) + 1
                     ' The cap is checked before the row is stored, so the array stops growing once
-                    ' the index passes 1000.
-                    If i > 1000 Then
+                    ' it holds 1000 rows.
+                    If i >= 1000 Then
                         ShowInformationMessage("印刷対象世帯数が1000件を越えました。" & vbNewLine & _
                                                "該当世帯の最初の1000件分を出力します。", cTitle)
                         Exit Do
@@ -922,6 +922,7 @@ Public Class frm返金依頼書
 ERRROUTE:
         ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ErrorToString(Err.Number), cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         SetPrintData = False
         Exit Function
@@ -1018,8 +1019,10 @@ ERRROUTE:
             End With
         Else
             ErrorMSG = "給付金区分情報が取得できませんでした"
-            ' Leaving here skips the municipality data, so names and addresses are built without
-            ' it.
+            ' Leaving here skips the municipality data, so printing is disabled.
+            ShowErrorMessageException(ErrorMSG, mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            cmdPreview.Enabled = False
+            cmdPrint.Enabled = False
             Exit Sub
         End If
         'Load時にフォントネームの設定をディクショナリに追加
@@ -1087,6 +1090,9 @@ ERRROUTE:
             End With
         Else
             ErrorMSG = "自治体情報が取得できませんでした"
+            ShowErrorMessageException(ErrorMSG, mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            cmdPreview.Enabled = False
+            cmdPrint.Enabled = False
             Exit Sub
         End If
 
@@ -1115,6 +1121,7 @@ ERRROUTE:
         bln結果 = gobjDB.DbBeginTrans
         If bln結果 = False Then
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "振込み日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
         For i = 0 To UBound(dKyuufuData)
 
@@ -1152,6 +1159,7 @@ ERRROUTE:
             End If
 
 
+            If bln結果 = False Then Exit For
         Next
         If bln結果 Then
             bln結果 = gobjHistory.BatchInsertHistory()
