@@ -97,7 +97,7 @@ Partial Public Class frm申請書印刷
             ' warning, and the user may still continue.
             If chkFubi.Checked = True Then
                 If chk1_1.Checked = True Or chk1_4.Checked = True Or chk1_5.Checked = True Then
-                    If MsgBox("不備通知書の対象以外の受付状況が選択されています、このまま出力しますか", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, cTitle) = MsgBoxResult.No Then
+                    If MsgBox("不備通知書の対象以外の受付状況が選択されています、このまま出力しますか", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, cTitle) = MsgBoxResult.No Then
                         Exit Sub
                     End If
                 End If
@@ -158,6 +158,8 @@ Partial Public Class frm申請書印刷
                     ShowInformationMessage("申請書用CSVファイルを出力しました", cTitle)
                 Else
                     ShowErrorMessageCommon("申請書用CSVファイルの出力時にエラーが発生しました", cTitle, MessageBoxIcon.Hand)
+                    Me.Enabled = True
+                    Exit Sub
                 End If
                 ' Serial numbers are saved only when this is not a reprint and neither chk60 nor
                 ' chkSupplessHist is checked.
