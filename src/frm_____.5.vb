@@ -91,6 +91,7 @@ Partial Public Class frm申請書印刷
                 給付金区分Info(intCount).区分金額 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("翻訳２").Value)
                 mobjRecordSet.MoveNext()
             Loop
+            mobjRecordSet.Close()
             mobjRecordSet = Nothing
         Else
             ' Unlike the reason lists below, a failed category lookup ends the function with
@@ -128,6 +129,7 @@ Partial Public Class frm申請書印刷
                     dFubiData(intCount).不備理由内容 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("翻訳1").Value)
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
 
@@ -146,6 +148,7 @@ Partial Public Class frm申請書印刷
                     dFubiData(intCount).不備理由内容 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("翻訳1").Value)
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
         End If
@@ -168,6 +171,7 @@ Partial Public Class frm申請書印刷
                     dFubiData(intCount).不備理由内容 = gobjDBRelate.GetDBString(mobjRecordSet.Fields("翻訳1").Value)
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
         End If
@@ -344,7 +348,9 @@ Partial Public Class frm申請書印刷
         ' 代表者番号.
         If dJititaiData.市区町村名 = "佐倉市" AndAlso pバーコード = "" Then
             strSQL = strSQL & " INNER JOIN (SELECT 住民区分 as 住区,バーコード as 世コ,個人番号 as 個番 FROM " & 受給者ＤＢ物理名 & "個人情報"
-            If Me.chk2_1.Checked = True Then    '日本人
+            If Me.chk2_1.Checked = True And Me.chk2_2.Checked = True Then    '日本人・外国人
+                strSQL = strSQL & ") AS 個人2"
+            ElseIf Me.chk2_1.Checked = True Then    '日本人
                 strSQL = strSQL & " WHERE 住民区分 = '0') AS 個人2"
             ElseIf Me.chk2_2.Checked = True Then    '外国人
                 strSQL = strSQL & " WHERE 住民区分 = '1') AS 個人2"
