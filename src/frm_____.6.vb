@@ -86,6 +86,11 @@ Partial Public Class frm申請書印刷
             End While
         End If
 
+        If rs IsNot Nothing Then
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            rs = Nothing
+        End If
+
     End Function
 #End Region
 End Class

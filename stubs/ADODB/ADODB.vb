@@ -39,6 +39,11 @@ Namespace ADODB
         adParamInput = 1
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         ' The one PostgreSQL database; PGDATABASE names another (a test database).
         Private Shared ReadOnly PostgresDatabase As String = If(Environment.GetEnvironmentVariable("PGDATABASE"), "eturankanri")
@@ -357,6 +362,12 @@ Namespace ADODB
             mRows = Nothing
             mFields = Nothing
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(mRows Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
 
         Public ReadOnly Property Fields As Fields
             Get
