@@ -46,10 +46,10 @@ Partial Public Class frm申請書印刷
         sql &= "','"
         sql &= "','" & dPrintData(ix).カスタマーバーコード
         sql &= "','" & dPrintData(ix).郵便番号
-        sql &= "','" & dPrintData(ix).住所1
-        sql &= "','" & dPrintData(ix).住所2
-        sql &= "','" & dPrintData(ix).住所3
-        sql &= "','" & dPrintData(ix).住所4
+        sql &= "','" & SqlText(dPrintData(ix).住所1)
+        sql &= "','" & SqlText(dPrintData(ix).住所2)
+        sql &= "','" & SqlText(dPrintData(ix).住所3)
+        sql &= "','" & SqlText(dPrintData(ix).住所4)
         sql &= "','" & dPrintData(ix).給付額計
         sql &= "','" & dJititaiData.申請期限日
         sql &= "','" & dPrintData(ix).発送日
@@ -60,8 +60,8 @@ Partial Public Class frm申請書印刷
         sql &= "','" & dPrintData(ix).給付対象数
 
         For ページcnt As Integer = 0 To PMaxCnt + DaihyoCnt - 1
-            sql &= "','" & dPrintData(ix).氏名(ページcnt)
-            sql &= "','" & dPrintData(ix).カナ氏名(ページcnt)
+            sql &= "','" & SqlText(dPrintData(ix).氏名(ページcnt))
+            sql &= "','" & SqlText(dPrintData(ix).カナ氏名(ページcnt))
             sql &= "','" & dPrintData(ix).続柄(ページcnt)
             sql &= "','" & dPrintData(ix).生年月日(ページcnt)
             sql &= "','" & dPrintData(ix).性別(ページcnt)
@@ -78,9 +78,9 @@ Partial Public Class frm申請書印刷
         Next
         sql &= "','" & dJititaiData.問合せ先
         sql &= "','" & dJititaiData.問合せ先電話
-        sql &= "','" & dPrintData(ix).送付氏名1
-        sql &= "','" & dPrintData(ix).送付氏名2
-        sql &= "','" & dPrintData(ix).送付氏名3
+        sql &= "','" & SqlText(dPrintData(ix).送付氏名1)
+        sql &= "','" & SqlText(dPrintData(ix).送付氏名2)
+        sql &= "','" & SqlText(dPrintData(ix).送付氏名3)
         sql &= "','" & dPrintData(ix).住所コード
 
         Dim strTitle As String = String.Empty
@@ -397,8 +397,8 @@ Partial Public Class frm申請書印刷
         sql &= " VALUES ( '" & pPrintData.バーコード
         sql &= "','" & pPrintData.バーコード
         sql &= "','" & dJititaiData.市区町村名
-        sql &= "','" & pPrintData.基準日住所１
-        sql &= "','" & If(pPrintData.基準日住所２.Trim = "", "　", pPrintData.基準日住所２)
+        sql &= "','" & SqlText(pPrintData.基準日住所１)
+        sql &= "','" & SqlText(If(pPrintData.基準日住所２.Trim = "", "　", pPrintData.基準日住所２))
         sql &= "','" & pPrintData.発送日
         If gSystemMode = 0 Then
             sql &= "','" & pPrintData.基準額計
@@ -423,8 +423,8 @@ Partial Public Class frm申請書印刷
                 sql &= "','"
                 sql &= "','"
             Else
-                sql &= "','" & pPrintData.氏名(ページcnt)
-                sql &= "','" & pPrintData.カナ氏名(ページcnt)
+                sql &= "','" & SqlText(pPrintData.氏名(ページcnt))
+                sql &= "','" & SqlText(pPrintData.カナ氏名(ページcnt))
                 sql &= "','" & pPrintData.続柄(ページcnt)
                 sql &= "','" & pPrintData.生年月日(ページcnt)
                 sql &= "','" & pPrintData.性別(ページcnt)
@@ -484,7 +484,7 @@ Partial Public Class frm申請書印刷
 
         'DBファイルのコピー
         Dim dirPath As String = ""
-        mdb = Dir(My.Application.Info.DirectoryPath & "\custom\給付金印刷", FileAttribute.Normal)
+        mdb = Dir(My.Application.Info.DirectoryPath & "\custom\給付金印刷.org", FileAttribute.Normal)
         If mdb <> "" Then
             dirPath = My.Application.Info.DirectoryPath & "\custom\給付金印刷"
         Else
