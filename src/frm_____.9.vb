@@ -70,13 +70,16 @@ Partial Public Class frm申請書印刷
             vSQL = vSQL & "','" & "12,000円"
             ' Ages are computed as of the sample base date, not today.
             vSQL = vSQL & "','" & CStr(年齢計算("平成21年2月1日", "昭和40年1月20日"))
+            vSQL = vSQL & "','"
             vSQL = vSQL & "','" & "給付花子"
             vSQL = vSQL & "','" & "妻"
             vSQL = vSQL & "','" & "昭和45年2月20日"
             vSQL = vSQL & "','" & "12,000円"
             vSQL = vSQL & "','" & CStr(年齢計算("平成21年2月1日", "昭和45年2月20日"))
+            vSQL = vSQL & "','"
 
             For i = 2 To 14
+                vSQL = vSQL & "','"
                 vSQL = vSQL & "','"
 
                 vSQL = vSQL & "','"
@@ -89,6 +92,7 @@ Partial Public Class frm申請書印刷
             vSQL = vSQL & "','" & "03-987-9876"
             vSQL = vSQL & "','" & "給付太郎"
 
+            vSQL = vSQL & "','"
             vSQL = vSQL & "','"
             vSQL = vSQL & "','"
             vSQL = vSQL & "' )"
@@ -430,6 +434,7 @@ Partial Public Class frm申請書印刷
         tRet = gobjDB.DbBeginTrans()
         If Not tRet Then
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         ' The maximum is the entry count, because GetUpperBound is zero-based: 5 entries give an
@@ -458,6 +463,7 @@ Partial Public Class frm申請書印刷
             tRet = gobjDB.DbExecute(mSql, 60)
             If Not tRet Then
                 ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+                Exit For
             End If
 
             ' The guard keeps Value from passing Maximum, which would make the ProgressBar throw.
@@ -495,6 +501,7 @@ Partial Public Class frm申請書印刷
         tRet = gobjDB.DbBeginTrans()
         If Not tRet Then
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         For i = 0 To UBound(dPrintData)
@@ -539,6 +546,7 @@ Partial Public Class frm申請書印刷
             tRet = gobjDB.DbExecute(mSql, 60)
             If Not tRet Then
                 ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Error)
+                Exit For
             End If
 
             If tRet Then
@@ -550,6 +558,7 @@ Partial Public Class frm申請書印刷
                 tRet = gobjHistory.BatchTargetSaveProvision(mSql, HistoryAction.UPDATE)
                 If Not tRet Then
                     ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "再発送日登録", MessageBoxIcon.Error)
+                    Exit For
                 End If
             End If
         Next
