@@ -7,9 +7,10 @@ Public Class frm受付日一覧CSV
 
         Dim strm As IO.Stream = Nothing
         Dim wtr As IO.TextWriter = Nothing
+        Dim rs As ADODB.Recordset = Nothing
 
         Try
-            Dim rs As New ADODB.Recordset
+            rs = New ADODB.Recordset
             ' Any String result is shown to the user as an information message when the worker
             ' completes.
             If Not gobjDB.RsSelect(strSQL, rs, 60) Then
@@ -76,6 +77,9 @@ Public Class frm受付日一覧CSV
         Finally
             ' Disposing the writer also closes the stream under it, including outputFile when that
             ' is the target.
+            If Not rs Is Nothing AndAlso rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                rs.Close()
+            End If
             If Not wtr Is Nothing Then
                 wtr.Dispose()
             End If
