@@ -137,7 +137,9 @@ Partial Public Class frm検索履歴表示
             Try
                 reader.Open()
             Catch ex As Exception
-
+                ShowErrorMessageCommon("検索履歴の取得中にエラーが発生しました。" & ex.Message, Me.Text)
+                reader = Nothing
+                Exit Sub
             End Try
         End If
 
@@ -164,6 +166,8 @@ Partial Public Class frm検索履歴表示
             Loop
         Finally
             reader.Close()
+            ' The next load builds the query again with that day's date.
+            reader = Nothing
         End Try
     End Sub
 
@@ -429,7 +433,7 @@ Partial Public Class frm検索履歴表示
         Next
         dgvSearchInfo.ResumeLayout()
         ' Integer division plus one, so 45 rows give 3 pages and 0 rows still give 1.
-        allPage = calcPage(sourcePage.Count) + 1
+        allPage = calcPage(sourcePage.Count - 1) + 1
         lblAllPage.Text = allPage.ToString("/ 0")
         setCurrentPage(1)
     End Sub
