@@ -1068,6 +1068,7 @@ Public Class frm申請情報修正
         mEditData(DataIndex.再発送日).Value = 再発送日D
         mEditData(DataIndex.受付日).Value = 受付日D
         mEditData(DataIndex.審査日).Value = 審査日D
+        mEditData(DataIndex.審査中設定日).Value = 審査中設定日D
         mEditData(DataIndex.口座情報入力日).Value = 口座情報入力日D
         mEditData(DataIndex.支給通知書類発送日).Value = 支給通知書類発送日D
         mEditData(DataIndex.振込予定日).Value = 振込予定日D
