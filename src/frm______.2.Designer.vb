@@ -270,7 +270,7 @@ Partial Class frm口座候補選択
         Me.rdoPostOffice.Appearance = System.Windows.Forms.Appearance.Button
         Me.rdoPostOffice.BackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
         Me.rdoPostOffice.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.rdoPostOffice.CheckedBackgroundImage = My.Resources.Resources.臨時画面ボタン120_30非選択
+        Me.rdoPostOffice.CheckedBackgroundImage = My.Resources.Resources.臨時画面ボタン120_30選択
         Me.rdoPostOffice.CheckedForeColor = System.Drawing.Color.Empty
         Me.rdoPostOffice.Cursor = System.Windows.Forms.Cursors.Hand
         Me.rdoPostOffice.FlatAppearance.CheckedBackColor = System.Drawing.Color.White
