@@ -711,6 +711,7 @@ Public Class frm対象者リスト
                     i += 1
                     OldShimeiNo = c支給番号
                     ReDim Preserve dPrintData(i)
+                    dPrintData(i) = New PRINT_DATA
                     ' The element is new, so nothing is kept. The slots are then cleared so unused
                     ' ones insert as empty text.
                     ReDim Preserve dPrintData(i).氏名(14)
@@ -718,6 +719,7 @@ Public Class frm対象者リスト
                     ReDim Preserve dPrintData(i).生年月日(14)
                     ReDim Preserve dPrintData(i).給付額(14)
                     ReDim Preserve dPrintData(i).年齢(14)
+                    ReDim Preserve dPrintData(i).給付対象(14)
 
                     For j = 0 To 14
                         dPrintData(i).氏名(j) = ""
@@ -725,6 +727,7 @@ Public Class frm対象者リスト
                         dPrintData(i).生年月日(j) = ""
                         dPrintData(i).給付額(j) = ""
                         dPrintData(i).年齢(j) = ""
+                        dPrintData(i).給付対象(j) = ""
                     Next j
 
                     dPrintData(i).バーコード = CDB.NullToSpace(.Fields("バーコード").Value).ToString
