@@ -269,6 +269,9 @@ Public Class frm支給状況印刷
             SetPrintData()
 
             MakePrintData()
+            If dTempName = "" Then
+                Exit Sub
+            End If
 
             ' dPMode 0 prints and 1 previews; 2 saves through the dialog.
             If dPMode < 2 Then
@@ -309,6 +312,9 @@ Public Class frm支給状況印刷
 
             Me.lblMSG.Visible = False
             Me.Cursor = Cursors.Default
+            If dTempName = "" Then
+                Exit Sub
+            End If
 
             If dPMode < 2 Then
                 PrintData(dPMode)
@@ -1008,8 +1014,8 @@ PException:
         gobjSheets = gobjBook.Worksheets
         gobjSheet = gobjSheets(1)
 
-        ' Errors before this point go to PError3, which only reports them. Later errors reach
-        ' PError, which first quits Excel and then falls through to the report.
+        ' Errors before this point go to PError3, which releases and quits Excel and reports them.
+        ' Later errors reach PError, which first closes the book and then falls through.
         On Error GoTo PError
 
         With gobjSheet
@@ -1051,10 +1057,18 @@ PException:
         Exit Sub
 
 PError:
-        ' アプリケーションを終了させる
-        gobjExcel.Quit()
-        MRComObject(gobjExcel)
+        ' 作業ブックを閉じる
+        gobjBook.Close(False)
 PError3:
+        ' アプリケーションを終了させる
+        MRComObject(gobjSheet)
+        MRComObject(gobjSheets)
+        MRComObject(gobjBook)
+        MRComObject(gobjBooks)
+        If Not gobjExcel Is Nothing Then
+            gobjExcel.Quit()
+            MRComObject(gobjExcel)
+        End If
         If pView = 1 Then
             ShowErrorMessageException("プレビュー時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
         Else
@@ -1140,13 +1154,14 @@ PError3:
             If pDir = "" Then
 
                 ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを取得できません。", "印刷", MessageBoxIcon.Error)
+                dTempName = ""
                 Exit Sub
             End If
 
             ' Overwrites the previous temp copy. The PRTTEMP folder must already exist.
             FileCopy(sFile, dTempName)
 
-            ' From here on, any error ends the method with no message.
+            ' From here on, any error is reported and the workbook is closed.
             On Error GoTo PError
 
             .OpenBook(dTempName, "")
@@ -1394,6 +1409,13 @@ PError3:
         Exit Sub
 
 PError:
+        ShowErrorMessageException("印刷用ファイルの作成時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
+        dTempName = ""
+        On Error GoTo -1
+        On Error Resume Next
+        objXls.CloseBook(False)
+        objXls.Dispose()
+        objXls = Nothing
 
     End Sub
 
@@ -1437,6 +1459,7 @@ PError:
             If pDir = "" Then
 
                 ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを取得できません。", "印刷", MessageBoxIcon.Error)
+                dTempName = ""
                 Exit Sub
             End If
 
@@ -1568,6 +1591,13 @@ PError:
         Exit Sub
 
 PError:
+        ShowErrorMessageException("印刷用ファイルの作成時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
+        dTempName = ""
+        On Error GoTo -1
+        On Error Resume Next
+        objXls.CloseBook(False)
+        objXls.Dispose()
+        objXls = Nothing
 
     End Sub
 
@@ -2153,7 +2183,8 @@ PError:
 
     ''' <summary>
     ''' The sub-options and bank types apply only to transfer or online and are enabled while either
-    ''' box is checked. Disabling them does not clear their checked state.
+    ''' box is checked, except 口座情報入力済み under the 振込日 basis. Disabling them does not clear their
+    ''' checked state.
     ''' </summary>
     Private Sub chk1_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk1_1.CheckedChanged, chk1_3.CheckedChanged
 
@@ -2162,7 +2193,7 @@ PError:
         Kekka = (chk1_1.Checked Or Me.chk1_3.Checked)
 
         With Me
-            .chk1_1_1.Enabled = Kekka
+            .chk1_1_1.Enabled = Kekka And Not .optType2_3.Checked
             .chk1_1_2.Enabled = Kekka
             .chk1_1_3.Enabled = Kekka
             .chk1_1_4.Enabled = Kekka
@@ -2197,7 +2228,7 @@ PError:
             chk1_1_1.Checked = False
             chk1_1_1.Enabled = False
         Else
-            chk1_1_1.Enabled = True
+            chk1_1_1.Enabled = (chk1_1.Checked Or chk1_3.Checked)
         End If
     End Sub
 
