@@ -170,8 +170,9 @@ Public Class frm日付履歴表示
                         rsData.MoveNext()
                     End While
                 Catch ex As Exception
-                    Me.ShowErrorMessageDB("履歴情報の取得中にエラーが発生しました。", gobjHistory.ErrorMessage)
+                    Me.ShowErrorMessageDB("履歴情報の取得中にエラーが発生しました。", ex.Message)
 
+                    clearHistoryData()
                     blnExec = False
                 End Try
 
