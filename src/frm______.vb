@@ -215,6 +215,7 @@ Public Class frm受付状況印刷
             wFF = Dir(wFileName)
             If wFF = "" Then
                 ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを取得できません。", "印刷", MessageBoxIcon.Hand)
+                dTempName = ""
                 Exit Sub
             End If
         End If
@@ -501,6 +502,10 @@ Public Class frm受付状況印刷
         '例外処理を行うのはBookとSheetを開く間の１回だけにする。
 Error_Handler:
         On Error GoTo 0
+        ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを開けません。", "印刷", MessageBoxIcon.Hand)
+        wExcel.Dispose()
+        ' An empty path tells Print that no filled file exists for this run.
+        dTempName = ""
     End Sub
 
 
@@ -614,6 +619,7 @@ Error_Handler:
 
                     Call SetPrintData()
                     Call MakePrintData()
+                    If dTempName = "" Then Exit Sub
                     If dPMode < 2 Then
                         Call PrintData(dPMode, False)
                     Else
@@ -639,6 +645,7 @@ Error_Handler:
 
             Call SetPrintData()
             Call MakePrintData()
+            If dTempName = "" Then Exit Sub
             If dPMode < 2 Then
                 Call PrintData(dPMode, False)
             Else
@@ -1454,8 +1461,8 @@ Error_Handler:
         objBook = objBooks.Open(dTempName)
         objSheets = objBook.Worksheets
         objSheet = objSheets(1)
-        ' From here on, a failure also quits Excel, because the application object exists by this
-        ' point.
+        ' A failure before or after this point reaches the same handler, which quits Excel once the
+        ' application object exists.
         On Error GoTo ExcelError
         If pView = 1 Then
             'プレビュー
@@ -1498,8 +1505,6 @@ Error_Handler:
 
 
 ExcelError:
-        objApp.Quit()
-        Call MRComObject(objApp)
 ErrHandle:
         If pView = 1 Then
             'プレビュー
@@ -1507,6 +1512,15 @@ ErrHandle:
         Else
             ShowErrorMessageException("印刷時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
 
+        End If
+
+        If objApp IsNot Nothing Then
+            Call MRComObject(objSheet)
+            Call MRComObject(objSheets)
+            Call MRComObject(objBook)
+            Call MRComObject(objBooks)
+            objApp.Quit()
+            Call MRComObject(objApp)
         End If
 
         On Error GoTo 0
