@@ -306,10 +306,10 @@ Partial Public Class frm振込データ出力
                 wSQL = wSQL & " AND (a.[口座情報登録日] >= " & CDB.To日付型(d開始日) & " AND a.[口座情報登録日] <= " & CDB.To日付型(d終了日) & ")"
                 wSQL = wSQL & " AND b.削除フラグ = 0"
                 If wIndex2 = 1 Then
-                    ' Repeating the join keys in WHERE drops pass 1 rows that have no bank master
-                    ' match, even though the join is LEFT.
-                    wSQL = wSQL & " AND b.金融機関コード = CAST(c.銀行コード AS smallint)"
-                    wSQL = wSQL & " AND b.支店コード = CAST(c.支店コード AS int)"
+                    ' The join keys repeated in WHERE still keep pass 1 rows that have no bank
+                    ' master match, as the join is LEFT.
+                    wSQL = wSQL & " AND (c.銀行コード IS NULL OR b.金融機関コード = CAST(c.銀行コード AS smallint))"
+                    wSQL = wSQL & " AND (c.銀行コード IS NULL OR b.支店コード = CAST(c.支店コード AS int))"
                 End If
 
                 ' 富士宮市 sorts by 審査日時. Every other municipality sorts by 口座情報登録日.
