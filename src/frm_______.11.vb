@@ -135,8 +135,12 @@ Partial Public Class frm振込データ出力
                         str = str & "00" & dFurikomiData(i).総合口座番号.Substring(0, 5)
                     End If
 
-                    str = str & dFurikomiData(i).氏名.Substring(0, 30)
-                    str = str & Space(30 - Len(dFurikomiData(i).氏名.Substring(0, 30).Trim))
+                    If Len(dFurikomiData(i).氏名) > 30 Then
+                        str = str & dFurikomiData(i).氏名.Substring(0, 30)
+                    Else
+                        str = str & dFurikomiData(i).氏名
+                        str = str & Space(30 - Len(dFurikomiData(i).氏名))
+                    End If
                     ' Left-pads the amount with zeros to 10 digits, so 12345 becomes "0000012345".
                     ' An amount of 10 or more digits gets no padding.
                     For k = 1 To 10 - Len(CStr(dFurikomiData(i).給付額計))
@@ -475,7 +479,7 @@ Partial Public Class frm振込データ出力
                     Next
                     str = str & dFurikomiData(i).給付額計
                     str = str & Space(1)
-                    ERRValueName = "バーコード"
+                    ElementName = "バーコード"
                     Select Case dJititaiData.市区町村名
                         Case "佐倉市", "市川市", "船橋市"
                             str = str & (dFurikomiData(i).バーコード & Space(20)).Substring(0, 20)
