@@ -44,15 +44,19 @@ Public Class frm申請勧奨通知書
         Public 本世帯コード As Int64
         Public ソート As String
         ''' <summary>
-        ''' A Nothing key on this side sorts after the other. ソート stays Nothing when no person row
+        ''' A Nothing key sorts after any other key, and two Nothing keys are equal. ソート stays Nothing when no person row
         ''' matched the household's 代表者番号. Keys go through String.CompareTo, which is
         ''' culture-sensitive, and Array.Sort does not keep equal keys in their original order.
         ''' </summary>
         Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+            Dim other As String = DirectCast(obj, PRINT_DATA).ソート
             If Me.ソート Is Nothing Then
-                Return 1
+                Return If(other Is Nothing, 0, 1)
             End If
-            Return Me.ソート.CompareTo(DirectCast(obj, PRINT_DATA).ソート)
+            If other Is Nothing Then
+                Return -1
+            End If
+            Return Me.ソート.CompareTo(other)
         End Function
 	End Structure
 
@@ -1032,10 +1036,11 @@ Public Class frm申請勧奨通知書
                     dPrintData(I).生年月日(param) = C日付.和暦変換(dKojinData(ii).生年月日, "gy年M月d日")
 
                     '給付額区分
-                    dPrintData(I).給付額(param) = 給付金区分Info(dKojinData(ii).定額給付額区分).区分名称
+                    Dim kubun As Integer = If(gSystemMode = 0, dKojinData(ii).定額給付額区分, dKojinData(ii).子育て給付金フラグ)
+                    dPrintData(I).給付額(param) = 給付金区分Info(kubun).区分名称
 
                     '給付額計
-                    kiso = kiso + 給付金区分Info(dKojinData(ii).定額給付額区分).区分金額 '計算する
+                    kiso = kiso + 給付金区分Info(kubun).区分金額 '計算する
                     '基準額計
                     hou = hou + 給付金区分Info(1).区分金額 '計算する
 
@@ -1067,6 +1072,7 @@ Public Class frm申請勧奨通知書
 	''' </summary>
 	Private Function SetPrintData(ByVal pFlg As String, ByVal pPrint As String) As Boolean
 
+		Dim blnTrans As Boolean = False
 		Try
 			Dim pPath As String
 			Dim strSQL As String = ""
@@ -1099,10 +1105,13 @@ Public Class frm申請勧奨通知書
 			' The 設定 row is committed on its own. The notice rows go in one transaction that is
 			' rolled back on any error.
 			gConElect.BeginTrans()
+			blnTrans = True
 			gConElect.Execute(strSQL & ";")
 			gConElect.CommitTrans()
+			blnTrans = False
 
 			gConElect.BeginTrans()
+			blnTrans = True
 
             For cou3 = 0 To UBound(dPrintData)
 
@@ -1150,6 +1159,7 @@ Public Class frm申請勧奨通知書
             Next cou3
 
 			gConElect.CommitTrans()
+			blnTrans = False
 
 			CloseDataBase()
 
@@ -1158,7 +1168,9 @@ Public Class frm申請勧奨通知書
 
 		Catch ex As Exception
 			Me.ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ex.Message, cTitle, MessageBoxIcon.Error)
-			gConElect.RollbackTrans()
+			If blnTrans Then
+				gConElect.RollbackTrans()
+			End If
 			Return False
 		Finally
 			CloseDataBase()
@@ -1583,6 +1595,10 @@ Public Class frm申請勧奨通知書
             mobjRecordSet = Nothing
         Else
             ErrorMSG = "給付金区分情報が取得できませんでした"
+            Me.ShowErrorMessageException(ErrorMSG, Me.mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            Me.cmdPrint.Enabled = False
+            Me.cmdPreview.Enabled = False
+            Me.chkCSV.Enabled = False
             ' Returning here skips the font and jurisdiction reads, so dJititaiData stays empty.
             Return
         End If
@@ -1658,6 +1674,10 @@ Public Class frm申請勧奨通知書
             End With
         Else
             ErrorMSG = "自治体情報が取得できませんでした"
+            Me.ShowErrorMessageException(ErrorMSG, Me.mstrエラー内容, cTitle, MessageBoxIcon.Error)
+            Me.cmdPrint.Enabled = False
+            Me.cmdPreview.Enabled = False
+            Me.chkCSV.Enabled = False
             Exit Sub
         End If
 
@@ -1685,6 +1705,7 @@ Public Class frm申請勧奨通知書
         status = gobjDB.DbBeginTrans()
         If status = False Then
             Me.ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "送付日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         Me.job_bar.Value = 0
@@ -1719,6 +1740,8 @@ Public Class frm申請勧奨通知書
             status = gobjHistory.BatchTargetSaveProvision(gSystemMode, dKyuufuData(cou).国籍区分, dKyuufuData(cou).世帯コード, HistoryAction.UPDATE)
             If status = False Then
                 Me.ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "送付日登録", MessageBoxIcon.Error)
+                sb.Length = 0
+                Exit For
             End If
 
             '200件毎にSQLを発行
