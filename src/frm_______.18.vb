@@ -106,7 +106,7 @@ Public Class frm未発送一括更新
 
         ' Reached when the begin, any row, or the commit failed.
         If Not blnRet Then
-            blnRet = gobjDB.DbRollbackTrans()
+            Call gobjDB.DbRollbackTrans()
         End If
 
         SetWait(False, False)
