@@ -38,6 +38,7 @@ Partial Public Class frmメインメニュー
             cmd再発行一括.Enabled = False
             cmd画像受付.Enabled = False
             cmd受付日等修正一括.Enabled = False
+            cmdオンライン給付一括.Enabled = False
 
             cmd住基口座データ取り込み.Enabled = False
             cmd給付情報作成.Enabled = False
