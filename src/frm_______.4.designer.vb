@@ -191,7 +191,7 @@ Partial Class frm振込データ出力
         Me.txt出力件数.ForeColor = System.Drawing.Color.FromArgb(CType(CType(11, Byte), Integer), CType(CType(35, Byte), Integer), CType(CType(69, Byte), Integer))
         Me.txt出力件数.ImeMode = System.Windows.Forms.ImeMode.Disable
         Me.txt出力件数.Location = New System.Drawing.Point(162, 287)
-        Me.txt出力件数.MaxLength = 5
+        Me.txt出力件数.MaxLength = 6
         Me.txt出力件数.Name = "txt出力件数"
         Me.txt出力件数.Size = New System.Drawing.Size(59, 23)
         Me.txt出力件数.TabIndex = 218
