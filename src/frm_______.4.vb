@@ -194,6 +194,9 @@ Partial Public Class frm交付決定書印刷
                     ' This keeps the same numbering as the screen branch, for example type 3 gives
                     ' 2, matching optType3, and type 1 gives 0.
                     d支給 = p支給区分 - 1
+                    If p支給区分 = 2 Then
+                        d支給 = 0
+                    End If
                     bMeisai = True
                 End If
 
@@ -317,7 +320,15 @@ Partial Public Class frm交付決定書印刷
                 End If
 
                 If dTest = False Then
-                    SetDate(Mode2)
+                    Select Case dレイアウト
+                        Case 3
+                            If (chk1_5.Checked) Then
+                                SetDate_不交付()
+                            End If
+
+                        Case Else
+                            SetDate(Mode2)
+                    End Select
                 End If
 
                 ShowInformationMessage("印刷用データ出力が終了しました", cTitle)
