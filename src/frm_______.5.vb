@@ -1067,6 +1067,7 @@ Partial Public Class frm交付決定書印刷
             Else
                 ShowErrorMessageException("印刷情報取得時にエラーが発生しました", ex.Message, cTitle, MessageBoxIcon.Error)
             End If
+            If mobjRecordSet IsNot Nothing AndAlso mobjRecordSet.State = ADODB.ObjectStateEnum.adStateOpen Then mobjRecordSet.Close()
             Return False
         End Try
     End Function
