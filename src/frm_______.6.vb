@@ -94,7 +94,9 @@ Partial Public Class frm交付決定書印刷
                 End If
             End If
             ' Needs at least seven characters. For example, "1234567" becomes "123-4567".
-            dPrintData(i).郵便番号 = dPrintData(i).郵便番号.Substring(0, 3) + "-" + dPrintData(i).郵便番号.Substring(3, 4)
+            If Len(dPrintData(i).郵便番号) >= 7 Then
+                dPrintData(i).郵便番号 = dPrintData(i).郵便番号.Substring(0, 3) + "-" + dPrintData(i).郵便番号.Substring(3, 4)
+            End If
             ' A non-blank delivery name takes priority over the holder name. Names over 40
             ' characters split 20/20/rest. The CSV field always keeps the unsplit name.
             If dKyuufuData(i).送付先氏名.Trim().Length > 0 Then
@@ -138,7 +140,7 @@ Partial Public Class frm交付決定書印刷
 
             End If
             ' For example, 1234567 becomes "1,234,567円".
-            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,###") + "円"
+            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,##0") + "円"
             dPrintData(i).口座名義人 = dKyuufuData(i).口座名義人カナ
             ' Bank and branch names are filled only for notice types 1 and 4.
             If (optType1.Checked = True) Or (optType4.Checked = True) Then
