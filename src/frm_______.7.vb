@@ -184,6 +184,7 @@ Partial Public Class frm交付決定書印刷
 conErr:
         Me.ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", Err.Number, cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         Return False
 
@@ -388,6 +389,9 @@ conErr:
                     Exit Sub
                 End If
 
+            Else
+                Me.ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "支給通知書発送日登録", MessageBoxIcon.Error)
+                Exit Sub
             End If
 
             If mTrancStart Then
