@@ -100,7 +100,7 @@ Partial Public Class frm振込データ出力
             Exit Sub
         End If
 
-        If CInt(txt出力件数.Text.Trim) = 0 Then
+        If CInt(txt出力件数.Text.Trim) <= 0 Then
             Me.ShowErrorMessageCommon("出力件数は０以上を入力してください", cTitle, MessageBoxIcon.Hand)
             Exit Sub
         End If
@@ -217,7 +217,7 @@ Partial Public Class frm振込データ出力
             Exit Sub
         End If
 
-        If CInt(txt出力件数.Text.Trim) = 0 Then
+        If CInt(txt出力件数.Text.Trim) <= 0 Then
             Me.ShowErrorMessageCommon("出力件数は０以上を入力してください", cTitle, MessageBoxIcon.Hand)
             Exit Sub
         End If

@@ -42,7 +42,7 @@ Partial Public Class frm振込データ出力
         End If
         ' Both blank checks come before CInt, so empty text never reaches the conversion. The
         ' accepted count range is 1 to 100000.
-        If CInt(txt出力件数.Text.Trim) = 0 Then
+        If CInt(txt出力件数.Text.Trim) <= 0 Then
             ShowErrorMessageCommon("最大出力件数は1～100000の間で設定してください", cTitle)
             Exit Sub
         End If
