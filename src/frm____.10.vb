@@ -387,9 +387,10 @@ Partial Public Class frm個別受付
 
             ' Setting is below Shown. This keeps EditControl_Changed and the other guarded
             ' handlers from marking the form Edited while the person's values are filled in.
+            Dim keepFormState As FormState = mFormState
             mFormState = FormState.Setting
             showPersonData(selectedRow.Index)
-            mFormState = FormState.Shown
+            mFormState = keepFormState
 
         End If
     End Sub

@@ -166,10 +166,11 @@ Partial Public Class frm給付情報個別修正
         ' converts to False and is ignored.
         If (objRow IsNot Nothing AndAlso CBool(objRow.Tag) = True) Then
             ' mFormState stays at Setting while showPersonData fills the person's controls, and
-            ' returns to Shown afterwards.
+            ' returns to its previous value afterwards.
+            Dim keepFormState As FormState = mFormState
             mFormState = FormState.Setting
             showPersonData(objRow.Index)
-            mFormState = FormState.Shown
+            mFormState = keepFormState
         End If
     End Sub
 
