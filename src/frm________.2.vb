@@ -166,10 +166,12 @@ Partial Public Class frm口座情報取り込み
 		With obj振込管理
 			.国籍区分 = C選挙人台帳管理.国籍区分enum.未設定
 			.種別コード = mSystemMode
-			blnRtn = .口座データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
+			If blnRtn Then
+				blnRtn = .口座データ存在チェック(mbln名簿閲覧ＤＢ内名簿データあり)
 
-			If Not blnRtn Then
-				strメッセージ = .エラー内容
+				If Not blnRtn Then
+					strメッセージ = .エラー内容
+				End If
 			End If
 		End With
 
@@ -771,7 +773,7 @@ Partial Public Class frm口座情報取り込み
 
 		End With
 
-		blnRtn = False
+		blnRtn = True
 
 		blnエラー住所１ = False
 
