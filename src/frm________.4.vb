@@ -112,6 +112,7 @@ Public Class frm送付書転送日登録
         If Not ret Then
             '失敗メッセージを表示
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, cTitle, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         'SQL文作成
