@@ -416,7 +416,7 @@ Partial Public Class frm受付一括系ベース
     ''' <remarks></remarks>
     Private Sub rdoSearchWay_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If mObjInputKeyHeader IsNot Nothing AndAlso mObjSearchWay IsNot Nothing Then
-            For iIdx As Integer = 0 To mObjSearchWay.Length
+            For iIdx As Integer = 0 To mObjSearchWay.Length - 1
                 If mObjSearchWay(iIdx).Checked Then
                     ' The label shows the SearchWay name whose value equals the checked button's
                     ' index.
@@ -1260,7 +1260,7 @@ Partial Public Class frm受付一括系ベース
         End If
 
         If Not bolSuccess Then
-            bolSuccess = gobjDB.DbRollbackTrans()
+            gobjDB.DbRollbackTrans()
         End If
 
         ' The same isSearch False as the lock call is passed, so the overlay is removed.
@@ -1851,6 +1851,9 @@ Partial Public Class frm受付一括系ベース
 
                 Dim strValue As String = Nothing
                 iSearchCount = Me.searchData(SearchWay.バーコード, strSearchValues, strSearchValueCount, strValue, True, IsUseAutoSearchSkipData)
+                If iSearchCount > 0 Then
+                    strCount += iSearchCount
+                End If
                 RefreshWaitText(True, strCount, True)
             End If
 
@@ -2271,7 +2274,7 @@ Partial Public Class frm受付一括系ベース
                 Loop
 
                 ' 最後にデータがある場合、追加前チェックとデータの整理を行う
-                bolIsEnable = Me.searchDataUsableFamily(infValue, intSearchWay, isAutoSearch)
+                bolIsEnable = infValue IsNot Nothing AndAlso Me.searchDataUsableFamily(infValue, intSearchWay, isAutoSearch)
 
                 ' The last household has no following row to close it, so it gets the same checks
                 ' here once after the loop, in the same order: state check, person arrays, then
@@ -2407,7 +2410,7 @@ Partial Public Class frm受付一括系ベース
 
                 Else
 
-                    Array.Sort(strBarcodes)
+                    Array.Sort(lngPersonNumbers)
                     strSQL += " AND(d.[代表者番号] BETWEEN " & lngPersonNumbers(0).ToString() & " AND " & lngPersonNumbers(lngPersonNumbers.Length - 1).ToString() & ")"
 
                 End If
