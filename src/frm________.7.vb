@@ -1400,6 +1400,7 @@ Public Class frm受付系画面ベース
                 Return False
         End Select
         bolResult = True
+        cmbTarget.DataSource = Nothing
         cmbTarget.Items.Clear()
         dscatResult = New ArrayList
         Select Case intKind
