@@ -176,6 +176,7 @@ Partial Public Class frm振込データ出力
         ret = gobjDB.DbBeginTrans
         If ret = False Then
             Call ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "振込み日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         For intCounter = 0 To UBound(dFurikomiData)
@@ -196,6 +197,7 @@ Partial Public Class frm振込データ出力
             ret = gobjDB.DbExecute(strSQL, 60)
             If ret = False Then
                 Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, "振込み日登録", MessageBoxIcon.Error)
+                Exit For
             End If
 
             ' A history target is registered only after its UPDATE succeeds.
@@ -204,6 +206,7 @@ Partial Public Class frm振込データ出力
                 ret = gobjHistory.BatchTargetSaveProvision(gSystemMode, Me.dFurikomiData(intCounter).国籍区分, Me.dFurikomiData(intCounter).世帯コード, HistoryAction.UPDATE)
                 If ret = False Then
                     Call ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "振込み日登録", MessageBoxIcon.Error)
+                    Exit For
                 End If
             End If
 
@@ -394,8 +397,8 @@ Partial Public Class frm振込データ出力
 
             Next i
 
-            ' After the loop, i is one past the last index. With 30 records the box covers A1:P32.
-            .Cell("A1:P" & i + Cnt).Attr.Box(xlBoxType.xlLineThin, xlLineStyle.xlSolid)
+            ' After the loop, i is one past the last index. With 30 records the box covers A1:P31.
+            .Cell("A1:P" & i + Cnt - 1).Attr.Box(xlBoxType.xlLineThin, xlLineStyle.xlSolid)
 
             .CloseBook(True)
             .Dispose()
