@@ -371,7 +371,7 @@ Public Class frm組戻し通知書
                 Do Until .EOF
                     lngRtn = UBound(dKyuufuData) + 1
                     'ワークサイズ確認
-                    If lngRtn > 1000 Then
+                    If lngRtn >= 1000 Then
                         Me.ShowInformationMessage("印刷対象世帯数が1000件を越えました。" & vbNewLine & "該当世帯の最初の1000件分を出力します。", cTitle)
                         Exit Do
                     End If
@@ -612,11 +612,13 @@ Public Class frm組戻し通知書
                                 dPrintData(ii).住所2 = dKojinData(jj).住所１.Substring(20)
                             Else
                                 dPrintData(ii).住所1 = dKojinData(jj).住所１
+                                dPrintData(ii).住所2 = ""
                             End If
                             If Len(dKojinData(jj).住所２) > 20 Then
                                 dPrintData(ii).住所3 = dKojinData(jj).住所２.Substring(0, 20)
                                 dPrintData(ii).住所4 = dKojinData(jj).住所２.Substring(20)
                             Else
+                                dPrintData(ii).住所3 = ""
                                 dPrintData(ii).住所4 = dKojinData(jj).住所２
                             End If
                             ' "1234567" becomes "123-4567". This needs at least seven characters,
@@ -644,15 +646,17 @@ Public Class frm組戻し通知書
                             ' Non-representatives take the next free slot.
                             li給付額Pos = li続柄Pos
                         End If
-                        .氏名(li給付額Pos) = dKojinData(jj).氏名
-                        .続柄(li給付額Pos) = dKojinData(jj).続柄名
+                        If li給付額Pos >= 0 Then
+                            .氏名(li給付額Pos) = dKojinData(jj).氏名
+                            .続柄(li給付額Pos) = dKojinData(jj).続柄名
+                        End If
                         ' Only members with 返金フラグ = 1 get an amount on the notice and count toward
                         ' the totals. Other members are still listed with name and relation.
                         If dKojinData(jj).返金フラグ = 1 Then
                             ' 給付金区分Info is indexed by array position. That position equals 給付額区分
                             ' only while the キー１ values loaded at form load run 0, 1, 2 … without
                             ' gaps.
-                            .給付額(li給付額Pos) = 給付金区分Info(dKojinData(jj).給付額区分).区分名称
+                            If li給付額Pos >= 0 Then .給付額(li給付額Pos) = 給付金区分Info(dKojinData(jj).給付額区分).区分名称
                             ll給付金Amount = ll給付金Amount + 給付金区分Info(dKojinData(jj).給付額区分).区分金額
                             ' The base amount adds 区分1's amount once per refunded member. For
                             ' example, two refunded members at 15,000 each with 区分1 at 10,000 give
@@ -755,6 +759,7 @@ Public Class frm組戻し通知書
 E_Rtn:
         Me.ShowErrorMessageException("印刷情報設定時(MDB)にエラーが発生しました", ErrorToString(Err.Number), cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         Return False
     End Function
@@ -841,6 +846,9 @@ E_Rtn:
             End With
         Else
             ErrorMSG = "給付金区分情報が取得できませんでした"
+            Me.ShowErrorMessageCommon(ErrorMSG, cTitle, MessageBoxIcon.Error)
+            Me.cmdPreview.Enabled = False
+            Me.cmdPrint.Enabled = False
             Exit Sub
         End If
         ' The report font comes from 項目名 種別 62, キー1 1. If several rows match, the last one wins,
@@ -871,6 +879,7 @@ E_Rtn:
         result = gobjDB.DbBeginTrans()
         If Not result Then
             Me.ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "振込み日登録", MessageBoxIcon.Error)
+            Exit Sub
         End If
         For i = 0 To UBound(dKyuufuData)
             strSQLWORK = ""
@@ -897,6 +906,7 @@ E_Rtn:
                     Me.ShowErrorMessageDB("登録中にエラーが発生しました。", gobjHistory.ErrorMessage, "振込み日登録", MessageBoxIcon.Error)
                 End If
             End If
+            If Not result Then Exit For
         Next
         If result Then
             'bat履歴保存
