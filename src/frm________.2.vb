@@ -1340,9 +1340,11 @@ Partial Public Class frm口座情報取り込み
 					' The file is closed whatever the loop result.
 					.Close()
 
-					mfrm取込データ参照.状態 = frm取込データ参照.状態enum.処理終了
+					If Not (mfrm取込データ参照 Is Nothing) Then
+						mfrm取込データ参照.状態 = frm取込データ参照.状態enum.処理終了
 
-					strメッセージ_取り込みデータ = mfrm取込データ参照.エラーメッセージ()
+						strメッセージ_取り込みデータ = mfrm取込データ参照.エラーメッセージ()
+					End If
 				End If
 			End With
 
@@ -1479,7 +1481,7 @@ Partial Public Class frm口座情報取り込み
 				int総数 = int総数 + 1
 
 				'進捗 データ件数と進捗バーを更新
-				mfrm取込データ参照.読み込み件数表示(int総数)
+				If Not (mfrm取込データ参照 Is Nothing) Then mfrm取込データ参照.読み込み件数表示(int総数)
 
 				'１０００件毎に処理時間を記録
 				If int総数 Mod 1000 = 1 Then
@@ -1591,7 +1593,7 @@ Partial Public Class frm口座情報取り込み
 						If chk正常データ表示.Checked Then
 							'データ参照画面を格納
 							'表示されている場合は、表示する
-							mfrm取込データ参照.取込データ表示(True, blnDataValid, int総数, str取込ログメッセージ, strD, cstaエラー, str正常メッセージ)
+							If Not (mfrm取込データ参照 Is Nothing) Then mfrm取込データ参照.取込データ表示(True, blnDataValid, int総数, str取込ログメッセージ, strD, cstaエラー, str正常メッセージ)
 						End If
 					Else
 						int異常数 = int異常数 + 1
@@ -1603,13 +1605,13 @@ Partial Public Class frm口座情報取り込み
 
 							'データ参照画面を格納
 							'表示されている場合は、表示する
-							mfrm取込データ参照.取込データ表示(chk異常データ表示.Checked, blnDataValid, int総数, str取込ログメッセージ, strD, cstaエラー, str正常メッセージ)
+							If Not (mfrm取込データ参照 Is Nothing) Then mfrm取込データ参照.取込データ表示(chk異常データ表示.Checked, blnDataValid, int総数, str取込ログメッセージ, strD, cstaエラー, str正常メッセージ)
 						End If
 					End If
 
 					'エラーデータ件数を更新
 					'データベース更新に失敗した件数を異常として渡す
-					mfrm取込データ参照.エラー件数表示(int正常数, int異常数, int異常F数)
+					If Not (mfrm取込データ参照 Is Nothing) Then mfrm取込データ参照.エラー件数表示(int正常数, int異常数, int異常F数)
 
 					'取り込みステータスのチェック
 					'取り込みエラーの判定

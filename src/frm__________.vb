@@ -164,9 +164,8 @@ Public Class frmホストデータ取り込み
         'ホスト項目設定管理クラスの作成及び初期設定
         Me.mobj項目設定管理 = New Cホスト項目設定管理(False, False)
         With Me.mobj項目設定管理
-            blnRet = .初期設定()
-
-            If blnRet = False Then
+            If .初期設定() = False Then
+                blnRet = False
                 strメッセージ = .エラー内容
 
             End If
@@ -184,9 +183,8 @@ Public Class frmホストデータ取り込み
         obj選挙人台帳管理 = New C選挙人台帳管理
         With obj選挙人台帳管理
             .国籍区分 = Me.mint国籍区分
-            blnRet = .名簿閲覧ＤＢ台帳データ存在チェック(Me.mbln名簿閲覧ＤＢ内名簿データあり)
-
-            If blnRet = False Then
+            If .名簿閲覧ＤＢ台帳データ存在チェック(Me.mbln名簿閲覧ＤＢ内名簿データあり) = False Then
+                blnRet = False
                 strメッセージ = .エラー内容
 
             End If
@@ -747,7 +745,7 @@ EndProc:
                     ' format code here.
                     st項目設定なし.str型 = mobjホストデータ管理.日付形式データ(CInt(Me.elt設定(col.型, lngRow).Value)).日付形式
                 Else
-                    st項目設定なし.str型 = Me.elt設定(col.幅, lngRow).Text
+                    st項目設定なし.str型 = Me.elt設定(col.型, lngRow).Text
                 End If
 
                 st項目設定なし.str幅 = Me.elt設定(col.幅, lngRow).Text
@@ -1200,8 +1198,10 @@ EndProc:
             .Close()
 
             '読み込み結果表示更新
-            Me.mfrm取込データ参照.状態 = frm取込データ参照.状態enum.処理終了
-            strメッセージ_取り込みデータ = Me.mfrm取込データ参照.エラーメッセージ()
+            If Me.mfrm取込データ参照 IsNot Nothing Then
+                Me.mfrm取込データ参照.状態 = frm取込データ参照.状態enum.処理終了
+                strメッセージ_取り込みデータ = Me.mfrm取込データ参照.エラーメッセージ()
+            End If
         End With
 
         '名簿閲覧ＤＢの更新
@@ -1350,7 +1350,7 @@ ErrProc:
                 lng読込件数 = lng読込件数 + 1
 
                 '件数表示更新
-                Me.mfrm取込データ参照.読み込み件数表示(lng読込件数)
+                If Me.mfrm取込データ参照 IsNot Nothing Then Me.mfrm取込データ参照.読み込み件数表示(lng読込件数)
                 ' Timing checkpoint at records 1, 1001, 2001 and so on.
                 If lng読込件数 Mod 1000 = 1 Then
                     処理時間(strKey, lng読込件数.ToString & " 行目読み込み開始")
@@ -1421,7 +1421,7 @@ EndOfData:
                     If blnＤＢ登録 = True Then
                         lng正常件数 = lng正常件数 + 1
                         If Me.chk正常データ表示.Checked Then
-                            mfrm取込データ参照.取込データ表示(True, blnＤＢ登録_Try, lng読込件数, strエラー, strファイルアイテム, stヘッダ項目, strエラーメッセージ)
+                            If mfrm取込データ参照 IsNot Nothing Then mfrm取込データ参照.取込データ表示(True, blnＤＢ登録_Try, lng読込件数, strエラー, strファイルアイテム, stヘッダ項目, strエラーメッセージ)
                         End If
                     Else
                         lng異常件数 = lng異常件数 + 1
@@ -1429,12 +1429,12 @@ EndOfData:
                             lng台帳未更新件数 = lng台帳未更新件数 + 1
                         End If
                         If blnテキスト登録 = True Then
-                            mfrm取込データ参照.取込データ表示(Me.chk異常データ表示.Checked, blnＤＢ登録_Try, lng読込件数, strエラー, strファイルアイテム, stヘッダ項目, strエラーメッセージ)
+                            If mfrm取込データ参照 IsNot Nothing Then mfrm取込データ参照.取込データ表示(Me.chk異常データ表示.Checked, blnＤＢ登録_Try, lng読込件数, strエラー, strファイルアイテム, stヘッダ項目, strエラーメッセージ)
                         End If
                     End If
 
                     'エラー件数表示更新
-                    Me.mfrm取込データ参照.エラー件数表示(lng正常件数, lng異常件数, lng台帳未更新件数)
+                    If Me.mfrm取込データ参照 IsNot Nothing Then Me.mfrm取込データ参照.エラー件数表示(lng正常件数, lng異常件数, lng台帳未更新件数)
 
                     ' Import_Compulsory "1" or "2" continues past bad records. Any other value
                     ' stops at the first one and returns False, which also applies to the trial.
@@ -1661,7 +1661,8 @@ EndOfData:
         End If
 
         If Not success Then
-            success = gobjDB.DbRollbackTrans
+            gobjDB.DbRollbackTrans()
+            メッセージ表示_エラー(errmsg, "")
         End If
 
         System.Windows.Forms.Application.DoEvents()
@@ -1728,6 +1729,7 @@ EndOfData:
             errmsg = "メモ情報の登録準備中にエラーが発生しました。"
             errmsg = メッセージ編集(errmsg, gobjDB.エラー内容)
             Rs = Nothing
+            メッセージ表示_エラー(errmsg, "")
             Return False
         End If
 
@@ -1758,6 +1760,7 @@ EndOfData:
 
         If Not success Then
             pMemoData = False
+            メッセージ表示_エラー(errmsg, "")
         End If
 
         Return success
