@@ -608,7 +608,7 @@ Partial Public Class frm名簿データ個別更新ベース
         ' controls and change visibility.
         pContainer.SuspendLayout()
 
-        For Each pControl As Control In pContainer.Controls
+        For Each pControl As Control In New ArrayList(pContainer.Controls)
             If TypeOf pControl Is TextBox Then
                 Me.SetReadOnlyForTextBox(CType(pControl, TextBox), bolReadOnly)
             ElseIf TypeOf pControl Is TextBoxNumber Then
