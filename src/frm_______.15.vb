@@ -430,6 +430,7 @@ Public Class frm宛名ラベル印刷
 ErrHandle:
         ShowErrorMessageException("印刷情報書込時(MDB)にエラーが発生しました", ErrorToString(Err.Number), cTitle, MessageBoxIcon.Error)
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         Return False
     End Function

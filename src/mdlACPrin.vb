@@ -279,6 +279,7 @@ Module mdlACPrin
 Err_SetPrintSetting:
 
         メッセージ表示_エラー("印刷情報設定時(MDB)にエラーが発生しました" & vbCrLf & ErrorToString(Err.Number), pTitle)
+        CloseDataBase()
 
         On Error GoTo 0
         Return False
@@ -471,6 +472,7 @@ Err_SetPrintSetting:
 Err_PrintSendLabel:
         メッセージ表示_エラー("印刷情報書込時(MDB)にエラーが発生しました" & vbCrLf & ErrorToString(Err.Number), "申請書ラベル印刷")
         gConElect.RollbackTrans()
+        CloseDataBase()
         On Error GoTo 0
         Return False
     End Function
