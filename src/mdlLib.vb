@@ -90,11 +90,11 @@ Module mdlLib
 			'年月日を示す数字以外（MTHS・和暦明治～平成）は、西暦年を設定
 			Select Case str年月日(0)
 				' Only when the first non-digit is at index 3 or earlier: the leading digit 1-4
-				' becomes T, M, S or H. Any other first character is left as is.
+				' becomes M, T, S or H. Any other first character is left as is.
 				Case "1"c
-					str年月日 = "T" & str年月日.Substring(1)
-				Case "2"c
 					str年月日 = "M" & str年月日.Substring(1)
+				Case "2"c
+					str年月日 = "T" & str年月日.Substring(1)
 				Case "3"c
 					str年月日 = "S" & str年月日.Substring(1)
 				Case "4"c
@@ -308,15 +308,18 @@ Module mdlLib
 
 		lngRet = WNetAddConnection2(WNRes, pstrPWD, pstrUID, 0)
 
-		' Only 0 shows a message of success. 1219 is passed over silently, and any other code
-		' shows a warning.
+		' Only 0 shows a message of success. 1219 (already connected) is passed over silently and
+		' returned as 0, and any other code shows a warning and is returned.
 		If lngRet = 0 Then
 			メッセージ表示_情報("サーバのフォルダに接続できました。")
 		ElseIf lngRet = 1219 Then
 			'すでに接続している。。　おかしなユーザーID・パスワードだったらここが問題。
+			lngRet = 0
 		Else
 			メッセージ表示_警告("サーバのフォルダに接続できませんでした。")
 		End If
+
+		ConnectSrv = lngRet
 
 	End Function
 
