@@ -403,4 +403,35 @@ Public Class DataLinkTests
         End Try
     End Sub
 
+    ' 口座データ取り込み: a line that ends before its last column (the 名義人) takes no value from the
+    ' line before it; both households are checked OK (状態フラグ 5) and removed afterwards.
+    <Fact>
+    Public Sub 口座データ取り込み_gives_a_short_line_no_holder_name_of_the_line_before()
+        TestProgram.Start()
+        Dim households As Long() = {999237021, 999237022}
+        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
+        For Each one In households
+            Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
+                                         " VALUES (0,0,?,?,?,?,5,0,1,15000);", 60, one, one, one.ToString, one), gobjDB.エラー内容)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllLines(file, {"999237021,0001,001,1,1234567,,,,ﾃｽﾄ ｲﾁ", "999237022,0001,001,1,7654321"}, Text.Encoding.UTF8)
+        Try
+            Use(New frm口座情報取り込み(C選挙人台帳管理.国籍区分enum.日本人),
+                Sub(screen)
+                    screen.txtデータファイル.Text = file
+                    screen.cmd取り込み.PerformClick()
+                    Application.OpenForms.OfType(Of frm取込データ参照)().Single().Close()
+                End Sub)
+            Dim where As String = " FROM " & gobjDBRelate.TableAccept("振込情報") & " WHERE [種別コード]=0 AND [世帯コード]="
+            Assert.Equal(7654321L, CLng(ReadValue("SELECT [口座番号]" & where & households(1) & ";")))
+            Assert.Equal("", If(TryCast(ReadValue("SELECT [口座名義人カナ]" & where & households(1) & ";"), String), ""))
+        Finally
+            IO.File.Delete(file)
+            For Each table In {"定額給付情報", "振込情報", "受付処理履歴_給付情報", "受付処理履歴_振込情報"}
+                Execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード] IN (" & String.Join(",", households) & ");")
+            Next
+        End Try
+    End Sub
+
 End Class
