@@ -114,6 +114,17 @@ Public Class 個別受付Tests
     End Sub
 
     <Fact>
+    Public Sub Accept_of_a_member_checked_代理人申請_saves_the_application()
+        Using form As Screen = searchHousehold()
+            form.chkDeputyApply.Checked = True
+            form.txtAcceptDate.Text = "2024/04/01"
+            form.Accept()
+            Assert.Equal(ProgressCode.受付P, form.Progress)
+        End Using
+        Assert.Equal("4", household("状態フラグ"))
+    End Sub
+
+    <Fact>
     Public Sub Accept_without_a_date_is_refused_and_saves_nothing()
         Using form As Screen = searchHousehold()
             form.txtAcceptDate.Text = String.Empty
