@@ -290,6 +290,26 @@ Public Class 状況履歴Tests
     End Sub
 
     <Fact>
+    Public Sub 処理履歴参照_clears_the_earlier_history_when_the_next_search_finds_nothing()
+        addHousehold(FAMILY + 3, 1, "")
+        Assert.True(gobjHistory.InsertHistoryProvision(0, FAMILY + 3, HistoryAction.INSERT), gobjHistory.ErrorMessage)
+        Using form As New frm履歴情報
+            form.Show()
+            Application.DoEvents()
+            form.txtBarcode.Text = barcodeOf(FAMILY + 3)
+            CallPrivate(form, "doSearch", True)
+            Assert.Equal(1, form.dgvHistory.RowCount)
+            ' A barcode that no household has: the earlier household's rows go, and Excel出力 with them.
+            form.txtBarcode.Text = barcodeOf(FAMILY + 9)
+            CallPrivate(form, "doSearch", True)
+            Assert.Equal(0, form.dgvHistory.RowCount)
+            Assert.False(form.btnExcel.Enabled)
+            form.Close()
+        End Using
+        Assert.Equal({"該当する情報がありません。"}, mMessages.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub 詳細検索_finds_the_people_of_a_kana_name_and_氏名検索結果表示_returns_the_chosen_one()
         addHousehold(FAMILY, 2, "")
         Using search As New frm詳細検索(False)
