@@ -110,4 +110,22 @@ Public Class PrintTests
         Assert.Equal("例示　三郎", row("送付氏名1"))
     End Sub
 
+    ' Opened from 個別受付 for household 1005, paid to its ゆうちょ account (支給方法区分 2): テスト出力
+    ' as PDF data (no dispatch date is recorded) prints its account, as 振込支給 does for a period.
+    <Fact>
+    Public Sub 交付通知書印刷_of_one_yucho_household_prints_its_account()
+        OpenProgramDatabase()
+        DataLinkTests.Use(New frm交付決定書印刷() With {.pバーコード = "1005", .p国籍区分 = "0", .p支給区分 = 2},
+                          Sub(screen)
+                              screen.txt発送日.Text = C日付.和暦変換(New Date(2026, 5, 1), "gy年M月d日")
+                              screen.txt振込予定日.Text = C日付.和暦変換(Now.AddDays(30), "gy年M月d日")
+                              screen.chkPDF.Checked = True
+                              screen.cmdTest.PerformClick()
+                          End Sub)
+
+        Dim row = PrintRows("SELECT * FROM 交付通知書").Single()
+        Assert.Equal("1005", row("照会番号"))
+        Assert.Equal("12345671", row("口座番号"))
+    End Sub
+
 End Class
