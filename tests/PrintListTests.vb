@@ -269,6 +269,26 @@ Public Class PrintListTests
         Assert.Equal(New Date(2026, 5, 1), CDate(result.Item2))
     End Sub
 
+    ' With 1008 and 1000 more repaid households, 返金受領書 says it prints the first 1000 and reads
+    ' no more than those.
+    <Fact>
+    Public Sub 返金受領書_reads_only_the_first_1000_households()
+        TestProgram.Start()
+        Execute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") & " (種別コード, 国籍区分, 世帯コード, 支給番号, 代表者番号, バーコード, 状態フラグ)" &
+                " SELECT 0, 0, n, n, n, CAST(n AS varchar), 18 FROM generate_series(2001, 3000) AS n")
+        Try
+            Dim shown = Answered(New frm返金受領書(), Sub(screen)
+                                                    screen.chk1_4.Checked = True
+                                                    screen.chk2_1.Checked = True
+                                                    Assert.True(CBool(CallPrivate(screen, "GetPrintData")))
+                                                    Assert.Equal(1000, CType(Field(screen, "dKyuufuData"), Array).Length)
+                                                End Sub)
+            Assert.Equal("印刷対象世帯数が1000件を越えました。" & vbNewLine & "該当世帯の最初の1000件分を出力します。", shown.Single())
+        Finally
+            Execute("DELETE FROM " & gobjDBRelate.TableAccept("定額給付情報") & " WHERE [世帯コード] BETWEEN 2001 AND 3000")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub 宛名ラベル_makes_only_an_installed_printer_the_default()
         ' The printers of the print stand-in, which WMI (Win32_Printer) lists.
