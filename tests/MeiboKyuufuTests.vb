@@ -242,7 +242,7 @@ Public Class MeiboKyuufuTests
     End Sub
 
     ' 給付情報一括更新, 給付情報全更新 and the grid of 給付情報個別更新 use households 999237001 to
-    ' 999237003, removed afterwards.
+    ' 999237004 and 99923704, removed afterwards.
     Private Shared Sub RemoveHousehold(ByVal household As Long)
         For Each table In {gobjDBRelate.TableAccept("定額給付情報"), gobjDBRelate.TableAccept("受付処理履歴_給付情報"),
                            gobjDBRelate.TableRecipient("個人情報"), gobjDBRelate.TableAccept("受付処理履歴_個人情報")}
@@ -279,6 +279,34 @@ Public Class MeiboKyuufuTests
         Finally
             screen.Dispose()
             RemoveHousehold(household)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 給付情報一括更新_counts_listed_households_whose_codes_differ_in_length()
+        TestProgram.Start()
+        ' As text, "99923704" sorts after "999237004": no text range from one to the other holds both.
+        Dim households As Long() = {99923704L, 999237004L}
+        For Each household As Long In households
+            AddUncountedHousehold(household)
+        Next
+        Dim screen As New frm給付情報一括更新()
+        Try
+            Open(screen)
+            For Each household As Long In households
+                screen.txtBarcode.Text = household.ToString
+                CallPrivate(screen.txtBarcode, "OnKeyPress", New KeyPressEventArgs(ControlChars.Cr))
+            Next
+            Answering(screen, Sub() screen.btnUpdate.PerformClick())
+
+            For Each household As Long In households
+                Assert.Equal(2, CInt(PaymentRow(household)("世帯人数")))
+            Next
+        Finally
+            screen.Dispose()
+            For Each household As Long In households
+                RemoveHousehold(household)
+            Next
         End Try
     End Sub
 
