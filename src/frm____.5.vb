@@ -750,6 +750,7 @@ Public Class frm画像受付
         blnRet = gobjDB.DbBeginTrans()
         If blnRet = False Then
             ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, "再発送日登録", MessageBoxIcon.Hand)
+            Exit Sub
         End If
 
         ' pEXT is set again here because this button can be used without running btnStrat_Click
