@@ -65,6 +65,36 @@ Public Class PrintTests
         Assert.Equal("給付　太郎", row("送付氏名1"))
     End Sub
 
+    ' A household longer than one form, in the layout whose continuation pages have their own
+    ' statement (pelmemex): a member named with an apostrophe is written on the second page.
+    <Fact>
+    Public Sub 申請書印刷_writes_a_continuation_page_for_a_name_with_an_apostrophe()
+        OpenProgramDatabase()
+        Dim people As String = gobjDBRelate.TableRecipient("個人情報")
+        Execute("INSERT INTO " & people & " ([個人番号],[世帯コード],[本世帯コード],[バーコード],[漢字氏名],[カナ氏名],[性別],[生年月日],[続柄コード],[続柄名],[住民区分],[定額給付額区分],[臨給表示順])" &
+                " VALUES (100011,1001,1001,'1001','オニール　D''Arcy','ｵﾆｰﾙ ﾀﾞｰｼｰ','1','1985-03-03','4','子','0','1','03');")
+        Try
+            ' Shown as the menu shows it, so that a failure's message box is answered.
+            DataLinkTests.Use(New frm申請書印刷(),
+                              Sub(form)
+                                  Dim town As ValueType = CType(Field(form, "dJititaiData"), ValueType)
+                                  town.GetType().GetField("市区町村名", Flags).SetValue(town, "pelmemex")
+                                  SetField(form, "dJititaiData", town)
+                                  form.pバーコード = "1001"
+                                  SetField(form, "PMaxCnt", 1)
+                                  SetField(form, "DaihyoCnt", 1)
+                                  SetField(form, "d発送日", New Date(2026, 5, 1))
+                                  Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
+                                  CallPrivate(form, "MakePrintData2")
+                                  Assert.True(CBool(CallPrivate(form, "SetPrintData", "1", "確認書", 0)))
+                              End Sub)
+        Finally
+            Execute("DELETE FROM " & people & " WHERE [個人番号]=100011;")
+        End Try
+
+        Assert.Contains(PrintRows("SELECT 氏名2 FROM 申請書"), Function(row) row("氏名2") = "オニール　D'Arcy")
+    End Sub
+
     ' 印刷 with no reception state chosen is refused (出力対象（受付状況）が選択されていません) before
     ' anything is written; with 未申請者分 chosen the same screen prints the households sent an
     ' application (1001). 発行履歴を残さない keeps the households' rows as they are; every box (the
