@@ -434,4 +434,46 @@ Public Class DataLinkTests
         End Try
     End Sub
 
+    ' 口座データ取り込み with 登録済みデータ削除: every stored account of the mode is deleted before the
+    ' import, each with a 削除 history row (処理種別 2) under its own household (999237021 had one);
+    ' the accounts and their history are put back afterwards.
+    <Fact>
+    Public Sub 口座データ取り込み_that_deletes_the_stored_accounts_writes_their_history_under_each_household()
+        TestProgram.Start()
+        Dim household As Long = 999237021
+        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
+        Dim accounts As String = gobjDBRelate.TableAccept("振込情報")
+        Dim history As String = gobjDBRelate.TableAccept("受付処理履歴_振込情報")
+        Execute("CREATE TABLE " & gobjDBRelate.TableAccept("振込情報_保存") & " AS SELECT * FROM " & accounts & ";")
+        Execute("CREATE TABLE " & gobjDBRelate.TableAccept("受付処理履歴_振込情報_保存") & " AS SELECT * FROM " & history & ";")
+        Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
+                                     " VALUES (0,0,?,?,?,?,5,0,1,15000);", 60, household, household, household.ToString, household), gobjDB.エラー内容)
+        Assert.True(gobjDB.DbExecute("INSERT INTO " & accounts & " ([種別コード],[国籍区分],[世帯コード],[支給方法区分],[金融機関区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号],[口座名義人カナ],[削除フラグ])" &
+                                     " VALUES (0,0,?,'1','0',1,1,'1',7777777,'ﾃｽﾄ ｷｭｳ','0');", 60, household), gobjDB.エラー内容)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllLines(file, {household & ",0001,001,1,1234567,,,,ﾃｽﾄ ｼﾝ"}, Text.Encoding.UTF8)
+        Try
+            Use(New frm口座情報取り込み(C選挙人台帳管理.国籍区分enum.日本人),
+                Sub(screen)
+                    screen.txtデータファイル.Text = file
+                    screen.chk登録済みデータ削除.Checked = True
+                    screen.cmd取り込み.PerformClick()
+                    Application.OpenForms.OfType(Of frm取込データ参照)().Single().Close()
+                End Sub)
+            Dim where As String = " WHERE [種別コード]=0 AND [世帯コード]=" & household
+            Assert.Equal(1234567L, CLng(ReadValue("SELECT [口座番号] FROM " & accounts & where & ";")))
+            Assert.Equal(1L, CLng(ReadValue("SELECT COUNT(*) FROM " & history & where & " AND [処理種別]=2;")))
+        Finally
+            IO.File.Delete(file)
+            For Each table In {"振込情報", "受付処理履歴_振込情報"}
+                Execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & ";")
+                Execute("INSERT INTO " & gobjDBRelate.TableAccept(table) & " SELECT * FROM " & gobjDBRelate.TableAccept(table & "_保存") & ";")
+                Execute("DROP TABLE " & gobjDBRelate.TableAccept(table & "_保存") & ";")
+            Next
+            For Each table In {"定額給付情報", "受付処理履歴_給付情報"}
+                Execute("DELETE FROM " & gobjDBRelate.TableAccept(table) & " WHERE [世帯コード]=" & household & ";")
+            Next
+        End Try
+    End Sub
+
 End Class
