@@ -1,11 +1,11 @@
-' The print and list screens of the 帳票出力 tab (issue 17): 受付状況一覧印刷 (frm受付状況印刷) counts the
+' The print and list screens of the 帳票出力 tab: 受付状況一覧印刷 (frm受付状況印刷) counts the
 ' households of the chosen states per day of the period, and refuses a selection that finds none
 ' with its own message; 宛名ラベル印刷 (frm宛名ラベル印刷) writes the municipality's label into the print
 ' database and makes the label printer the default through WMI. They run on the seeded database
 ' (db/setup.sh) through the screens' own steps. The others are opened as the main menu opens them
 ' and driven through their own controls: 宛名ラベル印刷's application label, which names no household
-' there, is refused with the screen's message (issue 27); 支給状況印刷 and 審査済一覧印刷 fill a
-' workbook, 申請勧奨通知書, 返金依頼書 and 返金受領書 fill the print database (issue 28). The 返金
+' there, is refused with the screen's message; 支給状況印刷 and 審査済一覧印刷 fill a
+' workbook, 申請勧奨通知書, 返金依頼書 and 返金受領書 fill the print database. The 返金
 ' notices stamp their sent date on the seeded households 1007 and 1008, which the tests put back.
 Imports System.Reflection
 Imports System.Windows.Forms

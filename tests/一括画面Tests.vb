@@ -1,8 +1,8 @@
 Imports System.Windows.Forms
 
-' The batch screens on frm受付一括系ベース (issue 14: 振込OK一括, one step and one refusal; issue 16:
-' オンライン給付一括, with a 未発送 household since issue 26; issue 28: the other screens of the 一括受付
-' tab, each through its 登録 button) and the selections of 受付状況詳細印刷 and 日別進捗一覧 (issue 16),
+' The batch screens on frm受付一括系ベース (振込OK一括, one step and one refusal; オンライン給付一括,
+' with a 未発送 household; the other screens of the 一括受付 tab, each through its 登録 button) and
+' the selections of 受付状況詳細印刷 and 日別進捗一覧,
 ' against the PostgreSQL database that kyuufu.ini names. The tests add their own households
 ' (世帯コード 999140001 to 999140004, dates in May 2031) and remove them afterwards.
 Public Class 一括画面Tests

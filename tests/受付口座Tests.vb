@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 
 ' The 受付 tab's account and payment screens, each a subclass of frm個別受付: 口座情報入力
 ' (全金融機関, 銀行振込, ゆうちょ, オンライン申請), 現金支給, 振込OK, 振込NG and オンライン申請（支給済み）
-' (issues 24 and 28), against the PostgreSQL database that kyuufu.ini names. The tests add their own
+' against the PostgreSQL database that kyuufu.ini names. The tests add their own
 ' households (世帯コード 999240001 to 999240007, 振込み日 in June 2033) and remove them afterwards.
 Public Class 受付口座Tests
     Implements IDisposable

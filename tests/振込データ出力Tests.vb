@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Text
 
-' 振込データ出力 (frm振込データ出力, issue 13) through the steps that its データ出力 button (cmdSave)
+' 振込データ出力 (frm振込データ出力) through the steps that its データ出力 button (cmdSave)
 ' runs after its input checks and confirmation: GetFileDataNew, PutFileDataNew and SetFurikomiDate,
 ' against the PostgreSQL database that kyuufu.ini names. The tests add their own households
 ' (世帯コード 999130001 and 999130002, 口座情報登録日 2032-01-13) and remove them afterwards; the

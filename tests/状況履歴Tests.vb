@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.Windows.Forms
 
-' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs (issue 19), against the PostgreSQL
+' 状況監視, 処理履歴参照, 振込OK, 画像受付 and the small dialogs, against the PostgreSQL
 ' database that kyuufu.ini names. The tests add their own households (世帯コード 999190001 to
 ' 999190004, 振込み日 in March 2032) and remove them afterwards.
 Public Class 状況履歴Tests
