@@ -268,7 +268,7 @@ BEGIN
 END $$;
 
 -- LIKE on a date column: the program searches 生年月日 with patterns of yyyyMMdd text
--- (frmPersonEdit.vb, frm________.11.vb), so the date is compared in that form.
+-- (frmPersonEdit.vb, frm給付情報個別修正.バーコード検索.vb), so the date is compared in that form.
 CREATE OR REPLACE FUNCTION public.tsql_like(timestamp, text) RETURNS boolean
   LANGUAGE sql IMMUTABLE AS $$ SELECT to_char($1, 'YYYYMMDD') LIKE $2 $$;
 DO $$ BEGIN

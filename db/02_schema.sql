@@ -287,7 +287,7 @@ BEGIN
 END $$;
 
 -- v項目名_*: one view per category of 項目名 that the program names. Categories come from the
--- 項目種別_* constants of C項目名管理 (src/70_____.vb); the ones the program reads only through
+-- 項目種別_* constants of C項目名管理 (src/C項目名管理.vb); the ones the program reads only through
 -- a view name (ユーザー, 基準日, 加算対象項目, 振込み障害理由, 組戻し理由, 返金理由) have codes of
 -- their own here. The same views exist in the recipient schemas, over their own 項目名 copy
 -- (C選挙人台帳管理 joins v項目名_性別 etc. after switching the connection to DatabaseJ).

@@ -1,4 +1,4 @@
-' The date rules of C日付 (src/C__.vb) that the screens use to show and read dates.
+' The date rules of C日付 (src/C日付.vb) that the screens use to show and read dates.
 Public Class C日付Tests
 
     <Fact>

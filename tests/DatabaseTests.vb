@@ -1,5 +1,5 @@
 ' The program's database path: CDB (src/CDB.vb) through the ADODB stand-in on PostgreSQL, and the
-' seeded code rows that Cデータベース関連定義 (src/C__________.vb) and Cログイン処理 (src/C______.2.vb)
+' seeded code rows that Cデータベース関連定義 (src/Cデータベース関連定義.vb) and Cログイン処理 (src/Cログイン処理.vb)
 ' read at the start.
 Public Class DatabaseTests
 

@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 
-' The program's start (src/mdl___.vb, src/C______.2.vb, the main menu src/frm_______*.vb).
+' The program's start (src/mdlメイン.vb, src/Cログイン処理.vb, the main menu src/frmメインメニュー*.vb).
 Public Class StartTests
 
     ' Starts a copy of the built program with the given arguments and waits until the login it

@@ -1,4 +1,4 @@
-' What Sub Main of mdlメイン (src/mdl___.vb) sets up before the main menu, for the tests that run
+' What Sub Main of mdlメイン (src/mdlメイン.vb) sets up before the main menu, for the tests that run
 ' the program's screens and classes in this process: kyuufu.ini beside the tests, the database
 ' it names (db/setup.sh builds it), the maintenance of Cデータベース関連定義, the history tables
 ' of C受付履歴管理 and the seeded user admin at place 1 in mode 0. The connection is opened anew

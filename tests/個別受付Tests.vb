@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-' 受付 of one household through frm個別受付 (src/____*.vb, frm____.8-15.vb,
+' 受付 of one household through frm個別受付 (src/frm個別受付*.vb,
 ' frmKobetsuUketsuke.Members.vb) and its review screens (返戻, 審査OK/NG/保留/中, 個人不支給)
 ' against the PostgreSQL database that kyuufu.ini names.
 ' The test adds its own household (世帯コード 999000001) and removes it afterwards.

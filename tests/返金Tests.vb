@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 ' The 返金 tab: 返金対象 (frm返金対象登録), 返金口座入力 (frm返金口座登録) and 返金完了
-' (frm返金完了), the screens on frm返金系画面ベース in src/frm_____input.vb, opened as the main menu
+' (frm返金完了), the screens on frm返金系画面ベース in src/frm返戻.vb, opened as the main menu
 ' opens them and driven through their own controls, against the PostgreSQL database that kyuufu.ini
 ' names: one paid household taken through the three, and the refusal of a 返金対象 with no person
 ' marked. The tests add their own household (世帯コード 999285001, paid in June 2031) and remove

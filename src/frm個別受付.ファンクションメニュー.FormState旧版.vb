@@ -5,7 +5,7 @@ Partial Public Class frm個別受付
 
 #Region "列挙型"
 #If False Then
-    ' This FormState repeats the one in frm____.15.vb, which is the copy built; its members
+    ' This FormState repeats the one in frm個別受付.型定義.vb, which is the copy built; its members
     ' [Readonly] and Editing are joined there.
     ''' <summary>
     ''' The declaration order matters because the code compares states with &gt;= and &lt;. Editing,
