@@ -545,8 +545,7 @@ Partial Public Class frm個別受付
                 attributeItem = CType(m加算対象項目(i).Item(j), ComboItemAttribute)
                 liste(j) = New ComboItemString(attributeItem.Display, attributeItem.Code)
             Next
-            ' Column 11 holds the add-on item combo.
-            dgvFamilyInfo.Item(11, row) = CreateCellComboBox(liste, lblDV.ForeColor)
+            dgvFamilyInfo.Item(col加算対象.Index, row) = CreateCellComboBox(liste, lblDV.ForeColor)
 
             '選択不可
             For j As Integer = 0 To dgvFamilyInfo.ColumnCount - 1
