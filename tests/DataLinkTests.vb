@@ -363,6 +363,13 @@ Public Class DataLinkTests
         Assert.Equal({"frm項目名登録", "frm口座情報取り込み", "frmホストデータ取り込み", "frm詳細設定", "frm銀行マスタ"}, seen)
     End Sub
 
+    ' A household of mode 0 for the account imports: its barcode and 代表者番号 are its 世帯コード, one
+    ' member, 15000 yen, in the given 状態フラグ with 審査結果 0.
+    Private Shared Sub AddPayment(ByVal household As Long, ByVal state As Integer)
+        Assert.True(gobjDB.DbExecute("INSERT INTO " & gobjDBRelate.TableAccept("定額給付情報") & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
+                                     " VALUES (0,0,?,?,?,?,?,0,1,15000);", 60, household, household, household.ToString, household, state), gobjDB.エラー内容)
+    End Sub
+
     ' 口座データ取り込み (normal mode): an account file in the shipped XB/YB layout (照会番号 = the
     ' household's barcode, bank code, branch, 科目, number, ゆうちょ code, 記号, 番号, 名義人) for a
     ' household checked OK (999237011, 状態フラグ 5, 審査結果 0) and an accepted one (999237012, 4),
@@ -372,10 +379,8 @@ Public Class DataLinkTests
         TestProgram.Start()
         Dim households As Long() = {999237011, 999237012}
         Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
-        For i As Integer = 0 To 1
-            Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
-                                         " VALUES (0,0,?,?,?,?,?,0,1,15000);", 60, households(i), households(i), households(i).ToString, households(i), 5 - i), gobjDB.エラー内容)
-        Next
+        AddPayment(households(0), 5)
+        AddPayment(households(1), 4)
         Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllLines(file, {"999237011,0001,001,1,1234567,,,,ﾃｽﾄ ｲﾁ", "999237012,0001,001,1,7654321,,,,ﾃｽﾄ ﾆ"}, Text.Encoding.UTF8)
         Dim message As String = Nothing
@@ -409,10 +414,8 @@ Public Class DataLinkTests
     Public Sub 口座データ取り込み_gives_a_short_line_no_holder_name_of_the_line_before()
         TestProgram.Start()
         Dim households As Long() = {999237021, 999237022}
-        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
         For Each one In households
-            Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
-                                         " VALUES (0,0,?,?,?,?,5,0,1,15000);", 60, one, one, one.ToString, one), gobjDB.エラー内容)
+            AddPayment(one, 5)
         Next
         Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
         IO.File.WriteAllLines(file, {"999237021,0001,001,1,1234567,,,,ﾃｽﾄ ｲﾁ", "999237022,0001,001,1,7654321"}, Text.Encoding.UTF8)
@@ -441,13 +444,11 @@ Public Class DataLinkTests
     Public Sub 口座データ取り込み_that_deletes_the_stored_accounts_writes_their_history_under_each_household()
         TestProgram.Start()
         Dim household As Long = 999237021
-        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
         Dim accounts As String = gobjDBRelate.TableAccept("振込情報")
         Dim history As String = gobjDBRelate.TableAccept("受付処理履歴_振込情報")
         Execute("CREATE TABLE " & gobjDBRelate.TableAccept("振込情報_保存") & " AS SELECT * FROM " & accounts & ";")
         Execute("CREATE TABLE " & gobjDBRelate.TableAccept("受付処理履歴_振込情報_保存") & " AS SELECT * FROM " & history & ";")
-        Assert.True(gobjDB.DbExecute("INSERT INTO " & payments & " ([種別コード],[国籍区分],[世帯コード],[支給番号],[バーコード],[代表者番号],[状態フラグ],[審査結果],[世帯人数],[給付額計])" &
-                                     " VALUES (0,0,?,?,?,?,5,0,1,15000);", 60, household, household, household.ToString, household), gobjDB.エラー内容)
+        AddPayment(household, 5)
         Assert.True(gobjDB.DbExecute("INSERT INTO " & accounts & " ([種別コード],[国籍区分],[世帯コード],[支給方法区分],[金融機関区分],[金融機関コード],[支店コード],[口座種類コード],[口座番号],[口座名義人カナ],[削除フラグ])" &
                                      " VALUES (0,0,?,'1','0',1,1,'1',7777777,'ﾃｽﾄ ｷｭｳ','0');", 60, household), gobjDB.エラー内容)
         Dim file As String = Path.Combine(Path.GetTempPath(), "kouza_" & Guid.NewGuid().ToString("N") & ".csv")
