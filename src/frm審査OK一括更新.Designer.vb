@@ -459,9 +459,9 @@ Partial Class frm審査OK一括更新
         '
         Me.lblCount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblCount.Font = New System.Drawing.Font("MS UI Gothic", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lblCount.Location = New System.Drawing.Point(690, 604)
+        Me.lblCount.Location = New System.Drawing.Point(813, 604)
         Me.lblCount.Name = "lblCount"
-        Me.lblCount.Size = New System.Drawing.Size(137, 34)
+        Me.lblCount.Size = New System.Drawing.Size(71, 34)
         Me.lblCount.TabIndex = 172
         Me.lblCount.Text = "件"
         Me.lblCount.TextAlign = System.Drawing.ContentAlignment.MiddleRight
