@@ -340,8 +340,9 @@ Partial Public Class frm交付決定書印刷
 
 
             ' The printed form name depends on the layout, the municipality, the benefit option
-            ' and Mode2.
+            ' and Mode2. A combination that builds no print data leaves bMeisai False and stops.
             Dim craptType As String
+            bMeisai = False
 
             If dレイアウト = 0 Then
                 craptType = "交付予定通知書"
@@ -389,8 +390,7 @@ Partial Public Class frm交付決定書印刷
                                 bMeisai = SetPrintDataMeisai(dPMode, craptType & "現金支給")
                             End If
                         ElseIf optType4.Checked = True Then
-                            ' optType4 only builds data in detail mode with gSystemMode 0. In any
-                            ' other case bMeisai keeps its earlier value.
+                            ' optType4 only builds data in detail mode with gSystemMode 0.
                             If Mode2 = True And (gSystemMode = 0) Then
                                 '--- 2023/12/12
                                 If 不交付通知出力 Then
