@@ -413,8 +413,9 @@ Public Class frm画像受付
                     Dim files() As System.IO.FileInfo
                     ' Existing files for this barcode are either all deleted (overwrite) or cause
                     ' the split to be skipped, so a partial set of pages never mixes with an older
-                    ' one.
-                    files = di.GetFiles(renamedName + "*" + pEXT, System.IO.SearchOption.TopDirectoryOnly)
+                    ' one. Only this barcode's own names count (A1.TIF, A1_001.TIF), not those of
+                    ' a barcode that starts with it (A10.TIF).
+                    files = di.GetFiles(renamedName + pEXT, System.IO.SearchOption.TopDirectoryOnly).Concat(di.GetFiles(renamedName + "_???" + pEXT, System.IO.SearchOption.TopDirectoryOnly)).ToArray()
                     If files.Length > 0 Then
                         If chkOVWrite.Checked = True Then
                             For Each sf As System.IO.FileInfo In files
@@ -676,7 +677,7 @@ Public Class frm画像受付
 
             ' One trailing backslash is removed before the folder is checked and used as
             ' AccFolder.
-            If ServerPath.Substring(ServerPath.Length - 1, 1) = "\" Then
+            If ServerPath.EndsWith("\") Then
                 srvPath = ServerPath.Substring(0, ServerPath.Length - 1)
             Else
                 srvPath = ServerPath
