@@ -321,6 +321,9 @@ Partial Public Class frm申請書印刷
         sql &= "','" & dPrintData(ix).送付氏名2
         sql &= "','" & dPrintData(ix).送付氏名3
         sql &= "','" & dPrintData(ix).住所コード
+        If dJititaiData.市区町村名 = "ixbetra" And chkFubi.Checked = True Then
+            sql &= "','" & dPrintData(ix).審査日時.ToString("yyyyMMdd HHmmssfff")
+        End If
 
         Dim strTitle As String = String.Empty
 
