@@ -741,11 +741,13 @@ Public Class C選挙人台帳管理
         ' The enum is concatenated as its number, for example 国籍区分 = 1 for 外国人.
         strSQL &= " 国籍区分 = " & 国籍区分
         strSQL &= " AND "
-        ' Only ＤＶ and 子育て応援 add a condition after the AND.
+        ' Each kind adds its condition after the AND.
         Select Case enm検索種別
             Case 台帳データ検索種別enum.種別_ＤＶ
                 ' Any non-empty value other than '0' counts as flagged.
                 strSQL &= " ((ＤＶフラグ IS NOT NULL) AND (ＤＶフラグ <> '') AND (ＤＶフラグ <> '0'))"
+            Case 台帳データ検索種別enum.種別_成年被後見人
+                strSQL &= " ((成年被後見人フラグ IS NOT NULL) AND (成年被後見人フラグ <> '') AND (成年被後見人フラグ <> '0'))"
             Case 台帳データ検索種別enum.種別_子育て応援
                 strSQL &= " 子育て給付金フラグ = '1'"
         End Select
