@@ -1223,9 +1223,11 @@ Partial Public Class frm申請書印刷
 
                     If dJititaiData.市区町村名 = "ixvezo" Then
                         wSQL = wSQL + ",'" & dPrintData(c).口座種別コード & "'"
+                    Else
+                        ' Elsewhere the branch name goes last, into the 記号番号 column listed for
+                        ' single-page rows.
+                        wSQL = wSQL + ",'" & SqlText(dPrintData(c).支店名) & "'"
                     End If
-                    ' The branch name goes last, into the 記号番号 column listed for single-page rows.
-                    wSQL = wSQL + ",'" & SqlText(dPrintData(c).支店名) & "'"
                     wSQL = wSQL + " )"
 
                     On Error GoTo ErrorExit
