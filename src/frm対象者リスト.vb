@@ -402,8 +402,8 @@ Public Class frm対象者リスト
         sSQL = sSQL & " WHERE ("
         sSQL = sSQL & " ([定額給付情報].[種別コード] = " & gSystemMode & ") "
         sSQL = sSQL & " AND ("
-        ' With both exclusions set, the clause becomes "WHERE ((種別) AND (変更 AND 辞退) AND (世帯 OR
-        ' 外国人))". With neither set, the nationality test sits directly in the second group.
+        ' With both exclusions set, the clause becomes "WHERE ((種別) AND (変更 AND 辞退 AND 生年月日)
+        ' AND (世帯 OR 外国人))". With neither set, the period stands alone in the second group.
         If chk1_1.Checked = True Then
             '-----------------------------------------------------------------
             '　変更分を除く(現対象者のみ)
@@ -430,6 +430,11 @@ Public Class frm対象者リスト
             End If
             sSQL = sSQL & sWhere2
         End If
+
+        ' The 生年月日 period that Print checked, d開始日 to d終了日, given as parameters.
+        If sWhere1 <> "" Or sWhere2 <> "" Then sSQL = sSQL & " AND "
+        sWhereSeriDate = " (" & 受給者ＤＢ物理名 & "[個人情報].[生年月日] BETWEEN ? AND ?)"
+        sSQL = sSQL & sWhereSeriDate
 
         If sWhere1 <> "" Or sWhere2 <> "" Or sWhere3 <> "" Or sWhereShimeiNo <> "" Or sWhereSeriDate <> "" Then
             sSQL = sSQL & ") AND ("
@@ -467,7 +472,7 @@ Public Class frm対象者リスト
         ReDim dKyuufuData(i)
 
         ' A longer timeout than the 30 used for the small lookups.
-        bRtn = データ抽出(sSQL, mobjRecordSet, 1800)
+        bRtn = データ抽出(sSQL, mobjRecordSet, 1800, New Object() {d開始日, d終了日})
         If bRtn = True Then
             With mobjRecordSet
                 ' dKyuufuData is not grown here, so i becomes 0 once any row is seen and stays -1
@@ -497,10 +502,10 @@ Public Class frm対象者リスト
     ''' Wraps gobjDB.RsSelect. On failure it copies the database error text into mstrエラー内容, which
     ''' Print uses to choose the message form.
     ''' </summary>
-    Private Function データ抽出(ByVal strSql As String, ByRef objRecordSet As ADODB.Recordset, Optional ByVal intCommandTimeout As Integer = 30) As Boolean
+    Private Function データ抽出(ByVal strSql As String, ByRef objRecordSet As ADODB.Recordset, Optional ByVal intCommandTimeout As Integer = 30, Optional ByVal values() As Object = Nothing) As Boolean
         データ抽出 = False
         With gobjDB
-            データ抽出 = .RsSelect(strSql, objRecordSet, intCommandTimeout)
+            データ抽出 = .RsSelect(strSql, objRecordSet, intCommandTimeout, If(values, {}))
             If データ抽出 = False Then
                 mstrエラー内容 = .エラー内容
             End If
