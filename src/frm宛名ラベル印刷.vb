@@ -8,6 +8,7 @@ Public Class frm宛名ラベル印刷
     Public p国籍区分 As String = ""
     Public p支給番号 As String = ""
     Public pラベル種類 As String = ""
+    Private mラベル種類 As String = ""  ' pラベル種類 as the screen was opened with
 
     Private dPMode As Integer
     Private wMDB As String = ""
@@ -42,6 +43,7 @@ Public Class frm宛名ラベル印刷
     End Property
 
     Private Sub frm宛名ラベル印刷_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mラベル種類 = pラベル種類
 
         ' A non-empty barcode means a reprint for the one household it identifies, so the reprint
         ' panel is shown and the municipality label is switched off.
@@ -89,9 +91,10 @@ Public Class frm宛名ラベル印刷
         Dim wFlg As Boolean = False
         '自治体向け送付用ラベル
         If chk自治体.Checked = True Then
-            ' pラベル種類 is not set back when the box is unchecked, so later clicks on this form still
-            ' take the municipality path.
             pラベル種類 = "2"
+        Else
+            ' Unchecked again, the label is the one the screen was opened for.
+            pラベル種類 = mラベル種類
         End If
 
         If GetPrintData() = False Then
