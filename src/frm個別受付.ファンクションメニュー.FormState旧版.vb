@@ -578,7 +578,7 @@ End Sub
         ' ConnectSrv receives the folder without its trailing backslash. The file lookups below
         ' join SAVE_IMAGE_DIRECTRY_PATH directly to the file name, so they depend on that
         ' backslash.
-        If SAVE_IMAGE_DIRECTRY_PATH.Substring(SAVE_IMAGE_DIRECTRY_PATH.Length - 1, 1) = "\" Then
+        If SAVE_IMAGE_DIRECTRY_PATH.EndsWith("\") Then
             strShest画像Path = SAVE_IMAGE_DIRECTRY_PATH.Substring(0, SAVE_IMAGE_DIRECTRY_PATH.Length - 1)
         Else
             strShest画像Path = SAVE_IMAGE_DIRECTRY_PATH
