@@ -185,6 +185,26 @@ Public Class PrintListTests
     End Sub
 
     <Fact>
+    Public Sub 宛名ラベル_after_the_municipality_label_prints_the_application_label_asked_for()
+        TestProgram.Start()
+        ' On one screen opened as the main menu opens it, the municipality label is printed, then
+        ' its box is unchecked, the application label ticked and the screen prints again.
+        Dim shown = Answered(New frm宛名ラベル印刷(), Sub(screen)
+                                                      screen.chk自治体.Checked = True
+                                                      screen.cmdPrint.PerformClick()
+                                                      screen.chk自治体.Checked = False
+                                                      screen.chk申請.Checked = True
+                                                      screen.cmdPrint.PerformClick()
+                                                  End Sub)
+        ' The municipality label goes as far as opening the print database, which no program opens
+        ' here, so its message is that failure; the second print asks for the application label,
+        ' which names no household there.
+        Assert.Equal(2, shown.Count)
+        Assert.NotEqual("該当する給付情報が取得できませんでした", shown(0))
+        Assert.Equal("該当する給付情報が取得できませんでした", shown(1))
+    End Sub
+
+    <Fact>
     Public Sub 支給状況印刷_sums_the_accounts_entered_per_bank_branch()
         TestProgram.Start()
         ' The screen takes its template from Xls\ and fills it in PRTTEMP\ under Application.StartupPath,
