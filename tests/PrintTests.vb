@@ -95,6 +95,31 @@ Public Class PrintTests
         Assert.Contains(PrintRows("SELECT 氏名2 FROM 申請書"), Function(row) row("氏名2") = "オニール　D'Arcy")
     End Sub
 
+    ' A household that fits one form (1001) in the layout of ixvezo, whose single-page row ends
+    ' with the account type in 記号番号 (empty here: 1001 has no account yet): the row is written.
+    <Fact>
+    Public Sub 申請書印刷_writes_the_single_page_row_of_an_ixvezo_household()
+        OpenProgramDatabase()
+        File.Delete(PrintDatabase())
+        ' Shown as the menu shows it, so that a failure's message box is answered.
+        DataLinkTests.Use(New frm申請書印刷(),
+                          Sub(form)
+                              Dim town As ValueType = CType(Field(form, "dJititaiData"), ValueType)
+                              town.GetType().GetField("市区町村名", Flags).SetValue(town, "ixvezo")
+                              SetField(form, "dJititaiData", town)
+                              form.pバーコード = "1001"
+                              SetField(form, "PMaxCnt", 15)
+                              SetField(form, "DaihyoCnt", 1)
+                              SetField(form, "d発送日", New Date(2026, 5, 1))
+                              Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
+                              CallPrivate(form, "MakePrintData2")
+                              CallPrivate(form, "SetPrintData", "1", "確認書", 0)
+                          End Sub)
+
+        Assert.Contains(PrintRows("SELECT 照会番号, 記号番号 FROM 申請書"),
+                        Function(row) row("照会番号") = "1001" AndAlso row("記号番号") = "")
+    End Sub
+
     ' 印刷 with no reception state chosen is refused (出力対象（受付状況）が選択されていません) before
     ' anything is written; with 未申請者分 chosen the same screen prints the households sent an
     ' application (1001). 発行履歴を残さない keeps the households' rows as they are; every box (the
@@ -156,6 +181,30 @@ Public Class PrintTests
         Dim row = PrintRows("SELECT * FROM 交付通知書").Single()
         Assert.Equal("1005", row("照会番号"))
         Assert.Equal("12345671", row("口座番号"))
+    End Sub
+
+    ' Opened from 個別受付 for household 1005 with 支給区分 4, which the screen takes as 全て
+    ' (optType4): the 交付決定通知 of the seeded municipality has no form for it, so 印刷 prints
+    ' nothing and records no dispatch date (支給通知書発送日) for the household.
+    <Fact>
+    Public Sub 交付通知書印刷_of_a_benefit_option_without_a_form_records_no_dispatch_date()
+        OpenProgramDatabase()
+        Dim payments As String = gobjDBRelate.TableAccept("定額給付情報")
+        Dim where As String = " WHERE [種別コード]=0 AND [世帯コード]=1005"
+        Try
+            DataLinkTests.Use(New frm交付決定書印刷() With {.pバーコード = "1005", .p国籍区分 = "0", .p支給区分 = 4},
+                              Sub(screen)
+                                  screen.optType1_2.Checked = True
+                                  screen.txt発送日.Text = C日付.和暦変換(New Date(2026, 5, 1), "gy年M月d日")
+                                  screen.txt振込予定日.Text = C日付.和暦変換(Now.AddDays(30), "gy年M月d日")
+                                  screen.cmdPrint.PerformClick()
+                                  Assert.True(screen.optType4.Checked)
+                              End Sub)
+
+            Assert.Equal(0, CInt(ReadValue("SELECT COUNT(*) FROM " & payments & where & " AND [支給通知書発送日] IS NOT NULL;")))
+        Finally
+            Execute("UPDATE " & payments & " SET [支給通知書発送日]=NULL" & where & ";")
+        End Try
     End Sub
 
 End Class
