@@ -230,6 +230,34 @@ Public Class 一括画面Tests
         Assert.True(histories(FAMILY) > 0)
     End Sub
 
+    ' In the 子育 mode (system mode 1) the 受付, 審査OK and 未発送 batch screens, opened as the main
+    ' menu opens them, show the 公務員読込 button, and a click at its centre reaches the button
+    ' itself, not the count label beside it.
+    <Fact>
+    Public Sub 受付_審査OK_未発送一括_in_子育_mode_let_a_click_reach_the_公務員読込_button()
+        Dim intSaved As Integer = gSystemMode
+        gSystemMode = cモード.c子育て
+        Try
+            Dim screens As New List(Of frm受付一括系ベース) From {
+                New frm受付一括更新() With {.FormNameText = "受付", .IMGList = New String() {}, .ACCFolder = "", .ORGFolder = ""},
+                New frm審査OK一括更新() With {.FormNameText = "審査OK"},
+                New frm未発送一括更新() With {.FormNameText = "未発送"}}
+            For Each form As frm受付一括系ベース In screens
+                Using form
+                    form.Show()
+                    Application.DoEvents()
+                    Dim button As Control = form.Controls.Find("btn公務員読込", True)(0)
+                    Assert.True(button.Visible, form.Name)
+                    Dim centre As New Drawing.Point(button.Left + button.Width \ 2, button.Top + button.Height \ 2)
+                    Dim reached As Control = form.GetChildAtPoint(centre)
+                    Assert.True(reached Is button, form.Name & ": " & If(reached Is Nothing, "nothing", reached.Name))
+                End Using
+            Next
+        Finally
+            gSystemMode = intSaved
+        End Try
+    End Sub
+
     <Fact>
     Public Sub 審査NG一括_asks_for_a_reason_then_fails_an_accepted_household_with_it()
         addHousehold(FAMILY, "不備　一", Nothing, "[状態フラグ]=4,[受付日]='2031-05-01'")
