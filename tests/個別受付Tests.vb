@@ -30,8 +30,9 @@ Public Class 個別受付Tests
         End Property
     End Class
 
-    ' Every message box is closed as it opens; its caption is kept.
+    ' Every message box is closed as it opens; its caption and text are kept.
     Private ReadOnly mCaptions As New List(Of String)
+    Private ReadOnly mMessages As New List(Of String)
     Private WithEvents mCloser As New Timer() With {.Interval = 100}
 
     Private Sub mCloser_Tick(sender As Object, e As EventArgs) Handles mCloser.Tick
@@ -42,6 +43,7 @@ Public Class 個別受付Tests
                 DirectCast(f, frmカレンダー).cmd選択.PerformClick()
             ElseIf f.Modal AndAlso Not TypeOf f Is frm個別受付 Then
                 mCaptions.Add(f.Text)
+                mMessages.Add(MessageText(f))
                 ' Yes to a confirmation (個人不支給's), else as OK.
                 f.DialogResult = DialogResult.Yes
             End If
@@ -160,6 +162,26 @@ Public Class 個別受付Tests
             Assert.Equal((Date.Today.Year - 1980).ToString(), form.dgvFamilyInfo.Item(4, 0).Value)
             Assert.Equal("ｳｹﾂｹ ﾀﾛｳ", form.dgvFamilyInfo.Item(9, 0).Value)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub 申請書画像_with_no_image_folder_for_the_mode_says_the_server_folder_is_not_reached()
+        ' The member has a stored application image, so F09 is offered after the search, but the
+        ' mode has no image folder (項目名 64); the screen reads it as it opens.
+        execute("UPDATE " & gobjDBRelate.TableRecipient("個人情報") & " SET [申請書画像パス]='\\server\images\',[申請書画像ファイル名]='" & BARCODE & ".jpg' WHERE [世帯コード]=" & FAMILY & ";")
+        Dim folderRow As String = " WHERE [項目種別コード]='64' AND [キー1]='" & (gSystemMode + 1).ToString() & "';"
+        Dim folder As String = CStr(readValue("SELECT [翻訳1] FROM " & gobjDBRelate.TableAccept("項目名") & folderRow))
+        execute("DELETE FROM " & gobjDBRelate.TableAccept("項目名") & folderRow)
+        Try
+            Using form As Screen = searchHousehold()
+                Assert.True(form.btnF09.Enabled)
+                form.btnF09.PerformClick()
+            End Using
+        Finally
+            execute("INSERT INTO " & gobjDBRelate.TableAccept("項目名") & "([項目種別コード],[キー1],[キー2],[翻訳1]) VALUES('64','" & (gSystemMode + 1).ToString() & "','0','" & folder & "');")
+        End Try
+        ' The empty folder is handed to the server connection, which refuses it.
+        Assert.Equal({"サーバのフォルダに接続できませんでした。"}, mMessages)
     End Sub
 
     <Fact>
