@@ -251,6 +251,29 @@ Public Class 状況履歴Tests
     End Sub
 
     <Fact>
+    Public Sub 画像受付_ticking_the_server_box_without_a_server_folder_leaves_the_accepted_folder_empty()
+        ' The server folder of mode 0 (項目名 64, キー1 1) is taken away for this case and put back after.
+        Dim where As String = " WHERE [項目種別コード]='64' AND [キー1]='1';"
+        Dim server As Object = TestProgram.ReadValue("SELECT [翻訳１] FROM [項目名]" & where)
+        execute("DELETE FROM [項目名]" & where)
+        Try
+            Using form As New frm画像受付
+                form.Show()
+                Application.DoEvents()
+                ' サーバの保存先を指定: there is no folder to connect to, which the screen reports.
+                form.chkServer.Checked = True
+                Assert.Equal("", CStr(Field(form, "AccFolder")))
+                Assert.Equal("", form.Label3.Text)
+                Assert.False(form.btnSelectAccepted.Enabled)
+                form.Close()
+            End Using
+            Assert.Equal({"サーバのフォルダに接続できませんでした。"}, mMessages.ToArray())
+        Finally
+            Assert.True(gobjDB.DbExecute("INSERT INTO [項目名]([項目種別コード],[キー1],[キー2],[翻訳１]) VALUES('64','1','0',?);", 30, server), gobjDB.エラー内容)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub カレンダー_gives_the_chosen_day_to_the_date_box_of_振込OK()
         Using form As New frm振込OK
             form.Show()
