@@ -250,6 +250,73 @@ Public Class 状況履歴Tests
         End Try
     End Sub
 
+    ' A two-page TIFF as a scanner writes it (8-bit grey, uncompressed): page 1 is the picture in
+    ' grey, page 2 is white.
+    Private Shared Sub saveTwoPageTiff(ByVal page As Bitmap, ByVal strPath As String)
+        Dim w As Integer = page.Width, h As Integer = page.Height
+        Dim grey As Byte() = Enumerable.Range(0, w * h).Select(Function(i) page.GetPixel(i Mod w, i \ w).R).ToArray()
+        Using bw As New BinaryWriter(File.Create(strPath))
+            bw.Write(New Byte() {73, 73, 42, 0, 8, 0, 0, 0})
+            For Each pixels As Byte() In {grey, Enumerable.Repeat(CByte(255), w * h).ToArray()}
+                Dim ifd As Long = bw.BaseStream.Position
+                bw.Write(CUShort(9))
+                ' Width, length, 8 bits, no compression, black is zero, strip offset, 1 sample a pixel,
+                ' rows per strip, strip bytes.
+                Dim tags As Long(,) = {{256, 4, w}, {257, 4, h}, {258, 3, 8}, {259, 3, 1}, {262, 3, 1}, {273, 4, ifd + 114}, {277, 3, 1}, {278, 4, h}, {279, 4, w * h}}
+                For t As Integer = 0 To 8
+                    bw.Write(CUShort(tags(t, 0))) : bw.Write(CUShort(tags(t, 1))) : bw.Write(1UI) : bw.Write(CUInt(tags(t, 2)))
+                Next
+                ' The first page points on to the second.
+                bw.Write(If(ifd = 8, CUInt(ifd + 114 + w * h), 0UI))
+                bw.Write(pixels)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 画像受付_splitting_a_tiff_with_overwrite_keeps_the_pages_of_a_longer_barcode()
+        Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
+        Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
+        For Each folder As String In folders
+            Directory.CreateDirectory(folder)
+        Next
+        ' The single-page folder already holds the page of another barcode that starts with this one.
+        Dim other As String = Path.Combine(folders(3), barcodeOf(FAMILY + 2) & "9.TIF")
+        File.WriteAllText(other, "")
+        Try
+            ' A two-page TIFF with the barcode on page 1, in the area that 項目名 63 names (400 x 120 at 0,0).
+            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
+                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
+            Using page As New Bitmap(400, 120), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                g.DrawImage(code, 10, 10)
+                saveTwoPageTiff(page, Path.Combine(folders(0), "scan0001.tif"))
+            End Using
+            With gobjIni情報
+                .画像受付.元画像 = folders(0)
+                .画像受付.名前変更済 = folders(1)
+                .画像受付.受付済 = folders(2)
+                .画像受付.単一ページ = folders(3)
+            End With
+
+            ' ファイル名変更 only, TIFF, 上書き ticked.
+            Using form As New frm画像受付
+                form.Show()
+                Application.DoEvents()
+                form.optType1.Checked = True
+                form.optSyori1.Checked = True
+                form.chkOVWrite.Checked = True
+                form.btnStrat.PerformClick()
+                form.Close()
+            End Using
+            Assert.Contains("1/1のファイル名を変更しました", mMessages)
+            Assert.True(File.Exists(Path.Combine(folders(3), barcodeOf(FAMILY + 2) & "_001.TIF")), String.Join(" / ", Directory.GetFiles(root, "*", SearchOption.AllDirectories)))
+            Assert.True(File.Exists(other), String.Join(" / ", Directory.GetFiles(root, "*", SearchOption.AllDirectories)))
+        Finally
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub 画像受付_ticking_the_server_box_without_a_server_folder_leaves_the_accepted_folder_empty()
         ' The server folder of mode 0 (項目名 64, キー1 1) is taken away for this case and put back after.
