@@ -67,6 +67,21 @@ Public Class PrintTests
 
     ' A household longer than one form, in the layout whose continuation pages have their own
     ' statement (pelmemex): a member named with an apostrophe is written on the second page.
+    ' 申請書印刷 of household 1001 in the layout of a municipality, with intPerPage members a page,
+    ' through the steps 印刷 takes; returns what SetPrintData gives.
+    Private Shared Function printApplication(ByVal form As frm申請書印刷, ByVal strTown As String, ByVal intPerPage As Integer) As Boolean
+        Dim town As ValueType = CType(Field(form, "dJititaiData"), ValueType)
+        town.GetType().GetField("市区町村名", Flags).SetValue(town, strTown)
+        SetField(form, "dJititaiData", town)
+        form.pバーコード = "1001"
+        SetField(form, "PMaxCnt", intPerPage)
+        SetField(form, "DaihyoCnt", 1)
+        SetField(form, "d発送日", New Date(2026, 5, 1))
+        Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
+        CallPrivate(form, "MakePrintData2")
+        Return CBool(CallPrivate(form, "SetPrintData", "1", "確認書", 0))
+    End Function
+
     <Fact>
     Public Sub 申請書印刷_writes_a_continuation_page_for_a_name_with_an_apostrophe()
         OpenProgramDatabase()
@@ -75,19 +90,7 @@ Public Class PrintTests
                 " VALUES (100011,1001,1001,'1001','オニール　D''Arcy','ｵﾆｰﾙ ﾀﾞｰｼｰ','1','1985-03-03','4','子','0','1','03');")
         Try
             ' Shown as the menu shows it, so that a failure's message box is answered.
-            DataLinkTests.Use(New frm申請書印刷(),
-                              Sub(form)
-                                  Dim town As ValueType = CType(Field(form, "dJititaiData"), ValueType)
-                                  town.GetType().GetField("市区町村名", Flags).SetValue(town, "pelmemex")
-                                  SetField(form, "dJititaiData", town)
-                                  form.pバーコード = "1001"
-                                  SetField(form, "PMaxCnt", 1)
-                                  SetField(form, "DaihyoCnt", 1)
-                                  SetField(form, "d発送日", New Date(2026, 5, 1))
-                                  Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
-                                  CallPrivate(form, "MakePrintData2")
-                                  Assert.True(CBool(CallPrivate(form, "SetPrintData", "1", "確認書", 0)))
-                              End Sub)
+            DataLinkTests.Use(New frm申請書印刷(), Sub(form) Assert.True(printApplication(form, "pelmemex", 1)))
         Finally
             Execute("DELETE FROM " & people & " WHERE [個人番号]=100011;")
         End Try
@@ -102,19 +105,7 @@ Public Class PrintTests
         OpenProgramDatabase()
         File.Delete(PrintDatabase())
         ' Shown as the menu shows it, so that a failure's message box is answered.
-        DataLinkTests.Use(New frm申請書印刷(),
-                          Sub(form)
-                              Dim town As ValueType = CType(Field(form, "dJititaiData"), ValueType)
-                              town.GetType().GetField("市区町村名", Flags).SetValue(town, "ixvezo")
-                              SetField(form, "dJititaiData", town)
-                              form.pバーコード = "1001"
-                              SetField(form, "PMaxCnt", 15)
-                              SetField(form, "DaihyoCnt", 1)
-                              SetField(form, "d発送日", New Date(2026, 5, 1))
-                              Assert.True(CBool(CallPrivate(form, "GetPrintData2")))
-                              CallPrivate(form, "MakePrintData2")
-                              CallPrivate(form, "SetPrintData", "1", "確認書", 0)
-                          End Sub)
+        DataLinkTests.Use(New frm申請書印刷(), Sub(form) printApplication(form, "ixvezo", 15))
 
         Assert.Contains(PrintRows("SELECT 照会番号, 記号番号 FROM 申請書"),
                         Function(row) row("照会番号") = "1001" AndAlso row("記号番号") = "")

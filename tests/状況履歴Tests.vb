@@ -192,14 +192,40 @@ Public Class 状況履歴Tests
                       "支給完了を登録しました。"}, mMessages.ToArray())
     End Sub
 
-    <Fact>
-    Public Sub 画像受付_names_a_scanned_image_by_its_barcode_and_accepts_its_household()
-        addHousehold(FAMILY + 2, 1, "[発送日]='2032-03-01'")
+    ' 画像受付's four folders (元画像, 名前変更済, 受付済, 単一ページ), made under a new temporary folder
+    ' and set in kyuufu.ini's settings as the screen reads them.
+    Private Shared Function imageFolders() As String()
         Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
         Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
         For Each folder As String In folders
             Directory.CreateDirectory(folder)
         Next
+        With gobjIni情報
+            .画像受付.元画像 = folders(0)
+            .画像受付.名前変更済 = folders(1)
+            .画像受付.受付済 = folders(2)
+            .画像受付.単一ページ = folders(3)
+        End With
+        Return folders
+    End Function
+
+    ' A white page with the household's barcode in the area that 項目名 63 names (400 x 120 at 0,0).
+    Private Shared Function barcodePage(ByVal lngFamily As Long, ByVal intWidth As Integer, ByVal intHeight As Integer) As Bitmap
+        Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
+            .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
+        Dim page As New Bitmap(intWidth, intHeight)
+        Using code As Bitmap = writer.Write(barcodeOf(lngFamily)), g As Graphics = Graphics.FromImage(page)
+            g.Clear(Color.White)
+            g.DrawImage(code, 10, 10)
+        End Using
+        Return page
+    End Function
+
+    <Fact>
+    Public Sub 画像受付_names_a_scanned_image_by_its_barcode_and_accepts_its_household()
+        addHousehold(FAMILY + 2, 1, "[発送日]='2032-03-01'")
+        Dim folders As String() = imageFolders()
+        Dim root As String = Path.GetDirectoryName(folders(0))
         Directory.CreateDirectory(Path.Combine(folders(0), "第1便"))
         ' 画像情報設定 names the image of every representative: the seeded people's names are put back.
         Dim names As New Dictionary(Of Long, Object)
@@ -211,21 +237,10 @@ Public Class 状況履歴Tests
         Loop
         rs.Close()
         Try
-            ' A page scanned as JPEG into a subfolder, with the barcode in the area that 項目名 63
-            ' names (400 x 120 at 0,0).
-            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
-                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
-            Using page As New Bitmap(800, 1100), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
-                g.Clear(Color.White)
-                g.DrawImage(code, 10, 10)
+            ' A page scanned as JPEG into a subfolder.
+            Using page As Bitmap = barcodePage(FAMILY + 2, 800, 1100)
                 page.Save(Path.Combine(folders(0), "第1便", "scan0001.jpg"), ImageFormat.Jpeg)
             End Using
-            With gobjIni情報
-                .画像受付.元画像 = folders(0)
-                .画像受付.名前変更済 = folders(1)
-                .画像受付.受付済 = folders(2)
-                .画像受付.単一ページ = folders(3)
-            End With
 
             Using form As New frm画像受付
                 form.Show()
@@ -275,29 +290,16 @@ Public Class 状況履歴Tests
 
     <Fact>
     Public Sub 画像受付_splitting_a_tiff_with_overwrite_keeps_the_pages_of_a_longer_barcode()
-        Dim root As String = Path.Combine(Path.GetTempPath(), "画像受付_" & Guid.NewGuid().ToString("N"))
-        Dim folders As String() = {"元画像", "名前変更済", "受付済", "単一ページ"}.Select(Function(n) Path.Combine(root, n)).ToArray()
-        For Each folder As String In folders
-            Directory.CreateDirectory(folder)
-        Next
+        Dim folders As String() = imageFolders()
+        Dim root As String = Path.GetDirectoryName(folders(0))
         ' The single-page folder already holds the page of another barcode that starts with this one.
         Dim other As String = Path.Combine(folders(3), barcodeOf(FAMILY + 2) & "9.TIF")
         File.WriteAllText(other, "")
         Try
-            ' A two-page TIFF with the barcode on page 1, in the area that 項目名 63 names (400 x 120 at 0,0).
-            Dim writer As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128,
-                .Options = New ZXing.Common.EncodingOptions With {.Width = 360, .Height = 100, .Margin = 10}}
-            Using page As New Bitmap(400, 120), code As Bitmap = writer.Write(barcodeOf(FAMILY + 2)), g As Graphics = Graphics.FromImage(page)
-                g.Clear(Color.White)
-                g.DrawImage(code, 10, 10)
+            ' A two-page TIFF with the barcode on page 1.
+            Using page As Bitmap = barcodePage(FAMILY + 2, 400, 120)
                 saveTwoPageTiff(page, Path.Combine(folders(0), "scan0001.tif"))
             End Using
-            With gobjIni情報
-                .画像受付.元画像 = folders(0)
-                .画像受付.名前変更済 = folders(1)
-                .画像受付.受付済 = folders(2)
-                .画像受付.単一ページ = folders(3)
-            End With
 
             ' ファイル名変更 only, TIFF, 上書き ticked.
             Using form As New frm画像受付
