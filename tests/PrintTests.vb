@@ -65,8 +65,6 @@ Public Class PrintTests
         Assert.Equal("給付　太郎", row("送付氏名1"))
     End Sub
 
-    ' A household longer than one form, in the layout whose continuation pages have their own
-    ' statement (pelmemex): a member named with an apostrophe is written on the second page.
     ' 申請書印刷 of household 1001 in the layout of a municipality, with intPerPage members a page,
     ' through the steps 印刷 takes; returns what SetPrintData gives.
     Private Shared Function printApplication(ByVal form As frm申請書印刷, ByVal strTown As String, ByVal intPerPage As Integer) As Boolean
@@ -82,6 +80,8 @@ Public Class PrintTests
         Return CBool(CallPrivate(form, "SetPrintData", "1", "確認書", 0))
     End Function
 
+    ' A household longer than one form, in the layout whose continuation pages have their own
+    ' statement (pelmemex): a member named with an apostrophe is written on the second page.
     <Fact>
     Public Sub 申請書印刷_writes_a_continuation_page_for_a_name_with_an_apostrophe()
         OpenProgramDatabase()
